@@ -198,7 +198,7 @@ Partial Public Class frmEXCEL
         ' on it.
         XL.Cells(14, 4).Font.Underline = Excel.Constants.xlSingle
         Call Font_making("名　　　　　　　　　　称", "ＭＳ Ｐ明朝", 14, 15, 2, True, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
-        Call Font_making(Kenmei, "ＭＳ Ｐ明朝", 18, 15, 1, True, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+        Call Font_making(MITU.KENMEI, "ＭＳ Ｐ明朝", 18, 15, 1, True, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
         Dim iY As Integer
         ' iY is the next free breakdown row. The subtotal is always on row 16, and the discount,

@@ -90,7 +90,7 @@ Partial Public Class frmEXCEL
     ''' <param name="intHorizon">-4108(xlHAlignCenter),-4152(右寄せ)</param>
     Public Sub Font_making(ByVal Moji As String, ByVal Font_name As String, _
                            ByVal F_size As Integer, ByVal RY As Integer, _
-                           ByVal CX As Integer, ByVal Bfont As Boolean, ByVal intHorizon As Integer, Optional ByVal intLine As Microsoft.Office.Interop.Excel.XlUnderlineStyle = Microsoft.Office.Interop.Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+                           ByVal CX As Integer, Optional ByVal Bfont As Boolean = False, Optional ByVal intHorizon As Integer = Microsoft.Office.Interop.Excel.XlHAlign.xlHAlignGeneral, Optional ByVal intLine As Microsoft.Office.Interop.Excel.XlUnderlineStyle = Microsoft.Office.Interop.Excel.XlUnderlineStyle.xlUnderlineStyleNone)
         ' 取得した文字列をExcelへの書き出し
         Try
             ' Writes to the application's active sheet, not to _Sheet. Only COM errors are caught

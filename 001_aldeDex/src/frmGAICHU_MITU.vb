@@ -21,7 +21,7 @@ Public Class frmGAICHU_MITU
     ''' The radio buttons map to these: rbGroup1 to DAI_VIEW, rbGroup2 to SMALL_VIEW, anything else
     ''' to ALL_VIEW.
     ''' </summary>
-    Private Enum MODES As Integer
+    Friend Enum MODES As Integer
         ALL_VIEW
         DAI_VIEW
         SMALL_VIEW

@@ -91,7 +91,7 @@ Partial Public Class frmGENKA_JIKKO
 
                 dataMITU = _dtMITU.Select("", "")
 
-                dtData = pubModule.pubGroupBunrui(dataMITU, dtKK, , myKENMEIEDA, myAUTONO, , dtMITU1, dtMITU2)
+                dtData = pubModule.pubGroupBunrui(dataMITU, dtKK, Nothing, myKENMEIEDA, myAUTONO, Nothing, dtMITU1, dtMITU2)
 
                 For r As Integer = 0 To dtData.Rows.Count - 1
                     AUTONO = dtData.Rows(r).Item("AUTONO").ToString

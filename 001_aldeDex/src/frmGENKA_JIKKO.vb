@@ -100,6 +100,13 @@ Partial Public Class frmGENKA_JIKKO
     ''' Until assigned, this holds the PrtMode member whose value is 0.
     ''' </summary>
     Private _prtMode As PrtMode
+    'GetMituAndNippoData: which data is gathered (見積原価, 日報, 外注)
+    Private Enum GETMODES
+        MITUMORI
+        NIPPO
+        GAICHU
+        MITU = MITUMORI
+    End Enum
     '摘要追加の有無フラグ追加
     Private isKIJIADD As Boolean = False
 

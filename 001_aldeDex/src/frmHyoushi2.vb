@@ -45,7 +45,7 @@ Public Class frmHyoushi2
     Dim _prtMode As PrtMode
     Dim TotalTanka As Integer = 0
 
-    Private Enum PrtMode
+    Friend Enum PrtMode
         DATA = 0
         FOOTER = 1
         SPACE = 2

@@ -25,6 +25,7 @@ Partial Public Class frmMITUMORI2
    Private Enum SetMode
       MITUMORI = 0
       ZMASTER = 1
+      LIST = 2
    End Enum
 
 #End Region

@@ -70,7 +70,7 @@ Partial Module pubModule
         End Select
     End Function
     '補助データの保存状況を調査するために保存前と後のデータを比較する
-    Public Function chkDataChange(ByVal chkDT As DataTable, ByVal strMes As String) As Boolean
+    Public Function chkDataChange(ByVal chkDT As DataTable, Optional ByVal strMes As String = "") As Boolean
         'データセットの中で行数分だけループする
         Dim rCountchk As Boolean = False
         For i As Integer = 0 To chkDT.Rows.Count - 1
@@ -311,7 +311,7 @@ Partial Module pubModule
 
     '追加分の金額計算
     Public Function GetCalTuika(ByVal dtTUIKA As DataTable,
-        ByVal MotoGoukei As Decimal, ByVal IDX As Integer) As Decimal
+        ByVal MotoGoukei As Decimal, Optional ByVal IDX As Integer = -1) As Decimal
         Dim SURYO As Decimal = 0
         Dim TANKA As Decimal = 0
         Dim WARIMASI As Decimal = 0

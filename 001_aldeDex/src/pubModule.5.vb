@@ -306,11 +306,11 @@ Partial Module pubModule
     Public Function BindKK(ByVal dtMain As DataTable, _
                            ByVal KENMEIID As String, _
                            ByVal KENMEIEDA As String, _
-                           ByVal aryJUNJO As ArrayList, _
-                           ByVal dtKK As DataTable, _
-                           ByVal lHOJOMODE As HOJOMODE, _
-                           ByVal SURYOKETA As PTSClass2005.PTSClass.MARUMEKETA, _
-                           ByVal TANKAKETA As PTSClass2005.PTSClass.MARUMEKETA _
+                           Optional ByVal aryJUNJO As ArrayList = Nothing, _
+                           Optional ByVal dtKK As DataTable = Nothing, _
+                           Optional ByVal lHOJOMODE As HOJOMODE = HOJOMODE.MOTONE, _
+                           Optional ByVal SURYOKETA As PTSClass2005.PTSClass.MARUMEKETA = PTSClass2005.PTSClass.MARUMEKETA.ROUND, _
+                           Optional ByVal TANKAKETA As PTSClass2005.PTSClass.MARUMEKETA = PTSClass2005.PTSClass.MARUMEKETA.ROUND _
                            ) As DataTable
 
 

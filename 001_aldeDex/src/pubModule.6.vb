@@ -3,9 +3,9 @@ Imports PTSClass2005.PTSClass
 Partial Module pubModule
 
 #Region "見積り用汎用Table用"
-    Public Function BindMitumori(ByVal KENMEIID As String, ByVal KENMEIEDA As String, ByVal KID As String, _
-                                 ByVal aryJUNJO As ArrayList, _
-                                 ByVal dtMitu As DataTable, _
+    Public Function BindMitumori(ByVal KENMEIID As String, ByVal KENMEIEDA As String, Optional ByVal KID As String = Nothing, _
+                                 Optional ByVal aryJUNJO As ArrayList = Nothing, _
+                                 Optional ByVal dtMitu As DataTable = Nothing, _
                                Optional ByRef isViewChg As Boolean = False) As DataTable
         Dim retDT As New DataTable
         Dim dtKK As New DataTable
@@ -326,8 +326,8 @@ Partial Module pubModule
         HTotal = PTS.CKanmaDEC(decKANGOU, "", TANKAKETA, MARUME.ROUND)
         Return PTS.CKanmaDEC(decBETU + decKANGOU, "", TANKAKETA, MARUME.ROUND)
     End Function
-    Public Function retViewDT(ByVal dtMain As DataTable, ByVal dtKK As DataTable, ByVal HMode As HOJOMODE, ByVal isMatome As Boolean, _
-                              ByVal SURYOKETA As MARUMEKETA, ByVal TANKAKETA As MARUMEKETA, ByVal exprKID As String) As DataTable
+    Public Function retViewDT(ByVal dtMain As DataTable, ByVal dtKK As DataTable, Optional ByVal HMode As HOJOMODE = HOJOMODE.MOTONE, Optional ByVal isMatome As Boolean = True, _
+                              Optional ByVal SURYOKETA As MARUMEKETA = MARUMEKETA.ROUND, Optional ByVal TANKAKETA As MARUMEKETA = MARUMEKETA.ROUND, Optional ByVal exprKID As String = Nothing) As DataTable
         Dim dataKMeisai() As DataRow = Nothing
         Dim mCnt As Integer
         Dim UseMode As sMode

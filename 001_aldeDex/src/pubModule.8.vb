@@ -20,6 +20,12 @@ Partial Module pubModule
         MEISAI
         SHUKEI
         LAST
+        'GetShosaiDT's letters: A main rows only, C auxiliaries apart, D all rows, E none, F merged per item
+        A = NO
+        C = BETU
+        D = MEISAI
+        E = SHUKEI
+        F = LAST
     End Enum
 
     'データセットの書込みモード
@@ -34,12 +40,28 @@ Partial Module pubModule
         MITUMORI
         FULL
         KANCHO
+        SERVER
+        DEMO
+        HONBAN
+        標準
+        非稼働
+        施工中
+        移動中
+        DAILOG
+        MAIN
+        体験 = TEST         '試用版: the same trial limits as TEST
+        見積り = MITUMORI
     End Enum
 
     Public Enum HOJOMODE
         GENKA
         MOTONE
         URINE
+        GEN = GENKA         'GENKA x GENKAR
+        URI = MOTONE        'TANKA as registered
+        REN = URINE         'URINE x URINER
+        A_SeikyuMK = URINE
+        B_Seikyu = MOTONE
     End Enum
 
     ''' <summary>

@@ -11,10 +11,7 @@ Imports System.Net.Sockets
 
 Partial Module pubModule
     Public pubUSEROK As Boolean
-    Friend Enum RunMode
-        SERVER
-        TEST
-    End Enum
+    Public pubDoKaitai As Boolean '解体工事 (True) or 電気工事 in the splash title
     Public SUSER As String
     Private myForm As Form
     Private Const Header As String = " ＜見積り金額："
@@ -275,7 +272,7 @@ Partial Module pubModule
     ''' Returns "NOIP" when no server IP is configured, "NG" when HELLO gets no rows back, and "OK"
     ''' otherwise. An existing session returns "OK" without a new handshake.
     ''' </summary>
-    Public Function pubNew(ByVal frm As Form, ByVal txtMes As TextBox) As String
+    Public Function pubNew(ByVal frm As Form, Optional ByVal txtMes As TextBox = Nothing) As String
 
         Dim send As New DataTable("SEND")
         send.Columns.Clear()
