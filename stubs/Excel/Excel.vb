@@ -3,7 +3,7 @@
 ' that aldeDex calls. It keeps the cell values of each sheet, and SaveAs (or Close(True) on a
 ' workbook that has a file name) writes them to the named file as tab-separated text, one block
 ' per sheet: the sheet name on its own line, then its rows. Formatting (fonts, borders, page
-' setup, widths) is stored and otherwise ignored. No COM: the client creates it with New.
+' setup, widths) is accepted and not kept. No COM: the client creates it with New.
 Option Strict Off
 Option Explicit On
 
@@ -22,7 +22,6 @@ Namespace Microsoft.Office.Interop.Excel
         xlRight = -4152
         xlSingle = 2
         xlSolid = 1
-        xlTop = -4160
     End Enum
 
     Public Enum XlHAlign
@@ -36,14 +35,11 @@ Namespace Microsoft.Office.Interop.Excel
     Public Enum XlVAlign
         xlVAlignBottom = -4107
         xlVAlignCenter = -4108
-        xlVAlignDistributed = -4117
-        xlVAlignTop = -4160
     End Enum
 
     Public Enum XlUnderlineStyle
         xlUnderlineStyleNone = -4142
         xlUnderlineStyleSingle = 2
-        xlUnderlineStyleDouble = -4119
     End Enum
 
     Public Enum XlPageOrientation
@@ -52,15 +48,10 @@ Namespace Microsoft.Office.Interop.Excel
     End Enum
 
     Public Enum XlPaperSize
-        xlPaperA3 = 8
         xlPaperA4 = 9
-        xlPaperB4 = 12
     End Enum
 
     Public Enum XlOrientation
-        xlDownward = -4170
-        xlHorizontal = -4128
-        xlUpward = -4171
         xlVertical = -4166
     End Enum
 
@@ -155,12 +146,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Columns As Range
-            Get
-                Return ActiveSheet.Columns
-            End Get
-        End Property
-
         Public ReadOnly Property Range(ByVal Cell1 As Object, Optional ByVal Cell2 As Object = Nothing) As Range
             Get
                 Return ActiveSheet.Range(Cell1, Cell2)
@@ -191,8 +176,6 @@ Namespace Microsoft.Office.Interop.Excel
 
     ''' <summary>The open workbooks of an application.</summary>
     Public Class Workbooks
-        Implements IEnumerable
-
         Private ReadOnly _app As Application
         Private ReadOnly _list As New List(Of Workbook)
         Friend Active As Workbook
@@ -209,21 +192,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return wb
         End Function
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _list.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal Index As Object) As Workbook
-            Get
-                If TypeOf Index Is String Then
-                    Return _list.Find(Function(w) String.Equals(w.Name, CStr(Index), StringComparison.OrdinalIgnoreCase))
-                End If
-                Return _list(CInt(Index) - 1)
-            End Get
-        End Property
-
         Friend Function ToArray() As Workbook()
             Return _list.ToArray()
         End Function
@@ -232,10 +200,6 @@ Namespace Microsoft.Office.Interop.Excel
             _list.Remove(wb)
             If Active Is wb Then Active = If(_list.Count > 0, _list(_list.Count - 1), Nothing)
         End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _list.GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>One workbook: its sheets, and the file it is saved to.</summary>
@@ -244,8 +208,8 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly _sheets As Sheets
         Friend _active As Worksheet
 
-        Public Property Name As String
-        Public Property FullName As String = ""
+        Friend Property Name As String
+        Friend Property FullName As String = ""
 
         Friend Sub New(ByVal app As Application, ByVal name As String)
             _app = app
@@ -257,7 +221,7 @@ Namespace Microsoft.Office.Interop.Excel
             _active = _sheets(1)
         End Sub
 
-        Public ReadOnly Property Application As Application
+        Friend ReadOnly Property Application As Application
             Get
                 Return _app
             End Get
@@ -275,13 +239,13 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property ActiveSheet As Worksheet
+        Friend ReadOnly Property ActiveSheet As Worksheet
             Get
                 Return _active
             End Get
         End Property
 
-        Public Sub Activate()
+        Friend Sub Activate()
             _app.Workbooks.Active = Me
         End Sub
 
@@ -359,12 +323,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return ws
         End Function
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _list.Count
-            End Get
-        End Property
-
         ''' <summary>A sheet by its 1-based position or by its name.</summary>
         Default Public ReadOnly Property Item(ByVal Index As Object) As Worksheet
             Get
@@ -403,13 +361,7 @@ Namespace Microsoft.Office.Interop.Excel
             Me.Name = name
         End Sub
 
-        Public ReadOnly Property Parent As Workbook
-            Get
-                Return _book
-            End Get
-        End Property
-
-        Public ReadOnly Property Application As Application
+        Friend ReadOnly Property Application As Application
             Get
                 Return _book.Application
             End Get
@@ -462,7 +414,7 @@ Namespace Microsoft.Office.Interop.Excel
             Activate()
         End Sub
 
-        Public Sub Activate()
+        Friend Sub Activate()
             _book.Activate()
             _book._active = CType(Me, Worksheet)
         End Sub
@@ -534,8 +486,6 @@ Namespace Microsoft.Office.Interop.Excel
 
     ''' <summary>A block of cells of one sheet (1-based rows and columns).</summary>
     Public Class Range
-        Implements IEnumerable
-
         Friend Const MaxRow As Integer = 65536
         Friend Const MaxCol As Integer = 256
         Friend Enum Kinds
@@ -546,8 +496,8 @@ Namespace Microsoft.Office.Interop.Excel
 
         Private ReadOnly _sheet As Worksheet
         Private ReadOnly _kind As Kinds
-        Public ReadOnly Property Row As Integer
-        Public ReadOnly Property Column As Integer
+        Friend ReadOnly Property Row As Integer
+        Friend ReadOnly Property Column As Integer
         Friend ReadOnly LastRow As Integer
         Friend ReadOnly LastColumn As Integer
 
@@ -558,7 +508,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property HorizontalAlignment As Object
         Public Property VerticalAlignment As Object
         Public Property NumberFormatLocal As Object
-        Public Property NumberFormat As Object
         Public Property WrapText As Object
         Public Property ShrinkToFit As Object
         Public Property MergeCells As Object
@@ -579,13 +528,13 @@ Namespace Microsoft.Office.Interop.Excel
             _kind = kind
         End Sub
 
-        Public ReadOnly Property Worksheet As Worksheet
+        Friend ReadOnly Property Worksheet As Worksheet
             Get
                 Return _sheet
             End Get
         End Property
 
-        Public ReadOnly Property Application As Application
+        Friend ReadOnly Property Application As Application
             Get
                 Return _sheet.Application
             End Get
@@ -625,12 +574,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return (LastRow - Row + 1) * (LastColumn - Column + 1)
-            End Get
-        End Property
-
         ''' <summary>The value of the top-left cell; setting it sets every cell of the range.</summary>
         Public Property Value(Optional ByVal RangeValueDataType As Object = Nothing) As Object
             Get
@@ -643,30 +586,6 @@ Namespace Microsoft.Office.Interop.Excel
                     Next
                 Next
             End Set
-        End Property
-
-        Public Property Value2 As Object
-            Get
-                Return Value
-            End Get
-            Set(ByVal v As Object)
-                Value = v
-            End Set
-        End Property
-
-        Public Property Formula As Object
-            Get
-                Return Value
-            End Get
-            Set(ByVal v As Object)
-                Value = v
-            End Set
-        End Property
-
-        Public ReadOnly Property Text As Object
-            Get
-                Return Convert.ToString(Value)
-            End Get
         End Property
 
         ''' <summary>Absolute A1 address, such as "$A$4" or "$A$4:$B$4".</summary>
@@ -718,31 +637,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return True
         End Function
 
-        Public Function Merge(Optional ByVal Across As Object = Nothing) As Object
-            MergeCells = True
-            Return Nothing
-        End Function
-
-        Public Function Clear() As Object
-            Value = Nothing
-            Return Nothing
-        End Function
-
-        Public Function ClearContents() As Object
-            Value = Nothing
-            Return Nothing
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Dim list As New List(Of Range)
-            For r As Integer = Row To Math.Min(LastRow, Row + 9999)
-                For c As Integer = Column To LastColumn
-                    list.Add(New Range(_sheet, r, c, r, c))
-                Next
-            Next
-            Return list.GetEnumerator()
-        End Function
-
         Friend Shared Function ColumnName(ByVal col As Integer) As String
             Dim s As String = ""
             Do While col > 0
@@ -791,14 +685,10 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Name As Object
         Public Property Size As Object
         Public Property Bold As Object
-        Public Property Italic As Object
         Public Property Underline As Object
-        Public Property Color As Object
-        Public Property ColorIndex As Object
     End Class
 
     Public Class Interior
-        Public Property Color As Object
         Public Property ColorIndex As Object
         Public Property Pattern As Object
     End Class
@@ -806,13 +696,11 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Border
         Public Property LineStyle As Object
         Public Property Weight As Object
-        Public Property ColorIndex As Object
     End Class
 
     ''' <summary>The borders of a range; Borders(index) is one edge.</summary>
     Public Class Borders
         Private ReadOnly _edges As New Dictionary(Of Integer, Border)
-        Private ReadOnly _all As New Border
 
         Default Public ReadOnly Property Item(ByVal Index As XlBordersIndex) As Border
             Get
@@ -823,24 +711,6 @@ Namespace Microsoft.Office.Interop.Excel
                 End If
                 Return b
             End Get
-        End Property
-
-        Public Property LineStyle As Object
-            Get
-                Return _all.LineStyle
-            End Get
-            Set(ByVal v As Object)
-                _all.LineStyle = v
-            End Set
-        End Property
-
-        Public Property Weight As Object
-            Get
-                Return _all.Weight
-            End Get
-            Set(ByVal v As Object)
-                _all.Weight = v
-            End Set
         End Property
     End Class
 
@@ -854,9 +724,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property HeaderMargin As Double
         Public Property FooterMargin As Double
         Public Property CenterHorizontally As Boolean
-        Public Property CenterVertically As Boolean
-        Public Property Zoom As Object
-        Public Property PrintTitleRows As String
     End Class
 
 End Namespace
