@@ -258,14 +258,15 @@ Public Class Form1
                             Dim strField() As String = mes1(2).Split(","c)
                             Dim strValues() As String = mes1(3).Split(Chr(7))
 
-                            Select Case HEAD
+                            '最適化・構成変更で書き出した行（項目リストなし）は更新済み(U)でも追加データ
+                            Select Case If(HEAD = "U" AndAlso strFieldList = "", "I", HEAD)
                                 Case "I", "NULL", "N"
                                     '追加データ時
                                     dr = Me.DBTable.NewRow
                                     dr.Item("AUTONO") = strAUTONO
                                     dr.Item("DATATYPE") = HEAD
                                     For j As Integer = 2 To dr.ItemArray.Length - 1
-                                        If j > strValues.Length - 1 Then
+                                        If j - 2 > strValues.Length - 1 Then
                                             dr.Item(j) = ""
                                         Else
                                             dr.Item(j) = strValues(j - 2).Trim
@@ -465,6 +466,41 @@ Public Class Form1
 
         ' Add any initialization after the InitializeComponent() call.
         AddHandler Me.Load, AddressOf Form1_Load
+    End Sub
+
+    '起動処理：設定(Settei.xml SERVER/IP,PORT)読込、フォルダ作成、全テーブル読込、待ち受け開始
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        '画面の作り直し(ShowInTaskbar 変更)で Load が再度発生しても起動処理は一度だけ
+        If MainRunFlag Then Exit Sub
+        MainRunFlag = True
+        lblIP.Text = PTS.GetPARAM("SERVER", "IP", "")
+        lblPORT.Text = PTS.GetPARAM("SERVER", "PORT", "")
+        IO.Directory.CreateDirectory(AppPath & "\log")
+        IO.Directory.CreateDirectory(DBPath)
+        For i As Integer = 0 To ClientData.Length - 1
+            ClientData(i) = New Client("SEND")
+        Next
+        For Each f As String In IO.Directory.GetFiles(DBPath, "*.pts")
+            If Not f.EndsWith("_I.pts", StringComparison.OrdinalIgnoreCase) Then DataReload(IO.Path.GetFileNameWithoutExtension(f))
+        Next
+        ServerLisner.ServerIP = lblIP.Text
+        ServerLisner.ServerPort = CInt(lblPORT.Text)
+        ServerLisner.ListenStart()
+        RecieveThread.IsBackground = True
+        RecieveThread.Start()
+        Timer1.Interval = 1000
+        Timer1.Enabled = True
+    End Sub
+
+    'テーブルをファイルから読み直す（画面スレッドで実行）
+    Public Sub DataReload(ByVal TableName As String)
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of String)(AddressOf DataReload), TableName)
+            Exit Sub
+        End If
+        Dim id As Integer = getCLSDb("", TableName)
+        If id < 0 Then id = Array.FindIndex(DBTable, Function(t) t.DBTable Is Nothing)
+        DBTable(id) = New clsDB(TableName)
     End Sub
 
     Delegate Sub SetTextCallback(ByVal [text] As String)
