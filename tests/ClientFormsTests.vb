@@ -8,19 +8,19 @@ Imports System.Threading
 Imports aldeDex
 
 Public Class ClientFormsTests
-    Private Shared ReadOnly M As Type = GetType(MDIMain).Assembly.GetType("aldeDex.pubModule")
-    Private Const ANY As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static Or BindingFlags.Instance
+    Friend Shared ReadOnly M As Type = GetType(MDIMain).Assembly.GetType("aldeDex.pubModule")
+    Friend Const ANY As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static Or BindingFlags.Instance
 
-    Private Shared Function GetVar(name As String) As Object
+    Friend Shared Function GetVar(name As String) As Object
         Return M.GetField(name, ANY).GetValue(Nothing)
     End Function
 
-    Private Shared Sub SetVar(name As String, value As Object)
+    Friend Shared Sub SetVar(name As String, value As Object)
         M.GetField(name, ANY).SetValue(Nothing, value)
     End Sub
 
     'A server command through the client's own pubModule.QueryDTData.
-    Private Shared Function Sql(q As String, Optional ByRef errMes As String = "") As DataTable
+    Friend Shared Function Sql(q As String, Optional ByRef errMes As String = "") As DataTable
         Dim args() As Object = {q, ""}
         Dim dt As DataTable = Ui.Run(Function() CType(M.GetMethod("QueryDTData").Invoke(Nothing, args), DataTable))
         errMes = CStr(args(1))
@@ -28,7 +28,7 @@ Public Class ClientFormsTests
     End Function
 
     'A control (or menu item) of a form by its designer name.
-    Private Shared Function Ctl(Of T)(f As Object, name As String) As T
+    Friend Shared Function Ctl(Of T)(f As Object, name As String) As T
         Return Ui.Run(Function() CType(f.GetType().GetProperty(name, ANY).GetValue(f), T))
     End Function
 
@@ -36,7 +36,7 @@ Public Class ClientFormsTests
         Return Ui.Run(Function() CType(f.GetType().GetField(name, ANY).GetValue(f), T))
     End Function
 
-    Private Shared Function Until(what As Func(Of Boolean)) As Boolean
+    Friend Shared Function Until(what As Func(Of Boolean)) As Boolean
         For i As Integer = 1 To 150
             If what() Then Return True
             Thread.Sleep(100)
@@ -45,7 +45,7 @@ Public Class ClientFormsTests
     End Function
 
     'The visible open form of type T (a modal dialog, or an MDI child).
-    Private Shared Function Opened(Of T As Form)() As T
+    Friend Shared Function Opened(Of T As Form)() As T
         Dim f As T = Nothing
         Assert.True(Until(Function()
                               f = Ui.Run(Function() Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) x.Visible))
@@ -55,18 +55,18 @@ Public Class ClientFormsTests
     End Function
 
     'Clicks a button whose work ends in one message box, answers it and returns its text.
-    Private Shared Function ClickBox(b As Button, Optional result As DialogResult = DialogResult.OK) As String
+    Friend Shared Function ClickBox(b As Button, Optional result As DialogResult = DialogResult.OK) As String
         Dim ar = Ui.Start(Sub() b.PerformClick())
         Dim text As String = Ui.Answer(result)
         Ui.Finish(ar)
         Return text
     End Function
 
-    Private Shared Sub Click(b As Button)
+    Friend Shared Sub Click(b As Button)
         Ui.Run(Sub() b.PerformClick())
     End Sub
 
-    Private Shared Sub SetText(c As Control, text As String)
+    Friend Shared Sub SetText(c As Control, text As String)
         Ui.Run(Sub() c.Text = text)
     End Sub
 
@@ -102,7 +102,7 @@ Public Class ClientFormsTests
     End Function
 
     'Closes the main window as its user does; a form that asks before closing is answered Yes.
-    Private Shared Sub Finish(mdi As MDIMain)
+    Friend Shared Sub Finish(mdi As MDIMain)
         Dim ar = Ui.Start(Sub()
                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                                   If f.Modal Then f.DialogResult = DialogResult.Cancel
@@ -119,12 +119,12 @@ Public Class ClientFormsTests
         Ui.Pump()
     End Sub
 
-    Private Shared Sub Menu(mdi As MDIMain, name As String)
+    Friend Shared Sub Menu(mdi As MDIMain, name As String)
         Dim item As ToolStripItem = Ctl(Of ToolStripItem)(mdi, name)
         Ui.Run(Sub() item.PerformClick())
     End Sub
 
-    Private Shared Function Child(Of T As Form)(mdi As MDIMain) As T
+    Friend Shared Function Child(Of T As Form)(mdi As MDIMain) As T
         Dim f As T = Nothing
         Assert.True(Until(Function()
                               f = Ui.Run(Function() mdi.MdiChildren.OfType(Of T)().FirstOrDefault())
