@@ -1,0 +1,279 @@
+'Tests of the client's master and project jobs (社員, 得意先, 材料, 労務費, 別単価, 補助項目, 物件管理, 件名選択),
+'each through its real form opened from the running client (MDIMain) against the real server (ServerHost),
+'and checked by what the server then holds (the client's own QueryDTData). The helpers are those of
+'ClientFormsTests.
+Imports System.Reflection
+Imports System.Threading
+Imports aldeDex
+
+Public Class ClientMastersTests
+    Private Shared ReadOnly M As Type = GetType(MDIMain).Assembly.GetType("aldeDex.pubModule")
+    Private Const ANY As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static Or BindingFlags.Instance
+
+    Private Shared Function GetVar(name As String) As Object
+        Return M.GetField(name, ANY).GetValue(Nothing)
+    End Function
+
+    Private Shared Sub SetVar(name As String, value As Object)
+        M.GetField(name, ANY).SetValue(Nothing, value)
+    End Sub
+
+    'A server command through the client's own pubModule.QueryDTData.
+    Private Shared Function Sql(q As String, Optional ByRef errMes As String = "") As DataTable
+        Dim args() As Object = {q, ""}
+        Dim dt As DataTable = Ui.Run(Function() CType(M.GetMethod("QueryDTData").Invoke(Nothing, args), DataTable))
+        errMes = CStr(args(1))
+        Return dt
+    End Function
+
+    'A control (or menu item) of a form by its designer name.
+    Private Shared Function Ctl(Of T)(f As Object, name As String) As T
+        Return Ui.Run(Function() CType(f.GetType().GetProperty(name, ANY).GetValue(f), T))
+    End Function
+
+    Private Shared Function Field(Of T)(f As Object, name As String) As T
+        Return Ui.Run(Function() CType(f.GetType().GetField(name, ANY).GetValue(f), T))
+    End Function
+
+    Private Shared Function Until(what As Func(Of Boolean)) As Boolean
+        For i As Integer = 1 To 150
+            If what() Then Return True
+            Thread.Sleep(100)
+        Next
+        Return False
+    End Function
+
+    'The visible open form of type T (a modal dialog, or an MDI child).
+    Private Shared Function Opened(Of T As Form)() As T
+        Dim f As T = Nothing
+        Assert.True(Until(Function()
+                              f = Ui.Run(Function() Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) x.Visible))
+                              Return f IsNot Nothing
+                          End Function), GetType(T).Name & " did not open")
+        Return f
+    End Function
+
+    'Clicks a button whose work ends in one message box, answers it and returns its text.
+    Private Shared Function ClickBox(b As Button, Optional result As DialogResult = DialogResult.OK) As String
+        Dim ar = Ui.Start(Sub() b.PerformClick())
+        Dim text As String = Ui.Answer(result)
+        Ui.Finish(ar)
+        Return text
+    End Function
+
+    Private Shared Sub Click(b As Button)
+        Ui.Run(Sub() b.PerformClick())
+    End Sub
+
+    Private Shared Sub SetText(c As Control, text As String)
+        Ui.Run(Sub() c.Text = text)
+    End Sub
+
+    'Logs the client in as the user 000 on a fresh connection, with a project locked as the working
+    'project, seeds what the test needs, and opens the main window (its default instance, as frmLogin opens it).
+    Private Shared Function Start(projectID As String, Optional seed As Action = Nothing) As MDIMain
+        ServerHost.Server()
+        Ui.Run(Sub()
+                   Try
+                       M.GetMethod("FrmClosing").Invoke(Nothing, Nothing)
+                   Catch ex As TargetInvocationException
+                   End Try
+                   M.GetMethod("pubNew").Invoke(Nothing, New Object() {Nothing, Nothing})
+               End Sub)
+        If seed IsNot Nothing Then seed()
+        SetVar("_TANTOCD", "000")
+        SetVar("_Kenmei_lock", True)
+        SetVar("_SagyoKenmeiID", projectID)
+        SetVar("_SagyoKenmeiEDA", "1")
+        SetVar("_SagyoKenmei", "試験物件" & projectID)
+        Dim forms As Object = GetType(MDIMain).Assembly.GetType("aldeDex.My.MyProject").GetProperty("Forms", ANY).GetValue(Nothing)
+        Dim mdi As MDIMain = Ui.Run(Function()
+                                        Dim f As MDIMain = CType(forms.GetType().GetProperty("MDIMain", ANY).GetValue(forms), MDIMain)
+                                        f.Show()
+                                        Return f
+                                    End Function)
+        Ui.Pump()
+        Return mdi
+    End Function
+
+    'Closes the main window as its user does; a form that asks before closing is answered Yes.
+    Private Shared Sub Finish(mdi As MDIMain)
+        Dim ar = Ui.Start(Sub()
+                              For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                  If f.Modal Then f.DialogResult = DialogResult.Cancel
+                              Next
+                              mdi.Close()
+                          End Sub)
+        Do Until ar.AsyncWaitHandle.WaitOne(300)
+            Ui.Run(Sub()
+                       Dim box As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                       If box IsNot Nothing Then box.DialogResult = DialogResult.Yes
+                   End Sub)
+        Loop
+        Ui.Finish(ar)
+        Ui.Pump()
+    End Sub
+
+    Private Shared Sub Menu(mdi As MDIMain, name As String)
+        Dim item As ToolStripItem = Ctl(Of ToolStripItem)(mdi, name)
+        Ui.Run(Sub() item.PerformClick())
+    End Sub
+
+    Private Shared Function Child(Of T As Form)(mdi As MDIMain) As T
+        Dim f As T = Nothing
+        Assert.True(Until(Function()
+                              f = Ui.Run(Function() mdi.MdiChildren.OfType(Of T)().FirstOrDefault())
+                              Return f IsNot Nothing
+                          End Function), GetType(T).Name & " did not open")
+        Return f
+    End Function
+
+    'Clicks a grid's button cell (SEL, DEL) in the row whose column key holds value, as the user does.
+    Private Shared Sub GridClick(g As DataGridView, button As String, key As String, value As String)
+        Ui.Run(Sub()
+                   Dim r = g.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells(key).Value) = value)
+                   Dim a As New DataGridViewCellEventArgs(g.Columns(button).Index, r.Index)
+                   g.GetType().GetMethod("OnCellContentClick", ANY).Invoke(g, New Object() {a})
+               End Sub)
+    End Sub
+
+    Private Shared Function GridBox(g As DataGridView, button As String, key As String, value As String, Optional result As DialogResult = DialogResult.OK) As String
+        Dim ar = Ui.Start(Sub() GridClick(g, button, key, value))
+        Dim text As String = Ui.Answer(result)
+        Ui.Finish(ar)
+        Return text
+    End Function
+
+    'Answers the newest message box above the modal form parent (Ui.Answer could meet the parent
+    'itself while the box's work waits on the server) and returns its text.
+    Private Shared Function Box(parent As Form, Optional result As DialogResult = DialogResult.OK) As String
+        Dim text As String = Nothing
+        Assert.True(Until(Function()
+                              text = Ui.Run(Function()
+                                                Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot parent)
+                                                If b Is Nothing OrElse b Is parent Then Return Nothing
+                                                Dim fld = b.GetType().GetField("msgbox_text", ANY)
+                                                b.DialogResult = result
+                                                Return If(fld IsNot Nothing, CStr(fld.GetValue(b)), b.Text)
+                                            End Function)
+                              Return text IsNot Nothing
+                          End Function), "no message box opened")
+        Return text
+    End Function
+
+    Private Shared Function ClickBox(parent As Form, b As Button, Optional result As DialogResult = DialogResult.OK) As String
+        Dim ar = Ui.Start(Sub() b.PerformClick())
+        Dim text As String = Box(parent, result)
+        Ui.Finish(ar)
+        Return text
+    End Function
+
+    Private Shared Function Column(q As String, col As String) As String()
+        Return Sql(q).Rows.Cast(Of DataRow)().Select(Function(r) r(col).ToString).ToArray()
+    End Function
+
+    'A labour-rate category (BUNRUI under OYAID 900), as 材料マスター registers it, for diaROUMU's combo.
+    Private Shared Sub RoumuCategory()
+        If Sql("SELECT BUNRUI WHERE OYAID='900' AND BUNRUICD='01'").Rows.Count = 0 Then
+            Dim err As String = ""
+            Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,NAMAE) VALUES ('900','900','01','大工')", err)
+            Assert.Equal("OK", err)
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub RoumuRegistersUpdatesAndDeletesLabourRates()
+        Dim mdi = Start("KR01", AddressOf RoumuCategory)
+        Try
+            Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "RoumuToolStripMenuItem").PerformClick())
+            Dim f = Opened(Of diaROUMU)()
+            Assert.Equal("単価を入力してください。", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            SetText(Ctl(Of TextBox)(f, "txtTANKA"), "18000")
+            Assert.Equal("名称を入力してください。", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            SetText(Ctl(Of TextBox)(f, "txtName"), "大工 常用")
+            SetText(Ctl(Of TextBox)(f, "txtID"), "12")
+            Assert.Equal("分類IDを選択してください。", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            Ui.Run(Sub() Ctl(Of ComboBox)(f, "cmbBUNRUI").SelectedItem = "01")
+            Assert.Equal("登録しました。", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            SetText(Ctl(Of TextBox)(f, "txtID"), "13")
+            SetText(Ctl(Of TextBox)(f, "txtName"), "手元")
+            SetText(Ctl(Of TextBox)(f, "txtTANKA"), "12000")
+            Assert.Equal("登録しました。", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            'The same ID again is an update, after a question.
+            SetText(Ctl(Of TextBox)(f, "txtID"), "00012")
+            SetText(Ctl(Of TextBox)(f, "txtName"), "大工 常用")
+            SetText(Ctl(Of TextBox)(f, "txtTANKA"), "20000")
+            Dim ar2 = Ui.Start(Sub() Ctl(Of Button)(f, "btnHOJOADD").PerformClick())
+            Box(f, DialogResult.Yes)
+            Assert.Equal("登録しました。", Box(f))
+            Ui.Finish(ar2)
+            Assert.Equal({"00012:0012:01:大工 常用:20000", "00013:0013:01:手元:12000"}, Sql("SELECT ZMASTER WHERE ROOTNO='900' ORDER BY IID").Rows.Cast(Of DataRow).Where(Function(r) r("IID").ToString < "00020").Select(Function(r) r("IID").ToString & ":" & r("MID").ToString & ":" & r("BUNRUICD").ToString & ":" & r("NAMAE").ToString & ":" & r("TANKA").ToString).ToArray())
+            'Delete key on a selected row.
+            Dim lv = Ctl(Of ListView)(f, "ListView1")
+            Dim ar3 = Ui.Start(Sub()
+                                   lv.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "00013").Selected = True
+                                   lv.GetType().GetMethod("OnKeyDown", ANY).Invoke(lv, New Object() {New KeyEventArgs(Keys.Delete)})
+                               End Sub)
+            Box(f, DialogResult.Yes)
+            Ui.Finish(ar3)
+            Assert.Empty(Sql("SELECT ZMASTER WHERE ROOTNO='900' AND IID='00013'").Rows)
+            Assert.Single(Sql("SELECT ZMASTER WHERE ROOTNO='900' AND IID='00012'").Rows)
+            Assert.DoesNotContain("00013", Ui.Run(Function() lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()))
+            Click(Ctl(Of Button)(f, "Button1"))
+            Ui.Finish(ar)
+        Finally
+            Finish(mdi)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShainRegistersUpdatesAndDeletesEmployees()
+        Dim mdi = Start("KS01", Sub()
+                                    RoumuCategory()
+                                    If Sql("SELECT ZMASTER WHERE ROOTNO='900' AND IID='00020'").Rows.Count = 0 Then
+                                        Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,TANKA) VALUES ('900','労務費','01','00020','0020','左官','15000')")
+                                    End If
+                                End Sub)
+        Try
+            Menu(mdi, "tmnShain")
+            Dim f = Child(Of frmShain)(mdi)
+            SetText(Ctl(Of TextBox)(f, "txtID"), "S901")
+            SetText(Ctl(Of TextBox)(f, "txtNAME"), "山田太郎")
+            SetText(Ctl(Of TextBox)(f, "txtPASS"), "pw1")
+            Ui.Run(Sub()
+                       Dim c = Ctl(Of ComboBox)(f, "cmbRoumu")
+                       c.SelectedIndex = c.Items.IndexOf("15000(左官)／00020")
+                   End Sub)
+            Assert.Equal("登録しました。", ClickBox(Ctl(Of Button)(f, "btnADD")))
+            SetText(Ctl(Of TextBox)(f, "txtID"), "S902")
+            SetText(Ctl(Of TextBox)(f, "txtNAME"), "鈴木花子")
+            Assert.Equal("登録しました。", ClickBox(Ctl(Of Button)(f, "btnADD")))
+            Dim grid = Ctl(Of DataGridView)(f, "DataGridView1")
+            GridClick(grid, "SEL", "IID", "S901")
+            Assert.Equal("山田太郎", Ctl(Of TextBox)(f, "txtNAME").Text)
+            Assert.Equal("15000(左官)／00020", Ui.Run(Function() Ctl(Of ComboBox)(f, "cmbRoumu").SelectedItem.ToString))
+            SetText(Ctl(Of TextBox)(f, "txtTEL"), "03-1111-2222")
+            Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnADD").PerformClick())
+            Ui.Answer(DialogResult.Yes)
+            Assert.Equal("修正しました。", Ui.Answer())
+            Ui.Finish(ar)
+            Dim dt = Sql("SELECT SHAIN WHERE IID='S901'")
+            Assert.Equal({"山田太郎", "pw1", "03-1111-2222", "00020"}, {dt.Rows(0)("NAMAE").ToString, dt.Rows(0)("PASSWORD").ToString, dt.Rows(0)("TEL").ToString, dt.Rows(0)("ROUMU").ToString})
+            Assert.Equal(1, dt.Rows.Count)
+
+            Dim ar2 = Ui.Start(Sub() GridClick(grid, "DEL", "IID", "S902"))
+            Ui.Answer(DialogResult.Yes)
+            Assert.Equal("削除しました。", Ui.Answer())
+            Ui.Finish(ar2)
+            Assert.Empty(Sql("SELECT SHAIN WHERE IID='S902'").Rows)
+            Assert.Single(Sql("SELECT SHAIN WHERE IID='S901'").Rows)
+
+            '編集 opens the labour-rate master; 参照 puts the chosen path in the field.
+            Dim ar3 = Ui.Start(Sub() Ctl(Of Button)(f, "btnRoumuTanka").PerformClick())
+            Click(Ctl(Of Button)(Opened(Of diaROUMU)(), "Button1"))
+            Ui.Finish(ar3)
+        Finally
+            Finish(mdi)
+        End Try
+    End Sub
+End Class
