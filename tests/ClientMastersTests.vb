@@ -168,6 +168,15 @@ Public Class ClientMastersTests
         Return text
     End Function
 
+    'A grid's DEL in the row of IID id, answered Yes; returns the message that follows.
+    Private Shared Function GridDelete(g As DataGridView, id As String) As String
+        Dim ar = Ui.Start(Sub() GridClick(g, "DEL", "IID", id))
+        Ui.Answer(DialogResult.Yes)
+        Dim text As String = Ui.Answer()
+        Ui.Finish(ar)
+        Return text
+    End Function
+
     Private Shared Function Column(q As String, col As String) As String()
         Return Sql(q).Rows.Cast(Of DataRow)().Select(Function(r) r(col).ToString).ToArray()
     End Function
@@ -261,10 +270,7 @@ Public Class ClientMastersTests
             Assert.Equal({"山田太郎", "pw1", "03-1111-2222", "00020"}, {dt.Rows(0)("NAMAE").ToString, dt.Rows(0)("PASSWORD").ToString, dt.Rows(0)("TEL").ToString, dt.Rows(0)("ROUMU").ToString})
             Assert.Equal(1, dt.Rows.Count)
 
-            Dim ar2 = Ui.Start(Sub() GridClick(grid, "DEL", "IID", "S902"))
-            Ui.Answer(DialogResult.Yes)
-            Assert.Equal("削除しました。", Ui.Answer())
-            Ui.Finish(ar2)
+            Assert.Equal("削除しました。", GridDelete(grid, "S902"))
             Assert.Empty(Sql("SELECT SHAIN WHERE IID='S902'").Rows)
             Assert.Single(Sql("SELECT SHAIN WHERE IID='S901'").Rows)
 
@@ -272,6 +278,59 @@ Public Class ClientMastersTests
             Dim ar3 = Ui.Start(Sub() Ctl(Of Button)(f, "btnRoumuTanka").PerformClick())
             Click(Ctl(Of Button)(Opened(Of diaROUMU)(), "Button1"))
             Ui.Finish(ar3)
+        Finally
+            Finish(mdi)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TsakiMRegistersFiltersUpdatesDeletesWithinTheTrialLimit()
+        Dim mdi = Start("KT01", Sub() Sql("DELETE TSAKIM WHERE AUTONO>0"))
+        Try
+            Menu(mdi, "tmnTSAKIM")
+            Dim f = Child(Of FrmTsakiM)(mdi)
+            SetText(Ctl(Of TextBox)(f, "txtID"), "T001")
+            SetText(Ctl(Of TextBox)(f, "txtName"), "青木工務店")
+            SetText(Ctl(Of TextBox)(f, "txtFURIGANA"), "ｱｵｷ")
+            Assert.Equal("データ登録完了です。", ClickBox(Ctl(Of Button)(f, "btnADD")))
+            SetText(Ctl(Of TextBox)(f, "txtID"), "T002")
+            SetText(Ctl(Of TextBox)(f, "txtName"), "加藤建材")
+            SetText(Ctl(Of TextBox)(f, "txtFURIGANA"), "ｶﾄｳ")
+            Ui.Run(Sub() Ctl(Of CheckBox)(f, "chkSHIIRE").Checked = True)
+            Assert.Equal("データ登録完了です。", ClickBox(Ctl(Of Button)(f, "btnADD")))
+            'In trial mode (RunMode.TEST) a third customer is refused.
+            SetText(Ctl(Of TextBox)(f, "txtID"), "T003")
+            SetText(Ctl(Of TextBox)(f, "txtName"), "佐藤設備")
+            Assert.Equal("試用版ご利用の場合、得意先登録数は２件までになります。", ClickBox(Ctl(Of Button)(f, "btnADD")))
+            Assert.Equal({"T001", "T002"}, Column("SELECT TSAKIM WHERE AUTONO>0 ORDER BY IID", "IID"))
+            Assert.Equal("1", Sql("SELECT TSAKIM WHERE IID='T002'").Rows(0)("SHIIRE").ToString)
+
+            Dim grid = Ctl(Of DataGridView)(f, "DataGridView1")
+            SetText(Ctl(Of TextBox)(f, "txtFKANA"), "ｶ")
+            Click(Ctl(Of Button)(f, "btnFilter"))
+            Assert.Equal({"T002"}, Ui.Run(Function() grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("IID").Value)).ToArray()))
+            SetText(Ctl(Of TextBox)(f, "txtFKANA"), "")
+            Click(Ctl(Of Button)(f, "btnFilter"))
+
+            Assert.Equal("削除しました。", GridDelete(grid, "T002"))
+            Assert.Equal({"T001"}, Column("SELECT TSAKIM WHERE AUTONO>0 ORDER BY IID", "IID"))
+            'Under the limit again, a customer can be updated and added.
+            GridClick(grid, "SEL", "IID", "T001")
+            Assert.Equal("青木工務店", Ctl(Of TextBox)(f, "txtName").Text)
+            SetText(Ctl(Of TextBox)(f, "txtTEL"), "06-1234-5678")
+            Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnADD").PerformClick())
+            Ui.Answer(DialogResult.Yes)
+            Assert.Equal("データ登録完了です。", Ui.Answer())
+            Ui.Finish(ar)
+            Dim t1 = Sql("SELECT TSAKIM WHERE IID='T001'")
+            Assert.Equal(1, t1.Rows.Count)
+            Assert.Equal({"青木工務店", "ｱｵｷ", "06-1234-5678"}, {t1.Rows(0)("NAMAE").ToString, t1.Rows(0)("KANA").ToString, t1.Rows(0)("TEL").ToString})
+
+            Click(Ctl(Of Button)(f, "btnClear"))
+            SetText(Ctl(Of TextBox)(f, "txtID"), "T003")
+            SetText(Ctl(Of TextBox)(f, "txtName"), "佐藤設備")
+            Assert.Equal("データ登録完了です。", ClickBox(Ctl(Of Button)(f, "btnADD")))
+            Assert.Equal({"T001", "T003"}, Column("SELECT TSAKIM WHERE AUTONO>0 ORDER BY IID", "IID"))
         Finally
             Finish(mdi)
         End Try

@@ -209,7 +209,7 @@ Public Class FrmTsakiM
 
         Select Case _Run_mode
             Case RunMode.TEST
-                If _dtTSAKIM.Rows.Count > 2 Then
+                If _dtTSAKIM.Rows.Count >= 2 Then
                     PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.Err, "試用版ご利用の場合、得意先登録数は２件までになります。", "試用版制限", "", "")
                     Return
                 End If
