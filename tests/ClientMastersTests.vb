@@ -185,7 +185,7 @@ Public Class ClientMastersTests
     Private Shared Sub RoumuCategory()
         If Sql("SELECT BUNRUI WHERE OYAID='900' AND BUNRUICD='01'").Rows.Count = 0 Then
             Dim err As String = ""
-            Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,NAMAE) VALUES ('900','900','01','大工')", err)
+            Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,NAMAE) VALUES ('','900','01','大工')", err)
             Assert.Equal("OK", err)
         End If
     End Sub
@@ -331,6 +331,92 @@ Public Class ClientMastersTests
             SetText(Ctl(Of TextBox)(f, "txtName"), "佐藤設備")
             Assert.Equal("データ登録完了です。", ClickBox(Ctl(Of Button)(f, "btnADD")))
             Assert.Equal({"T001", "T003"}, Column("SELECT TSAKIM WHERE AUTONO>0 ORDER BY IID", "IID"))
+        Finally
+            Finish(mdi)
+        End Try
+    End Sub
+
+    'Selects the list item that starts with text and double-clicks it (or presses a key on it).
+    Private Shared Sub ListPick(l As ListBox, text As String, Optional key As Keys = Keys.None)
+        l.SelectedIndex = l.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString.StartsWith(text))
+        If key = Keys.None Then
+            l.GetType().GetMethod("OnDoubleClick", ANY).Invoke(l, New Object() {EventArgs.Empty})
+        Else
+            l.GetType().GetMethod("OnKeyDown", ANY).Invoke(l, New Object() {New KeyEventArgs(key)})
+        End If
+    End Sub
+
+    Private Shared Function Ask(parent As Form, a As Action, ParamArray results() As DialogResult) As String
+        Dim ar = Ui.Start(a)
+        Dim text As String = ""
+        For Each r In results
+            text = Box(parent, r)
+        Next
+        Ui.Finish(ar)
+        Return text
+    End Function
+
+    <Fact>
+    Public Sub ZairyoMasterKeepsCategoriesAndItems()
+        Dim mdi = Start("KZ01")
+        Try
+            Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "tmnZAIRYOM").PerformClick())
+            Dim f = Opened(Of frmAdd_OYA)()
+            Assert.Equal("IDを3桁で入力してください。", ClickBox(f, Ctl(Of Button)(f, "btnROOTADD")))
+            SetText(Ctl(Of TextBox)(f, "txtROOTNO"), "101")
+            Assert.Equal("名称を入力してください。", ClickBox(f, Ctl(Of Button)(f, "btnROOTADD")))
+            SetText(Ctl(Of TextBox)(f, "txtROOTNAME"), "内装材")
+            Assert.Equal("データ「内装材」を新規追加します。よろしいですか？", ClickBox(f, Ctl(Of Button)(f, "btnROOTADD"), DialogResult.Yes))
+            SetText(Ctl(Of TextBox)(f, "txtROOTNO"), "102")
+            SetText(Ctl(Of TextBox)(f, "txtROOTNAME"), "外装")
+            ClickBox(f, Ctl(Of Button)(f, "btnROOTADD"), DialogResult.Yes)
+            SetText(Ctl(Of TextBox)(f, "txtROOTNAME"), "外装材")
+            Assert.StartsWith("登録済みデータの「102 外装」を", ClickBox(f, Ctl(Of Button)(f, "btnROOTADD"), DialogResult.Yes))
+            Assert.Equal({"内装材", "外装材"}, Column("SELECT BUNRUI WHERE OYAID='' AND AUTONO>0 ORDER BY ROOTNO", "OYANAME").Where(Function(n) n.EndsWith("装材")).ToArray())
+
+            Dim roots = Ctl(Of ListBox)(f, "lstROOT")
+            Ui.Run(Sub() ListPick(roots, "101:"))
+            SetText(Ctl(Of TextBox)(f, "txtBUNRUIID"), "001")
+            Assert.Equal("分類の名称を入力してください。", ClickBox(f, Ctl(Of Button)(f, "btnBUNRUIADD")))
+            SetText(Ctl(Of TextBox)(f, "txtBUNRUINAME"), "ボード")
+            ClickBox(f, Ctl(Of Button)(f, "btnBUNRUIADD"), DialogResult.Yes)
+            SetText(Ctl(Of TextBox)(f, "txtBUNRUIID"), "002")
+            SetText(Ctl(Of TextBox)(f, "txtBUNRUINAME"), "クロス")
+            ClickBox(f, Ctl(Of Button)(f, "btnBUNRUIADD"), DialogResult.Yes)
+            Assert.Equal({"001:ボード", "002:クロス"}, Sql("SELECT BUNRUI WHERE OYAID='101' ORDER BY BUNRUICD").Rows.Cast(Of DataRow).Select(Function(r) r("BUNRUICD").ToString & ":" & r("NAMAE").ToString).ToArray())
+
+            Dim subs = Ctl(Of ListBox)(f, "lstBUNRUI")
+            Ui.Run(Sub() ListPick(subs, "001:"))
+            SetText(Ctl(Of TextBox)(f, "txtSHOSAIID"), "10100")
+            Assert.Equal("詳細データIDを7桁以上で入力してください。", ClickBox(f, Ctl(Of Button)(f, "btnSADD")))
+            SetText(Ctl(Of TextBox)(f, "txtSHOSAIID"), "1010010001")
+            SetText(Ctl(Of TextBox)(f, "txtSNAME"), "石膏ボード")
+            SetText(Ctl(Of TextBox)(f, "txtSKIKAKU"), "t12.5")
+            SetText(Ctl(Of TextBox)(f, "txtSTANI"), "枚")
+            SetText(Ctl(Of TextBox)(f, "txtSTANKA"), "580")
+            Ui.Run(Sub() Ctl(Of CheckBox)(f, "chkAUTO").Checked = True)
+            ClickBox(f, Ctl(Of Button)(f, "btnSADD"), DialogResult.Yes)
+            'ID加算 moves the ID on by one in its last four digits.
+            Assert.Equal("1010010002", Ctl(Of TextBox)(f, "txtSHOSAIID").Text)
+            SetText(Ctl(Of TextBox)(f, "txtSNAME"), "ケイカル板")
+            ClickBox(f, Ctl(Of Button)(f, "btnSADD"), DialogResult.Yes)
+            SetText(Ctl(Of TextBox)(f, "txtSHOSAIID"), "1010010001")
+            SetText(Ctl(Of TextBox)(f, "txtSNAME"), "石膏ボード")
+            SetText(Ctl(Of TextBox)(f, "txtSTANKA"), "600")
+            Assert.StartsWith("登録済みデータの「1010010001 石膏ボード」を", ClickBox(f, Ctl(Of Button)(f, "btnSADD"), DialogResult.Yes))
+            Assert.Equal({"1010010001:0001:内装材:石膏ボード:t12.5:枚:600", "1010010002:0002:内装材:ケイカル板:t12.5:枚:580"},
+                         Sql("SELECT ZMASTER WHERE ROOTNO='101' AND BUNRUICD='001' ORDER BY IID").Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", {"IID", "MID", "OYANAME", "NAMAE", "KIKAKU", "TANI", "TANKA"}.Select(Function(c) r(c).ToString))).ToArray())
+            Assert.Equal(2, Ui.Run(Function() CType(Ctl(Of DataGridView)(f, "dgLAST").DataSource, DataTable).Rows.Count))
+
+            SetText(Ctl(Of TextBox)(f, "txtSHOSAIID"), "1010010002")
+            ClickBox(f, Ctl(Of Button)(f, "btnDEL"), DialogResult.Yes)
+            Assert.Equal({"1010010001"}, Column("SELECT ZMASTER WHERE ROOTNO='101' AND BUNRUICD='001' ORDER BY IID", "IID"))
+            Ask(f, Sub() ListPick(subs, "002:", Keys.Delete), DialogResult.Yes)
+            Assert.Equal({"001"}, Column("SELECT BUNRUI WHERE OYAID='101' ORDER BY BUNRUICD", "BUNRUICD"))
+            Ask(f, Sub() ListPick(roots, "102:", Keys.Delete), DialogResult.Yes)
+            Assert.Empty(Sql("SELECT BUNRUI WHERE ROOTNO='102'").Rows)
+            Click(Ctl(Of Button)(f, "btnClose"))
+            Ui.Finish(ar)
         Finally
             Finish(mdi)
         End Try
