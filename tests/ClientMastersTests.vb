@@ -421,4 +421,66 @@ Public Class ClientMastersTests
             Finish(mdi)
         End Try
     End Sub
+
+    'Opens 見積り登録 (frmMITUMORI2) for the locked project id, whose estimate table gets one work item.
+    Private Shared Function Estimate(mdi As MDIMain, id As String) As frmMITUMORI2
+        Dim err As String = ""
+        Sql("SELECT MITU_" & id & "-1 WHERE AUTONO=0", err)
+        If err.Contains("ERR051") Then Sql("CREATE MITU_" & id & "-1 KID,ROOTNO,BUNRUICD,ZID,NAMAE,KIKAKU,SURYO,TANI,TANKA,KINGAKU,VIEWTANKA,VIEWKINGAKU,VIEWNO,BIKOU,HOJOMODE,TMPNO,RITSU,GENKA,GENKAR,URINE,URINER,SSURYO,SURYOR,PLUSTANKA,SHAIN,DELMARK,YOBI1,YOBI2,CHG,INDATE,UDATE,RO,BU,HO,H1,H2,H3,ROWNO")
+        Sql("INSERT MITU_" & id & "-1 (KID,ZID,NAMAE,HOJOMODE) VALUES ('KK','01','内装工事','KK')", err)
+        Assert.Equal("OK", err)
+        Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "ttMITUMORI").PerformClick())
+        Click(Ctl(Of Button)(Opened(Of frmKoujiKoumoku)(), "btnNext"))
+        Ui.Finish(ar)
+        Return Child(Of frmMITUMORI2)(mdi)
+    End Function
+
+    'Brings the tab that holds control c to the front.
+    Private Shared Sub ShowTab(c As Control)
+        Ui.Run(Sub()
+                   Dim p As Control = c.Parent
+                   Do Until p Is Nothing OrElse TypeOf p Is TabPage
+                       p = p.Parent
+                   Loop
+                   If p IsNot Nothing Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TankaListsAddsDeletesAndAppliesAPriceToTheEstimate()
+        Dim mdi = Start("KB01")
+        Try
+            Dim est = Estimate(mdi, "KB01")
+            Dim btn = Ctl(Of Button)(est, "btnTanka")
+            ShowTab(btn)
+            Assert.Equal("材料マスターデータを選択してから実行してください。", ClickBox(btn))
+            SetText(Ctl(Of TextBox)(est, "txtIID"), "Z0101")
+            SetText(Ctl(Of TextBox)(est, "txtSAGYONAME"), "石膏ボード")
+            SetText(Ctl(Of TextBox)(est, "txtKIKAKU"), "t9.5")
+            SetText(Ctl(Of TextBox)(est, "txtKINGAKU"), "500")
+            Dim ar = Ui.Start(Sub() btn.PerformClick())
+            Dim f = Opened(Of frmTanka)()
+            Assert.Equal({"Z0101", "石膏ボード", "500"}, Ui.Run(Function() {Ctl(Of Label)(f, "lblZID").Text, Ctl(Of TextBox)(f, "txtNAMAE").Text, Ctl(Of TextBox)(f, "txtTanka").Text}))
+            SetText(Ctl(Of TextBox)(f, "txtTanka"), "480")
+            SetText(Ctl(Of TextBox)(f, "txtSETUMEI"), "A社")
+            Click(Ctl(Of Button)(f, "btnListAdd"))
+            SetText(Ctl(Of TextBox)(f, "txtTanka"), "450")
+            SetText(Ctl(Of TextBox)(f, "txtSETUMEI"), "B社")
+            Click(Ctl(Of Button)(f, "btnListAdd"))
+            Assert.Equal({"480:A社:石膏ボード:t9.5", "450:B社:石膏ボード:t9.5"}, Sql("SELECT TANKATBL WHERE ZID='Z0101' ORDER BY AUTONO").Rows.Cast(Of DataRow).Select(Function(r) r("TANKA").ToString & ":" & r("SETUMEI").ToString & ":" & r("NAMAE").ToString & ":" & r("KIKAKU").ToString).ToArray())
+            Dim grid = Ctl(Of DataGridView)(f, "DataGridView1")
+            Assert.Equal(2, Ui.Run(Function() grid.Rows.Count))
+
+            Assert.Equal("削除しました。", Ask(f, Sub() GridClick(grid, "DEL", "SETUMEI", "B社"), DialogResult.Yes, DialogResult.OK))
+            Assert.Equal({"A社"}, Column("SELECT TANKATBL WHERE ZID='Z0101' ORDER BY AUTONO", "SETUMEI"))
+            Assert.Equal(1, Ui.Run(Function() grid.Rows.Count))
+
+            GridClick(grid, "SEL", "SETUMEI", "A社")
+            Assert.Equal("データを適用します。ウインドウを閉じますか？", ClickBox(f, Ctl(Of Button)(f, "btnADD"), DialogResult.Yes))
+            Ui.Finish(ar)
+            Assert.Equal("480", Ctl(Of TextBox)(est, "txtKINGAKU").Text)
+        Finally
+            Finish(mdi)
+        End Try
+    End Sub
 End Class
