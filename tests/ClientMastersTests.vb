@@ -483,4 +483,130 @@ Public Class ClientMastersTests
             Finish(mdi)
         End Try
     End Sub
+
+    Private Shared Function LiveProjects() As DataRow()
+        Return Sql("SELECT KENMEIM WHERE AUTONO>0 AND (DELMARK IS NULL OR DELMARK='') ORDER BY IID").Rows.Cast(Of DataRow)().ToArray()
+    End Function
+
+    'Opens 物件管理業務 with no live project on the server (earlier ones soft-deleted).
+    Private Shared Function Kenmei(mdi As MDIMain) As frmKenmei
+        Menu(mdi, "toolBtnKenmei")
+        Return Child(Of frmKenmei)(mdi)
+    End Function
+
+    Private Shared Sub NoProjects()
+        Sql("UPDATE KENMEIM (DELMARK) VALUES ('1') WHERE AUTONO>0")
+    End Sub
+
+    Private Shared Sub AddProject(f As frmKenmei, name As String, kana As String)
+        SetText(Ctl(Of TextBox)(f, "txtNAME"), name)
+        SetText(Ctl(Of TextBox)(f, "txtFURIGANA"), kana)
+        Assert.Equal("件名情報を登録しました。", ClickBox(Ctl(Of Button)(f, "btnADD")))
+    End Sub
+
+    <Fact>
+    Public Sub KenmeiRegistersWithAutoIDFiltersUpdatesSoftDeletesWithinTheTrialLimit()
+        Dim mdi = Start("KM00", AddressOf NoProjects)
+        Try
+            Dim f = Kenmei(mdi)
+            Assert.True(Ctl(Of CheckBox)(f, "chkAuto").Checked)
+            AddProject(f, "東邸新築", "ﾋｶﾞｼ")
+            AddProject(f, "西邸改修", "ﾆｼ")
+            Dim rows = LiveProjects()
+            Assert.Equal(2, rows.Length)
+            Dim ym As String = "K" & Now.ToString("yyMM")
+            Assert.Matches("^" & ym & "\d{4}$", rows(0)("IID").ToString)
+            Assert.Equal(ym & (CInt(rows(0)("IID").ToString.Substring(5)) + 1).ToString("0000"), rows(1)("IID").ToString)
+            Assert.Equal({"東邸新築", "1", "000"}, {rows(0)("NAMAE").ToString, rows(0)("EDA").ToString, rows(0)("SHAIN").ToString})
+            Dim west As String = rows(1)("IID").ToString
+            'Each project gets its estimate table.
+            Dim err As String = ""
+            Sql("SELECT MITU_" & west & "-1 WHERE AUTONO=0", err)
+            Assert.DoesNotContain("ERR", err)
+
+            Dim grid = Ctl(Of DataGridView)(f, "DataGridView1")
+            SetText(Ctl(Of TextBox)(f, "txtF_KENMEI"), "ﾆ")
+            Click(Ctl(Of Button)(f, "btnF_KENMEI"))
+            Assert.Equal({west}, Ui.Run(Function() grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("IID").Value)).ToArray()))
+            SetText(Ctl(Of TextBox)(f, "txtF_KENMEI"), "")
+            Click(Ctl(Of Button)(f, "btnF_KENMEI"))
+
+            GridClick(grid, "SEL", "IID", west)
+            Assert.Equal("西邸改修", Ctl(Of TextBox)(f, "txtNAME").Text)
+            SetText(Ctl(Of TextBox)(f, "txtBIKOU"), "二階建て")
+            Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnADD").PerformClick())
+            Ui.Answer(DialogResult.Yes)
+            Assert.Equal("件名情報を登録しました。", Ui.Answer())
+            Ui.Finish(ar)
+            Assert.Equal("二階建て", Sql("SELECT KENMEIM WHERE IID='" & west & "'").Rows(0)("BIKOU").ToString)
+            Assert.Equal(2, LiveProjects().Length)
+
+            'A project with no estimate rows is deleted too (soft: DELMARK).
+            Assert.Equal("削除しました。", GridDelete(grid, west))
+            Assert.Equal("1", Sql("SELECT KENMEIM WHERE IID='" & west & "'").Rows(0)("DELMARK").ToString)
+            Assert.Equal(1, LiveProjects().Length)
+            Assert.DoesNotContain(west, Ui.Run(Function() grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("IID").Value)).ToArray()))
+
+            'In trial mode (RunMode.体験, the same as TEST) a fourth project is refused.
+            AddProject(f, "南邸", "ﾐﾅﾐ")
+            AddProject(f, "北邸", "ｷﾀ")
+            SetText(Ctl(Of TextBox)(f, "txtNAME"), "中邸")
+            Assert.Equal("試用版ご利用の場合、件名登録数は３件までになります。", ClickBox(Ctl(Of Button)(f, "btnADD")))
+            Assert.Equal(3, LiveProjects().Length)
+
+            'The + buttons open the customer and employee masters.
+            Click(Ctl(Of Button)(f, "btnJUCHUADD"))
+            Child(Of FrmTsakiM)(mdi)
+            Click(Ctl(Of Button)(f, "btnTANTOADD"))
+            Child(Of frmShain)(mdi)
+        Finally
+            Finish(mdi)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub KenmeiCopyMakesABranchOrANewIDWithItsCoverAndEstimateRows()
+        Dim mdi = Start("KM00", AddressOf NoProjects)
+        Try
+            Dim f = Kenmei(mdi)
+            AddProject(f, "copy元邸", "ｺﾋﾟｰ")
+            Dim src As String = LiveProjects()(0)("IID").ToString
+            Dim err As String = ""
+            Sql("INSERT MITU_" & src & "-1 (KID,ZID,NAMAE,HOJOMODE) VALUES ('KK','01','内装工事','KK')", err)
+            Assert.Equal("OK", err)
+            'The cover table, as the cover form (frmHyoushi2) makes it at its first cover.
+            Sql("SELECT HYOUSHIM WHERE AUTONO=0", err)
+            If err.Contains("ERR051") Then Sql("CREATE HYOUSHIM KENMEIID,KENMEIEDA,HYOUSHINO,MDATE,TSAKICD,TSAKI,TSAKITANTO,MTANTO,KINGAKU,DELMARK")
+            Sql("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,TSAKI,KINGAKU) VALUES ('" & src & "','1','1','青木工務店','1000')", err)
+            Assert.Equal("OK", err)
+
+            Dim grid = Ctl(Of DataGridView)(f, "DataGridView1")
+            GridClick(grid, "SEL", "IID", src)
+            'Yes: a new branch number.
+            Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnCOPY").PerformClick())
+            Ui.Answer(DialogResult.Yes)
+            Assert.Equal("コピー終了です。", Ui.Answer())
+            Ui.Finish(ar)
+            Dim b = Sql("SELECT KENMEIM WHERE IID='" & src & "' AND EDA='2'")
+            Assert.Equal("copy元邸", b.Rows(0)("NAMAE").ToString)
+            Assert.Equal({"内装工事"}, Column("SELECT MITU_" & src & "-2 WHERE AUTONO>0", "NAMAE"))
+            Assert.Equal({"青木工務店"}, Column("SELECT HYOUSHIM WHERE KENMEIID='" & src & "' AND KENMEIEDA='2'", "TSAKI"))
+
+            'No, then Yes: a new ID.
+            GridClick(grid, "SEL", "IID", src)
+            SetText(Ctl(Of TextBox)(f, "txtEDA"), "1")
+            ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnCOPY").PerformClick())
+            Ui.Answer(DialogResult.No)
+            Ui.Answer(DialogResult.Yes)
+            Assert.Equal("コピー終了です。", Ui.Answer())
+            Ui.Finish(ar)
+            Dim ids = LiveProjects().Select(Function(r) r("IID").ToString & "-" & r("EDA").ToString).ToArray()
+            Dim newID As String = "K" & Now.ToString("yyMM") & (CInt(src.Substring(5)) + 1).ToString("0000")
+            Assert.Contains(newID & "-1", ids)
+            Assert.Equal({"内装工事"}, Column("SELECT MITU_" & newID & "-1 WHERE AUTONO>0", "NAMAE"))
+            Assert.Equal({"青木工務店"}, Column("SELECT HYOUSHIM WHERE KENMEIID='" & newID & "' AND KENMEIEDA='1'", "TSAKI"))
+        Finally
+            Finish(mdi)
+        End Try
+    End Sub
 End Class

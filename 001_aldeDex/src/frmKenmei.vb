@@ -141,8 +141,10 @@ Public Class frmKenmei
                         cmd = "SELECT MITU_" & KAIHATSUSHABANGO & "-" & IID
                         cmd &= " WHERE AUTONO>0 AND (DELMARK IS NULL OR DELMARK='')"
                         dt = pubModule.QueryDTData(cmd, err)
+                        Dim Kousin As DialogResult = Windows.Forms.DialogResult.Yes
                         If dt.Rows.Count > 0 Then
-                            Dim Kousin As DialogResult = MessageBox.Show("見積りデータがある件名です。すべて削除してもよろしいですか？", "削除確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                            Kousin = MessageBox.Show("見積りデータがある件名です。すべて削除してもよろしいですか？", "削除確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                        End If
                             If Kousin = Windows.Forms.DialogResult.Yes Then
                                 cmd = "UPDATE"
                                 cmd &= " KENMEIM"
@@ -161,9 +163,6 @@ Public Class frmKenmei
                             Else
                                 PTS.ShowMsg(MsgType.Info, "削除をキャンセルしました。", "件名削除処理", "", "")
                             End If
-                        Else
-
-                        End If
                     End If
                 Case Else
             End Select
@@ -179,7 +178,7 @@ Public Class frmKenmei
     Private Sub btnADD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnADD.Click
         Select Case pubModule._Run_mode
             Case pubModule.RunMode.体験
-                If _dtKenmei.Rows.Count > 3 Then
+                If _dtKenmei.Rows.Count >= 3 Then
                     PTS.ShowMsg(MsgType.Err, "試用版ご利用の場合、件名登録数は３件までになります。", "試用版制限", "", "")
                     Exit Sub
                 End If
