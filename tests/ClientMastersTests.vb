@@ -609,4 +609,54 @@ Public Class ClientMastersTests
             Finish(mdi)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub SelectKenmeiFiltersLocksChoosesAndMDIMainUnlocks()
+        Dim mdi = Start("KL00", Sub()
+                                    NoProjects()
+                                    Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KL001','1','東邸','ﾋｶﾞｼ')")
+                                    Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KL002','2','西邸','ﾆｼ')")
+                                End Sub)
+        Try
+            SetVar("_Kenmei_lock", False)
+            Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "ttMITUMORI").PerformClick())
+            Dim f = Opened(Of frmSelectKenmei)()
+            Dim list = Ctl(Of ListBox)(f, "ListBox1")
+            Assert.Equal({"KL002-2:西邸", "KL001-1:東邸"}, Ui.Run(Function() list.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
+            Dim kana = Ctl(Of TextBox)(f, "txtFURIGANA")
+            Ui.Run(Sub()
+                       kana.Text = "ﾋ"
+                       kana.GetType().GetMethod("OnKeyDown", ANY).Invoke(kana, New Object() {New KeyEventArgs(Keys.Enter)})
+                   End Sub)
+            Assert.Equal({"KL001-1:東邸"}, Ui.Run(Function() list.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
+            Ui.Run(Sub() Ctl(Of CheckBox)(f, "chkLock").Checked = True)
+            Assert.True(CBool(GetVar("_Kenmei_lock")))
+            Click(Ctl(Of Button)(f, "btnNext"))
+            Click(Ctl(Of Button)(Opened(Of frmKoujiKoumoku)(), "btnBack"))
+            Ui.Finish(ar)
+            Assert.Equal({"KL001", "1", "東邸"}, {CStr(GetVar("_SagyoKenmeiID")), CStr(GetVar("_SagyoKenmeiEDA")), CStr(GetVar("_SagyoKenmei"))})
+            Assert.StartsWith("e-システム.net[東邸]", Ui.Run(Function() mdi.Text))
+            Dim lockBtn = Ctl(Of ToolStripItem)(mdi, "tsBtnKLock")
+            Assert.Equal("件名ロック中", Ui.Run(Function() lockBtn.Text))
+
+            '件名ロック解除: the next job asks for the project again.
+            Ui.Run(Sub() lockBtn.PerformClick())
+            Assert.False(CBool(GetVar("_Kenmei_lock")))
+            Assert.Equal("件名ロック解除中", Ui.Run(Function() lockBtn.Text))
+            ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "ttMITUMORI").PerformClick())
+            f = Opened(Of frmSelectKenmei)()
+            kana = Ctl(Of TextBox)(f, "txtFURIGANA")
+            Ui.Run(Sub()
+                       kana.Text = "ﾝ"
+                       kana.GetType().GetMethod("OnKeyDown", ANY).Invoke(kana, New Object() {New KeyEventArgs(Keys.Enter)})
+                   End Sub)
+            Assert.Equal("リストから件名を選択して下さい。", ClickBox(f, Ctl(Of Button)(f, "btnNext")))
+            Click(Ctl(Of Button)(f, "btnBack"))
+            Ui.Finish(ar)
+            Assert.False(CBool(GetVar("_Kenmei_lock")))
+            Assert.Empty(Ui.Run(Function() mdi.MdiChildren.OfType(Of frmMITUMORI2)().ToArray()))
+        Finally
+            Finish(mdi)
+        End Try
+    End Sub
 End Class
