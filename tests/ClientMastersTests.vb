@@ -659,4 +659,51 @@ Public Class ClientMastersTests
             Finish(mdi)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub HojoAddsSavesToHOJOTBLAndAsksBeforeDroppingChanges()
+        Dim mdi = Start("KH10", Sub() Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,TANKA) VALUES ('301','内装材','001','Z0301','0301','石膏ボード','1000')"))
+        Try
+            Dim est = Estimate(mdi, "KH10")
+            Dim btn = Ctl(Of Button)(est, "Button3")
+            ShowTab(btn)
+            Assert.StartsWith("補助項目を登録するマスターデータを選択後", ClickBox(btn))
+            SetText(Ctl(Of TextBox)(est, "txtIID"), "Z0301")
+            SetText(Ctl(Of TextBox)(est, "txtSAGYONAME"), "石膏ボード")
+            SetText(Ctl(Of TextBox)(est, "txtKINGAKU"), "1000")
+            'As picking the master item sets them.
+            SetText(Ctl(Of Label)(est, "lblROOTNO"), "301")
+            SetText(Ctl(Of Label)(est, "lblBUNRUICD"), "001")
+            Dim ar = Ui.Start(Sub() btn.PerformClick())
+            Dim f = Opened(Of frmHOJOGenkaAdd)()
+            Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbHANI3").Checked = True)
+            Dim add = Ctl(Of Button)(f, "btnTUIKA")
+            For Each n In {"txtTUIKATANKA", "txtTUIKASURYO", "txtTUIKAMASHI"}
+                SetText(Ctl(Of TextBox)(f, n), "")
+            Next
+            Assert.Equal("最低1個は数値を入力してください", ClickBox(f, add))
+            SetText(Ctl(Of TextBox)(f, "txtTUIKATANKA"), "300")
+            Assert.Equal("登録名称を入力してください", ClickBox(f, add))
+            SetText(Ctl(Of TextBox)(f, "txtTourokuNAME"), "運搬費")
+            SetText(Ctl(Of TextBox)(f, "txtTUIKASURYO"), "2")
+            Click(add)
+            Assert.Equal("1", Ctl(Of Label)(f, "lblUD").Text)
+            Assert.Equal("補助用追加修正データの登録完了です!", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            Dim h = Sql("SELECT HOJOTBL WHERE OYAID='Z0301'")
+            Assert.Equal(1, h.Rows.Count)
+            Assert.Equal({"3", "運搬費", "300", "2"}, {h.Rows(0)("HANI").ToString, h.Rows(0)("TNAME").ToString, h.Rows(0)("TANKA").ToString, h.Rows(0)("SURYO").ToString})
+
+            'An unsaved addition: closing asks, and No keeps the form open.
+            SetText(Ctl(Of TextBox)(f, "txtTourokuNAME"), "養生費")
+            Click(add)
+            Dim close = Ctl(Of Button)(f, "Button1")
+            Assert.StartsWith("データの修正・追加がありますがサーバーに登録していません。", ClickBox(f, close, DialogResult.No))
+            Assert.True(Ui.Run(Function() f.Visible))
+            ClickBox(f, close, DialogResult.Yes)
+            Ui.Finish(ar)
+            Assert.Equal({"運搬費"}, Column("SELECT HOJOTBL WHERE OYAID='Z0301'", "TNAME"))
+        Finally
+            Finish(mdi)
+        End Try
+    End Sub
 End Class
