@@ -274,7 +274,7 @@ Public Class ClientMastersTests
             Assert.Empty(Sql("SELECT SHAIN WHERE IID='S902'").Rows)
             Assert.Single(Sql("SELECT SHAIN WHERE IID='S901'").Rows)
 
-            '編集 opens the labour-rate master; 参照 puts the chosen path in the field.
+            '編集 opens the labour-rate master.
             Dim ar3 = Ui.Start(Sub() Ctl(Of Button)(f, "btnRoumuTanka").PerformClick())
             Click(Ctl(Of Button)(Opened(Of diaROUMU)(), "Button1"))
             Ui.Finish(ar3)
@@ -661,7 +661,7 @@ Public Class ClientMastersTests
     End Sub
 
     <Fact>
-    Public Sub HojoAddsSavesToHOJOTBLAndAsksBeforeDroppingChanges()
+    Public Sub HojoAddsDeletesSavesToHOJOTBLAndAsksBeforeDroppingChanges()
         Dim mdi = Start("KH10", Sub() Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,TANKA) VALUES ('301','内装材','001','Z0301','0301','石膏ボード','1000')"))
         Try
             Dim est = Estimate(mdi, "KH10")
@@ -699,9 +699,12 @@ Public Class ClientMastersTests
             Dim close = Ctl(Of Button)(f, "Button1")
             Assert.StartsWith("データの修正・追加がありますがサーバーに登録していません。", ClickBox(f, close, DialogResult.No))
             Assert.True(Ui.Run(Function() f.Visible))
-            ClickBox(f, close, DialogResult.Yes)
+            'DEL marks a saved row; the next 登録する deletes it and saves the new one.
+            Ask(f, Sub() GridClick(Ctl(Of DataGridView)(f, "dgTUIKA"), "DEL", "TNAME", "運搬費"), DialogResult.Yes)
+            Assert.Equal("補助用追加修正データの登録完了です!", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            Assert.Equal({"養生費"}, Column("SELECT HOJOTBL WHERE OYAID='Z0301'", "TNAME"))
+            Click(close)
             Ui.Finish(ar)
-            Assert.Equal({"運搬費"}, Column("SELECT HOJOTBL WHERE OYAID='Z0301'", "TNAME"))
         Finally
             Finish(mdi)
         End Try
