@@ -430,10 +430,18 @@ Public Class ClientMastersTests
         Sql("INSERT MITU_" & id & "-1 (KID,ZID,NAMAE,HOJOMODE) VALUES ('KK','01','内装工事','KK')", err)
         Assert.Equal("OK", err)
         Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "ttMITUMORI").PerformClick())
-        Click(Ctl(Of Button)(Opened(Of frmKoujiKoumoku)(), "btnNext"))
+        Dim k = Opened(Of frmKoujiKoumoku)()
+        Click(Ctl(Of Button)(k, "btnNext"))
         Ui.Finish(ar)
+        Done(k)
         Return Child(Of frmMITUMORI2)(mdi)
     End Function
+
+    'Disposes a closed dialog that its caller leaves undisposed: under Mono the finalizer of a
+    'dialog whose owner is already disposed ends the test run.
+    Private Shared Sub Done(f As Form)
+        Ui.Run(Sub() f.Dispose())
+    End Sub
 
     'Brings the tab that holds control c to the front.
     Private Shared Sub ShowTab(c As Control)
@@ -632,8 +640,11 @@ Public Class ClientMastersTests
             Ui.Run(Sub() Ctl(Of CheckBox)(f, "chkLock").Checked = True)
             Assert.True(CBool(GetVar("_Kenmei_lock")))
             Click(Ctl(Of Button)(f, "btnNext"))
-            Click(Ctl(Of Button)(Opened(Of frmKoujiKoumoku)(), "btnBack"))
+            Dim k = Opened(Of frmKoujiKoumoku)()
+            Click(Ctl(Of Button)(k, "btnBack"))
             Ui.Finish(ar)
+            Done(f)
+            Done(k)
             Assert.Equal({"KL001", "1", "東邸"}, {CStr(GetVar("_SagyoKenmeiID")), CStr(GetVar("_SagyoKenmeiEDA")), CStr(GetVar("_SagyoKenmei"))})
             Assert.StartsWith("e-システム.net[東邸]", Ui.Run(Function() mdi.Text))
             Dim lockBtn = Ctl(Of ToolStripItem)(mdi, "tsBtnKLock")
@@ -653,6 +664,7 @@ Public Class ClientMastersTests
             Assert.Equal("リストから件名を選択して下さい。", ClickBox(f, Ctl(Of Button)(f, "btnNext")))
             Click(Ctl(Of Button)(f, "btnBack"))
             Ui.Finish(ar)
+            Done(f)
             Assert.False(CBool(GetVar("_Kenmei_lock")))
             Assert.Empty(Ui.Run(Function() mdi.MdiChildren.OfType(Of frmMITUMORI2)().ToArray()))
         Finally
