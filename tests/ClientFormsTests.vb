@@ -32,7 +32,7 @@ Public Class ClientFormsTests
         Return Ui.Run(Function() CType(f.GetType().GetProperty(name, ANY).GetValue(f), T))
     End Function
 
-    Private Shared Function Field(Of T)(f As Object, name As String) As T
+    Friend Shared Function Field(Of T)(f As Object, name As String) As T
         Return Ui.Run(Function() CType(f.GetType().GetField(name, ANY).GetValue(f), T))
     End Function
 
@@ -72,7 +72,7 @@ Public Class ClientFormsTests
 
     'Logs the client in as the user 000 on a fresh connection, with a project locked as the working
     'project, and opens the main window (its default instance, as frmLogin opens it).
-    Private Shared Function Start(projectID As String, Optional employee As Boolean = False) As MDIMain
+    Friend Shared Function Start(projectID As String, Optional employee As Boolean = False) As MDIMain
         ServerHost.Server()
         Ui.Run(Sub()
                    Try
