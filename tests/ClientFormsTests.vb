@@ -71,8 +71,8 @@ Public Class ClientFormsTests
     End Sub
 
     'Logs the client in as the user 000 on a fresh connection, with a project locked as the working
-    'project, and opens the main window (its default instance, as frmLogin opens it).
-    Friend Shared Function Start(projectID As String, Optional employee As Boolean = False) As MDIMain
+    'project, seeds what the test needs, and opens the main window (its default instance, as frmLogin opens it).
+    Friend Shared Function Start(projectID As String, Optional employee As Boolean = False, Optional seed As Action = Nothing) As MDIMain
         ServerHost.Server()
         Ui.Run(Sub()
                    Try
@@ -86,6 +86,7 @@ Public Class ClientFormsTests
             Sql("INSERT SHAIN (IID,NAMAE,PASSWORD,MKENGEN,DKENGEN) VALUES ('T01','日報太郎','','0','1')", err)
             Assert.Equal("OK", err)
         End If
+        If seed IsNot Nothing Then seed()
         SetVar("_TANTOCD", "000")
         SetVar("_Kenmei_lock", True)
         SetVar("_SagyoKenmeiID", projectID)

@@ -5,129 +5,9 @@
 Imports System.Reflection
 Imports System.Threading
 Imports aldeDex
+Imports Tests.ClientFormsTests
 
 Public Class ClientMastersTests
-    Private Shared ReadOnly M As Type = GetType(MDIMain).Assembly.GetType("aldeDex.pubModule")
-    Private Const ANY As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static Or BindingFlags.Instance
-
-    Private Shared Function GetVar(name As String) As Object
-        Return M.GetField(name, ANY).GetValue(Nothing)
-    End Function
-
-    Private Shared Sub SetVar(name As String, value As Object)
-        M.GetField(name, ANY).SetValue(Nothing, value)
-    End Sub
-
-    'A server command through the client's own pubModule.QueryDTData.
-    Private Shared Function Sql(q As String, Optional ByRef errMes As String = "") As DataTable
-        Dim args() As Object = {q, ""}
-        Dim dt As DataTable = Ui.Run(Function() CType(M.GetMethod("QueryDTData").Invoke(Nothing, args), DataTable))
-        errMes = CStr(args(1))
-        Return dt
-    End Function
-
-    'A control (or menu item) of a form by its designer name.
-    Private Shared Function Ctl(Of T)(f As Object, name As String) As T
-        Return Ui.Run(Function() CType(f.GetType().GetProperty(name, ANY).GetValue(f), T))
-    End Function
-
-    Private Shared Function Field(Of T)(f As Object, name As String) As T
-        Return Ui.Run(Function() CType(f.GetType().GetField(name, ANY).GetValue(f), T))
-    End Function
-
-    Private Shared Function Until(what As Func(Of Boolean)) As Boolean
-        For i As Integer = 1 To 150
-            If what() Then Return True
-            Thread.Sleep(100)
-        Next
-        Return False
-    End Function
-
-    'The visible open form of type T (a modal dialog, or an MDI child).
-    Private Shared Function Opened(Of T As Form)() As T
-        Dim f As T = Nothing
-        Assert.True(Until(Function()
-                              f = Ui.Run(Function() Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) x.Visible))
-                              Return f IsNot Nothing
-                          End Function), GetType(T).Name & " did not open")
-        Return f
-    End Function
-
-    'Clicks a button whose work ends in one message box, answers it and returns its text.
-    Private Shared Function ClickBox(b As Button, Optional result As DialogResult = DialogResult.OK) As String
-        Dim ar = Ui.Start(Sub() b.PerformClick())
-        Dim text As String = Ui.Answer(result)
-        Ui.Finish(ar)
-        Return text
-    End Function
-
-    Private Shared Sub Click(b As Button)
-        Ui.Run(Sub() b.PerformClick())
-    End Sub
-
-    Private Shared Sub SetText(c As Control, text As String)
-        Ui.Run(Sub() c.Text = text)
-    End Sub
-
-    'Logs the client in as the user 000 on a fresh connection, with a project locked as the working
-    'project, seeds what the test needs, and opens the main window (its default instance, as frmLogin opens it).
-    Private Shared Function Start(projectID As String, Optional seed As Action = Nothing) As MDIMain
-        ServerHost.Server()
-        Ui.Run(Sub()
-                   Try
-                       M.GetMethod("FrmClosing").Invoke(Nothing, Nothing)
-                   Catch ex As TargetInvocationException
-                   End Try
-                   M.GetMethod("pubNew").Invoke(Nothing, New Object() {Nothing, Nothing})
-               End Sub)
-        If seed IsNot Nothing Then seed()
-        SetVar("_TANTOCD", "000")
-        SetVar("_Kenmei_lock", True)
-        SetVar("_SagyoKenmeiID", projectID)
-        SetVar("_SagyoKenmeiEDA", "1")
-        SetVar("_SagyoKenmei", "試験物件" & projectID)
-        Dim forms As Object = GetType(MDIMain).Assembly.GetType("aldeDex.My.MyProject").GetProperty("Forms", ANY).GetValue(Nothing)
-        Dim mdi As MDIMain = Ui.Run(Function()
-                                        Dim f As MDIMain = CType(forms.GetType().GetProperty("MDIMain", ANY).GetValue(forms), MDIMain)
-                                        f.Show()
-                                        Return f
-                                    End Function)
-        Ui.Pump()
-        Return mdi
-    End Function
-
-    'Closes the main window as its user does; a form that asks before closing is answered Yes.
-    Private Shared Sub Finish(mdi As MDIMain)
-        Dim ar = Ui.Start(Sub()
-                              For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                  If f.Modal Then f.DialogResult = DialogResult.Cancel
-                              Next
-                              mdi.Close()
-                          End Sub)
-        Do Until ar.AsyncWaitHandle.WaitOne(300)
-            Ui.Run(Sub()
-                       Dim box As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                       If box IsNot Nothing Then box.DialogResult = DialogResult.Yes
-                   End Sub)
-        Loop
-        Ui.Finish(ar)
-        Ui.Pump()
-    End Sub
-
-    Private Shared Sub Menu(mdi As MDIMain, name As String)
-        Dim item As ToolStripItem = Ctl(Of ToolStripItem)(mdi, name)
-        Ui.Run(Sub() item.PerformClick())
-    End Sub
-
-    Private Shared Function Child(Of T As Form)(mdi As MDIMain) As T
-        Dim f As T = Nothing
-        Assert.True(Until(Function()
-                              f = Ui.Run(Function() mdi.MdiChildren.OfType(Of T)().FirstOrDefault())
-                              Return f IsNot Nothing
-                          End Function), GetType(T).Name & " did not open")
-        Return f
-    End Function
-
     'Clicks a grid's button cell (SEL, DEL) in the row whose column key holds value, as the user does.
     Private Shared Sub GridClick(g As DataGridView, button As String, key As String, value As String)
         Ui.Run(Sub()
@@ -161,7 +41,7 @@ Public Class ClientMastersTests
         Return text
     End Function
 
-    Private Shared Function ClickBox(parent As Form, b As Button, Optional result As DialogResult = DialogResult.OK) As String
+    Private Shared Function ClickAbove(parent As Form, b As Button, Optional result As DialogResult = DialogResult.OK) As String
         Dim ar = Ui.Start(Sub() b.PerformClick())
         Dim text As String = Box(parent, result)
         Ui.Finish(ar)
@@ -192,22 +72,22 @@ Public Class ClientMastersTests
 
     <Fact>
     Public Sub RoumuRegistersUpdatesAndDeletesLabourRates()
-        Dim mdi = Start("KR01", AddressOf RoumuCategory)
+        Dim mdi = ClientFormsTests.Start("KR01", seed:=AddressOf RoumuCategory)
         Try
             Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "RoumuToolStripMenuItem").PerformClick())
             Dim f = Opened(Of diaROUMU)()
-            Assert.Equal("単価を入力してください。", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            Assert.Equal("単価を入力してください。", ClickAbove(f, Ctl(Of Button)(f, "btnHOJOADD")))
             SetText(Ctl(Of TextBox)(f, "txtTANKA"), "18000")
-            Assert.Equal("名称を入力してください。", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            Assert.Equal("名称を入力してください。", ClickAbove(f, Ctl(Of Button)(f, "btnHOJOADD")))
             SetText(Ctl(Of TextBox)(f, "txtName"), "大工 常用")
             SetText(Ctl(Of TextBox)(f, "txtID"), "12")
-            Assert.Equal("分類IDを選択してください。", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            Assert.Equal("分類IDを選択してください。", ClickAbove(f, Ctl(Of Button)(f, "btnHOJOADD")))
             Ui.Run(Sub() Ctl(Of ComboBox)(f, "cmbBUNRUI").SelectedItem = "01")
-            Assert.Equal("登録しました。", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            Assert.Equal("登録しました。", ClickAbove(f, Ctl(Of Button)(f, "btnHOJOADD")))
             SetText(Ctl(Of TextBox)(f, "txtID"), "13")
             SetText(Ctl(Of TextBox)(f, "txtName"), "手元")
             SetText(Ctl(Of TextBox)(f, "txtTANKA"), "12000")
-            Assert.Equal("登録しました。", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            Assert.Equal("登録しました。", ClickAbove(f, Ctl(Of Button)(f, "btnHOJOADD")))
             'The same ID again is an update, after a question.
             SetText(Ctl(Of TextBox)(f, "txtID"), "00012")
             SetText(Ctl(Of TextBox)(f, "txtName"), "大工 常用")
@@ -231,13 +111,13 @@ Public Class ClientMastersTests
             Click(Ctl(Of Button)(f, "Button1"))
             Ui.Finish(ar)
         Finally
-            Finish(mdi)
+            ClientFormsTests.Finish(mdi)
         End Try
     End Sub
 
     <Fact>
     Public Sub ShainRegistersUpdatesAndDeletesEmployees()
-        Dim mdi = Start("KS01", Sub()
+        Dim mdi = ClientFormsTests.Start("KS01", seed:=Sub()
                                     RoumuCategory()
                                     If Sql("SELECT ZMASTER WHERE ROOTNO='900' AND IID='00020'").Rows.Count = 0 Then
                                         Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,TANKA) VALUES ('900','労務費','01','00020','0020','左官','15000')")
@@ -279,13 +159,13 @@ Public Class ClientMastersTests
             Click(Ctl(Of Button)(Opened(Of diaROUMU)(), "Button1"))
             Ui.Finish(ar3)
         Finally
-            Finish(mdi)
+            ClientFormsTests.Finish(mdi)
         End Try
     End Sub
 
     <Fact>
     Public Sub TsakiMRegistersFiltersUpdatesDeletesWithinTheTrialLimit()
-        Dim mdi = Start("KT01", Sub() Sql("DELETE TSAKIM WHERE AUTONO>0"))
+        Dim mdi = ClientFormsTests.Start("KT01", seed:=Sub() Sql("DELETE TSAKIM WHERE AUTONO>0"))
         Try
             Menu(mdi, "tmnTSAKIM")
             Dim f = Child(Of FrmTsakiM)(mdi)
@@ -332,7 +212,7 @@ Public Class ClientMastersTests
             Assert.Equal("データ登録完了です。", ClickBox(Ctl(Of Button)(f, "btnADD")))
             Assert.Equal({"T001", "T003"}, Column("SELECT TSAKIM WHERE AUTONO>0 ORDER BY IID", "IID"))
         Finally
-            Finish(mdi)
+            ClientFormsTests.Finish(mdi)
         End Try
     End Sub
 
@@ -358,58 +238,58 @@ Public Class ClientMastersTests
 
     <Fact>
     Public Sub ZairyoMasterKeepsCategoriesAndItems()
-        Dim mdi = Start("KZ01")
+        Dim mdi = ClientFormsTests.Start("KZ01")
         Try
             Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "tmnZAIRYOM").PerformClick())
             Dim f = Opened(Of frmAdd_OYA)()
-            Assert.Equal("IDを3桁で入力してください。", ClickBox(f, Ctl(Of Button)(f, "btnROOTADD")))
+            Assert.Equal("IDを3桁で入力してください。", ClickAbove(f, Ctl(Of Button)(f, "btnROOTADD")))
             SetText(Ctl(Of TextBox)(f, "txtROOTNO"), "101")
-            Assert.Equal("名称を入力してください。", ClickBox(f, Ctl(Of Button)(f, "btnROOTADD")))
+            Assert.Equal("名称を入力してください。", ClickAbove(f, Ctl(Of Button)(f, "btnROOTADD")))
             SetText(Ctl(Of TextBox)(f, "txtROOTNAME"), "内装材")
-            Assert.Equal("データ「内装材」を新規追加します。よろしいですか？", ClickBox(f, Ctl(Of Button)(f, "btnROOTADD"), DialogResult.Yes))
+            Assert.Equal("データ「内装材」を新規追加します。よろしいですか？", ClickAbove(f, Ctl(Of Button)(f, "btnROOTADD"), DialogResult.Yes))
             SetText(Ctl(Of TextBox)(f, "txtROOTNO"), "102")
             SetText(Ctl(Of TextBox)(f, "txtROOTNAME"), "外装")
-            ClickBox(f, Ctl(Of Button)(f, "btnROOTADD"), DialogResult.Yes)
+            ClickAbove(f, Ctl(Of Button)(f, "btnROOTADD"), DialogResult.Yes)
             SetText(Ctl(Of TextBox)(f, "txtROOTNAME"), "外装材")
-            Assert.StartsWith("登録済みデータの「102 外装」を", ClickBox(f, Ctl(Of Button)(f, "btnROOTADD"), DialogResult.Yes))
+            Assert.StartsWith("登録済みデータの「102 外装」を", ClickAbove(f, Ctl(Of Button)(f, "btnROOTADD"), DialogResult.Yes))
             Assert.Equal({"内装材", "外装材"}, Column("SELECT BUNRUI WHERE OYAID='' AND AUTONO>0 ORDER BY ROOTNO", "OYANAME").Where(Function(n) n.EndsWith("装材")).ToArray())
 
             Dim roots = Ctl(Of ListBox)(f, "lstROOT")
             Ui.Run(Sub() ListPick(roots, "101:"))
             SetText(Ctl(Of TextBox)(f, "txtBUNRUIID"), "001")
-            Assert.Equal("分類の名称を入力してください。", ClickBox(f, Ctl(Of Button)(f, "btnBUNRUIADD")))
+            Assert.Equal("分類の名称を入力してください。", ClickAbove(f, Ctl(Of Button)(f, "btnBUNRUIADD")))
             SetText(Ctl(Of TextBox)(f, "txtBUNRUINAME"), "ボード")
-            ClickBox(f, Ctl(Of Button)(f, "btnBUNRUIADD"), DialogResult.Yes)
+            ClickAbove(f, Ctl(Of Button)(f, "btnBUNRUIADD"), DialogResult.Yes)
             SetText(Ctl(Of TextBox)(f, "txtBUNRUIID"), "002")
             SetText(Ctl(Of TextBox)(f, "txtBUNRUINAME"), "クロス")
-            ClickBox(f, Ctl(Of Button)(f, "btnBUNRUIADD"), DialogResult.Yes)
+            ClickAbove(f, Ctl(Of Button)(f, "btnBUNRUIADD"), DialogResult.Yes)
             Assert.Equal({"001:ボード", "002:クロス"}, Sql("SELECT BUNRUI WHERE OYAID='101' ORDER BY BUNRUICD").Rows.Cast(Of DataRow).Select(Function(r) r("BUNRUICD").ToString & ":" & r("NAMAE").ToString).ToArray())
 
             Dim subs = Ctl(Of ListBox)(f, "lstBUNRUI")
             Ui.Run(Sub() ListPick(subs, "001:"))
             SetText(Ctl(Of TextBox)(f, "txtSHOSAIID"), "10100")
-            Assert.Equal("詳細データIDを7桁以上で入力してください。", ClickBox(f, Ctl(Of Button)(f, "btnSADD")))
+            Assert.Equal("詳細データIDを7桁以上で入力してください。", ClickAbove(f, Ctl(Of Button)(f, "btnSADD")))
             SetText(Ctl(Of TextBox)(f, "txtSHOSAIID"), "1010010001")
             SetText(Ctl(Of TextBox)(f, "txtSNAME"), "石膏ボード")
             SetText(Ctl(Of TextBox)(f, "txtSKIKAKU"), "t12.5")
             SetText(Ctl(Of TextBox)(f, "txtSTANI"), "枚")
             SetText(Ctl(Of TextBox)(f, "txtSTANKA"), "580")
             Ui.Run(Sub() Ctl(Of CheckBox)(f, "chkAUTO").Checked = True)
-            ClickBox(f, Ctl(Of Button)(f, "btnSADD"), DialogResult.Yes)
+            ClickAbove(f, Ctl(Of Button)(f, "btnSADD"), DialogResult.Yes)
             'ID加算 moves the ID on by one in its last four digits.
             Assert.Equal("1010010002", Ctl(Of TextBox)(f, "txtSHOSAIID").Text)
             SetText(Ctl(Of TextBox)(f, "txtSNAME"), "ケイカル板")
-            ClickBox(f, Ctl(Of Button)(f, "btnSADD"), DialogResult.Yes)
+            ClickAbove(f, Ctl(Of Button)(f, "btnSADD"), DialogResult.Yes)
             SetText(Ctl(Of TextBox)(f, "txtSHOSAIID"), "1010010001")
             SetText(Ctl(Of TextBox)(f, "txtSNAME"), "石膏ボード")
             SetText(Ctl(Of TextBox)(f, "txtSTANKA"), "600")
-            Assert.StartsWith("登録済みデータの「1010010001 石膏ボード」を", ClickBox(f, Ctl(Of Button)(f, "btnSADD"), DialogResult.Yes))
+            Assert.StartsWith("登録済みデータの「1010010001 石膏ボード」を", ClickAbove(f, Ctl(Of Button)(f, "btnSADD"), DialogResult.Yes))
             Assert.Equal({"1010010001:0001:内装材:石膏ボード:t12.5:枚:600", "1010010002:0002:内装材:ケイカル板:t12.5:枚:580"},
                          Sql("SELECT ZMASTER WHERE ROOTNO='101' AND BUNRUICD='001' ORDER BY IID").Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", {"IID", "MID", "OYANAME", "NAMAE", "KIKAKU", "TANI", "TANKA"}.Select(Function(c) r(c).ToString))).ToArray())
             Assert.Equal(2, Ui.Run(Function() CType(Ctl(Of DataGridView)(f, "dgLAST").DataSource, DataTable).Rows.Count))
 
             SetText(Ctl(Of TextBox)(f, "txtSHOSAIID"), "1010010002")
-            ClickBox(f, Ctl(Of Button)(f, "btnDEL"), DialogResult.Yes)
+            ClickAbove(f, Ctl(Of Button)(f, "btnDEL"), DialogResult.Yes)
             Assert.Equal({"1010010001"}, Column("SELECT ZMASTER WHERE ROOTNO='101' AND BUNRUICD='001' ORDER BY IID", "IID"))
             Ask(f, Sub() ListPick(subs, "002:", Keys.Delete), DialogResult.Yes)
             Assert.Equal({"001"}, Column("SELECT BUNRUI WHERE OYAID='101' ORDER BY BUNRUICD", "BUNRUICD"))
@@ -418,7 +298,7 @@ Public Class ClientMastersTests
             Click(Ctl(Of Button)(f, "btnClose"))
             Ui.Finish(ar)
         Finally
-            Finish(mdi)
+            ClientFormsTests.Finish(mdi)
         End Try
     End Sub
 
@@ -456,7 +336,7 @@ Public Class ClientMastersTests
 
     <Fact>
     Public Sub TankaListsAddsDeletesAndAppliesAPriceToTheEstimate()
-        Dim mdi = Start("KB01")
+        Dim mdi = ClientFormsTests.Start("KB01")
         Try
             Dim est = Estimate(mdi, "KB01")
             Dim btn = Ctl(Of Button)(est, "btnTanka")
@@ -484,11 +364,11 @@ Public Class ClientMastersTests
             Assert.Equal(1, Ui.Run(Function() grid.Rows.Count))
 
             GridClick(grid, "SEL", "SETUMEI", "A社")
-            Assert.Equal("データを適用します。ウインドウを閉じますか？", ClickBox(f, Ctl(Of Button)(f, "btnADD"), DialogResult.Yes))
+            Assert.Equal("データを適用します。ウインドウを閉じますか？", ClickAbove(f, Ctl(Of Button)(f, "btnADD"), DialogResult.Yes))
             Ui.Finish(ar)
             Assert.Equal("480", Ctl(Of TextBox)(est, "txtKINGAKU").Text)
         Finally
-            Finish(mdi)
+            ClientFormsTests.Finish(mdi)
         End Try
     End Sub
 
@@ -514,7 +394,7 @@ Public Class ClientMastersTests
 
     <Fact>
     Public Sub KenmeiRegistersWithAutoIDFiltersUpdatesSoftDeletesWithinTheTrialLimit()
-        Dim mdi = Start("KM00", AddressOf NoProjects)
+        Dim mdi = ClientFormsTests.Start("KM00", seed:=AddressOf NoProjects)
         Try
             Dim f = Kenmei(mdi)
             Assert.True(Ctl(Of CheckBox)(f, "chkAuto").Checked)
@@ -568,13 +448,13 @@ Public Class ClientMastersTests
             Click(Ctl(Of Button)(f, "btnTANTOADD"))
             Child(Of frmShain)(mdi)
         Finally
-            Finish(mdi)
+            ClientFormsTests.Finish(mdi)
         End Try
     End Sub
 
     <Fact>
     Public Sub KenmeiCopyMakesABranchOrANewIDWithItsCoverAndEstimateRows()
-        Dim mdi = Start("KM00", AddressOf NoProjects)
+        Dim mdi = ClientFormsTests.Start("KM00", seed:=AddressOf NoProjects)
         Try
             Dim f = Kenmei(mdi)
             AddProject(f, "copy元邸", "ｺﾋﾟｰ")
@@ -614,13 +494,13 @@ Public Class ClientMastersTests
             Assert.Equal({"内装工事"}, Column("SELECT MITU_" & newID & "-1 WHERE AUTONO>0", "NAMAE"))
             Assert.Equal({"青木工務店"}, Column("SELECT HYOUSHIM WHERE KENMEIID='" & newID & "' AND KENMEIEDA='1'", "TSAKI"))
         Finally
-            Finish(mdi)
+            ClientFormsTests.Finish(mdi)
         End Try
     End Sub
 
     <Fact>
     Public Sub SelectKenmeiFiltersLocksChoosesAndMDIMainUnlocks()
-        Dim mdi = Start("KL00", Sub()
+        Dim mdi = ClientFormsTests.Start("KL00", seed:=Sub()
                                     NoProjects()
                                     Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KL001','1','東邸','ﾋｶﾞｼ')")
                                     Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KL002','2','西邸','ﾆｼ')")
@@ -661,20 +541,20 @@ Public Class ClientMastersTests
                        kana.Text = "ﾝ"
                        kana.GetType().GetMethod("OnKeyDown", ANY).Invoke(kana, New Object() {New KeyEventArgs(Keys.Enter)})
                    End Sub)
-            Assert.Equal("リストから件名を選択して下さい。", ClickBox(f, Ctl(Of Button)(f, "btnNext")))
+            Assert.Equal("リストから件名を選択して下さい。", ClickAbove(f, Ctl(Of Button)(f, "btnNext")))
             Click(Ctl(Of Button)(f, "btnBack"))
             Ui.Finish(ar)
             Done(f)
             Assert.False(CBool(GetVar("_Kenmei_lock")))
             Assert.Empty(Ui.Run(Function() mdi.MdiChildren.OfType(Of frmMITUMORI2)().ToArray()))
         Finally
-            Finish(mdi)
+            ClientFormsTests.Finish(mdi)
         End Try
     End Sub
 
     <Fact>
     Public Sub HojoAddsDeletesSavesToHOJOTBLAndAsksBeforeDroppingChanges()
-        Dim mdi = Start("KH10", Sub() Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,TANKA) VALUES ('301','内装材','001','Z0301','0301','石膏ボード','1000')"))
+        Dim mdi = ClientFormsTests.Start("KH10", seed:=Sub() Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,TANKA) VALUES ('301','内装材','001','Z0301','0301','石膏ボード','1000')"))
         Try
             Dim est = Estimate(mdi, "KH10")
             Dim btn = Ctl(Of Button)(est, "Button3")
@@ -693,14 +573,14 @@ Public Class ClientMastersTests
             For Each n In {"txtTUIKATANKA", "txtTUIKASURYO", "txtTUIKAMASHI"}
                 SetText(Ctl(Of TextBox)(f, n), "")
             Next
-            Assert.Equal("最低1個は数値を入力してください", ClickBox(f, add))
+            Assert.Equal("最低1個は数値を入力してください", ClickAbove(f, add))
             SetText(Ctl(Of TextBox)(f, "txtTUIKATANKA"), "300")
-            Assert.Equal("登録名称を入力してください", ClickBox(f, add))
+            Assert.Equal("登録名称を入力してください", ClickAbove(f, add))
             SetText(Ctl(Of TextBox)(f, "txtTourokuNAME"), "運搬費")
             SetText(Ctl(Of TextBox)(f, "txtTUIKASURYO"), "2")
             Click(add)
             Assert.Equal("1", Ctl(Of Label)(f, "lblUD").Text)
-            Assert.Equal("補助用追加修正データの登録完了です!", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            Assert.Equal("補助用追加修正データの登録完了です!", ClickAbove(f, Ctl(Of Button)(f, "btnHOJOADD")))
             Dim h = Sql("SELECT HOJOTBL WHERE OYAID='Z0301'")
             Assert.Equal(1, h.Rows.Count)
             Assert.Equal({"3", "運搬費", "300", "2"}, {h.Rows(0)("HANI").ToString, h.Rows(0)("TNAME").ToString, h.Rows(0)("TANKA").ToString, h.Rows(0)("SURYO").ToString})
@@ -709,16 +589,16 @@ Public Class ClientMastersTests
             SetText(Ctl(Of TextBox)(f, "txtTourokuNAME"), "養生費")
             Click(add)
             Dim close = Ctl(Of Button)(f, "Button1")
-            Assert.StartsWith("データの修正・追加がありますがサーバーに登録していません。", ClickBox(f, close, DialogResult.No))
+            Assert.StartsWith("データの修正・追加がありますがサーバーに登録していません。", ClickAbove(f, close, DialogResult.No))
             Assert.True(Ui.Run(Function() f.Visible))
             'DEL marks a saved row; the next 登録する deletes it and saves the new one.
             Ask(f, Sub() GridClick(Ctl(Of DataGridView)(f, "dgTUIKA"), "DEL", "TNAME", "運搬費"), DialogResult.Yes)
-            Assert.Equal("補助用追加修正データの登録完了です!", ClickBox(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            Assert.Equal("補助用追加修正データの登録完了です!", ClickAbove(f, Ctl(Of Button)(f, "btnHOJOADD")))
             Assert.Equal({"養生費"}, Column("SELECT HOJOTBL WHERE OYAID='Z0301'", "TNAME"))
             Click(close)
             Ui.Finish(ar)
         Finally
-            Finish(mdi)
+            ClientFormsTests.Finish(mdi)
         End Try
     End Sub
 End Class

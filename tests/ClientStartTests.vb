@@ -142,6 +142,30 @@ Public Class ClientStartTests
     End Sub
 
     <Fact>
+    Public Sub CodeSqlOpensTheConsoleWhichSendsEachLineToTheServer()
+        Dim login = OpenLogin()
+        Try
+            C.SetText(C.Ctl(Of TextBox)(login, "TextBox1"), "SQL")
+            Dim ar = Ui.Start(Sub() login.GetType().GetMethod("TextBox1_KeyDown", C.ANY).Invoke(login, New Object() {login, New KeyEventArgs(Keys.Enter)}))
+            Assert.Equal("SQL送信フォームを起動します。", Ui.Answer())
+            Dim console = C.Opened(Of frmSQL)()
+            C.SetText(C.Ctl(Of TextBox)(console, "txtSEND"), "SELECT AS" & vbCr & vbCr & "SELECT SHAIN WHERE IID='NOSUCH'")
+            Dim send = Ui.Start(Sub() C.Ctl(Of Button)(console, "btnSEND").PerformClick())
+            Assert.Equal("送信しました！", Box())
+            Ui.Finish(send)
+            Dim answer As String = Ui.Run(Function() C.Ctl(Of TextBox)(console, "txtRET").Text)
+            Assert.StartsWith("ServerResult:", answer)
+            Assert.Contains("HELLO", answer)
+            Assert.EndsWith("ServerResult:No Response!!" & vbCrLf, answer)
+            C.Click(C.Ctl(Of Button)(console, "btnClose"))
+            Ui.Finish(ar)
+            Assert.False(CType(C.GetVar("ServerTCP"), PTSClass2005.myTCPClass).CloseForm)
+        Finally
+            Ui.Run(Sub() login.Close())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MainWindowOpensTheGuideLoadsItsCachesAndSaysByeOnClosing()
         Dim mdi = LoginToMain()
         Try

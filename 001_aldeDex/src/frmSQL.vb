@@ -39,9 +39,11 @@ Public Class frmSQL
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.DialogResult = Windows.Forms.DialogResult.OK
-        ' The flag is True only while this close runs; FormClosed sets it back to False.
+        ' The flag is True only while this close runs; it is set back here, as a dialog that ends by
+        ' its DialogResult does not raise FormClosed under Mono.
         ServerTCP.CloseForm = True
         Me.Close()
+        ServerTCP.CloseForm = False
     End Sub
 
     Private Sub frmSQL_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
