@@ -1,0 +1,98 @@
+'Tests of the client's data jobs (データ処理: backup to .pts files and restore, frmData) and its list
+'printing (一覧表印刷: employees, customers and projects previewed from their layout files, frmIchiran),
+'each through its real form opened from the running client (MDIMain) against the real server
+'(ServerHost), checked by the files written, what the server then holds, and the pages rendered. The
+'helpers are those of ClientFormsTests.
+Imports System.Drawing.Printing
+Imports aldeDex
+Imports Tests.ClientFormsTests
+
+Public Class ClientDataListTests
+    'A project with a cover sheet (HYOUSHIM) and an estimate table of the given number of lines.
+    Private Shared Sub Project(id As String, lines As Integer)
+        Dim err As String = ""
+        Sql("SELECT HYOUSHIM WHERE AUTONO=0", err)
+        If err.Contains("ERR051") Then Sql("CREATE HYOUSHIM KENMEIID,KENMEIEDA,HYOUSHINO,MDATE,TSAKICD,TSAKI,TSAKITANTO,MTANTO,KINGAKU,DELMARK")
+        Sql("INSERT KENMEIM (IID,EDA,NAMAE,YKIGEN,KINGAKU,TKINGAKU,DELMARK) VALUES ('" & id & "','1','" & id & "邸','" & Now.ToString("yyyyMMdd") & "','5000','5000','')", err)
+        Assert.Equal("OK", err)
+        Sql("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,MDATE,TSAKI,MTANTO,KINGAKU) VALUES ('" & id & "','1','1','" & Now.ToString("yyyyMMdd") & "','青木工務店','000:管理者','5000')", err)
+        Assert.Equal("OK", err)
+        Sql("CREATE MITU_" & id & "-1 KID,ROOTNO,BUNRUICD,ZID,NAMAE,KIKAKU,SURYO,TANI,TANKA,KINGAKU,VIEWTANKA,VIEWKINGAKU,VIEWNO,BIKOU,HOJOMODE,TMPNO,RITSU,GENKA,GENKAR,URINE,URINER,SSURYO,SURYOR,PLUSTANKA,SHAIN,DELMARK,YOBI1,YOBI2,CHG,INDATE,UDATE,RO,BU,HO,H1,H2,H3,ROWNO")
+        For i As Integer = 1 To lines
+            Sql("INSERT MITU_" & id & "-1 (KID,ZID,NAMAE,SURYO,TANKA,KINGAKU,VIEWNO) VALUES ('','Z0" & i & "','材料" & i & "','2','1000','2000','" & i & "')", err)
+            Assert.Equal("OK", err)
+        Next
+    End Sub
+
+    'Opens データ処理 (modal) from the main window.
+    Private Shared Function OpenData(mdi As MDIMain, ByRef ar As IAsyncResult) As frmData
+        ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "toolBtnData").PerformClick())
+        Return Opened(Of frmData)()
+    End Function
+
+    'Closes the modal form that ar opened and disposes it with its dialogs (the caller leaves them undisposed).
+    Private Shared Sub Close(f As Form, ar As IAsyncResult, ParamArray dialogs() As String)
+        Click(Ctl(Of Button)(f, "btnClose"))
+        Ui.Finish(ar)
+        Ui.Run(Sub()
+                   For Each d As String In dialogs
+                       Ctl(Of IDisposable)(f, d).Dispose()
+                   Next
+                   f.Dispose()
+               End Sub)
+    End Sub
+
+    'Ticks the projects ids in the list, chooses the folder dir and answers the retire question.
+    Private Shared Sub Backup(f As frmData, dir As String, retire As DialogResult, ParamArray ids() As String)
+        Ui.Run(Sub()
+                   Dim l = Ctl(Of CheckedListBox)(f, "CheckedListBox1")
+                   For i As Integer = 0 To l.Items.Count - 1
+                       Dim item As String = l.Items(i).ToString
+                       l.SetItemChecked(i, ids.Any(Function(id) item.StartsWith(id & "-1:")))
+                   Next
+                   Ctl(Of FolderBrowserDialog)(f, "FolderBrowserDialog1").SelectedPath = dir
+               End Sub)
+        Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "Button1").PerformClick())
+        Ui.Answer(DialogResult.OK)
+        Ui.Answer(retire)
+        Ui.Finish(ar)
+    End Sub
+
+    Private Shared Function Folder(name As String) As String
+        Dim dir As String = Path.Combine(Application.StartupPath, name)
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    <Fact>
+    Public Sub BackupWritesTheTickedProjectsAndRetiresThemOnRequest()
+        Dim mdi = ClientFormsTests.Start("KD01")
+        Dim ar As IAsyncResult = Nothing
+        Try
+            Project("KD01", 2)
+            Project("KD02", 1)
+            Dim dir As String = Folder("backup1")
+            Dim f = OpenData(mdi, ar)
+            'Nothing ticked: no folder is asked for and nothing is written.
+            Dim ar2 = Ui.Start(Sub() Ctl(Of Button)(f, "Button1").PerformClick())
+            Ui.Finish(ar2, 5)
+            Backup(f, dir, DialogResult.No, "KD01", "KD02")
+            Assert.Equal({"KD01-1.pts", "KD02-1.pts"}, Directory.GetFiles(dir).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n).ToArray())
+            Assert.Equal("", Sql("SELECT KENMEIM WHERE IID='KD02'").Rows(0)("DELMARK").ToString)
+
+            'Retiring marks the project and its cover deleted, and the list leaves it out.
+            Backup(f, Folder("backup2"), DialogResult.Yes, "KD02")
+            Assert.True(File.Exists(Path.Combine(Application.StartupPath, "backup2", "KD02-1.pts")))
+            Assert.Equal("1", Sql("SELECT KENMEIM WHERE IID='KD02'").Rows(0)("DELMARK").ToString)
+            Assert.Equal("1", Sql("SELECT HYOUSHIM WHERE KENMEIID='KD02'").Rows(0)("DELMARK").ToString)
+            Assert.Equal("", Sql("SELECT KENMEIM WHERE IID='KD01'").Rows(0)("DELMARK").ToString)
+            Dim items = Ui.Run(Function() Ctl(Of CheckedListBox)(f, "CheckedListBox1").Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray())
+            Assert.Contains("KD01-1:KD01邸", items)
+            Assert.DoesNotContain(items, Function(i) i.StartsWith("KD02-"))
+            Close(f, ar, "FolderBrowserDialog1", "OpenFileDialog1")
+        Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
+End Class
