@@ -53,10 +53,27 @@ Public Class ClientDataListTests
                    Ctl(Of FolderBrowserDialog)(f, "FolderBrowserDialog1").SelectedPath = dir
                End Sub)
         Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "Button1").PerformClick())
-        Ui.Answer(DialogResult.OK)
-        Ui.Answer(retire)
+        Box(f, DialogResult.OK)
+        Box(f, retire)
         Ui.Finish(ar)
     End Sub
+
+    'Answers the newest box above the modal form parent (Ui.Answer could meet the parent itself while
+    'the work waits on the server) and returns its text.
+    Private Shared Function Box(parent As Form, result As DialogResult) As String
+        Dim text As String = Nothing
+        Assert.True(Until(Function()
+                              text = Ui.Run(Function()
+                                                Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot parent)
+                                                If b Is Nothing Then Return Nothing
+                                                Dim fld = b.GetType().GetField("msgbox_text", ANY)
+                                                b.DialogResult = result
+                                                Return If(fld IsNot Nothing, CStr(fld.GetValue(b)), b.Text)
+                                            End Function)
+                              Return text IsNot Nothing
+                          End Function), "no box opened")
+        Return text
+    End Function
 
     Private Shared Function Folder(name As String) As String
         Dim dir As String = Path.Combine(Application.StartupPath, name)
@@ -90,6 +107,68 @@ Public Class ClientDataListTests
             Dim items = Ui.Run(Function() Ctl(Of CheckedListBox)(f, "CheckedListBox1").Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray())
             Assert.Contains("KD01-1:KD01邸", items)
             Assert.DoesNotContain(items, Function(i) i.StartsWith("KD02-"))
+            Close(f, ar, "FolderBrowserDialog1", "OpenFileDialog1")
+        Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
+
+    'Chooses the backup file and answers the restore's boxes in turn; returns the last box's text.
+    Private Shared Function Restore(f As frmData, file As String, ParamArray answers() As DialogResult) As String
+        Dim d = Ctl(Of OpenFileDialog)(f, "OpenFileDialog1")
+        Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "Button2").PerformClick())
+        'The file chooser takes a file only through its own open button (closed otherwise, it cancels).
+        Assert.True(Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot f))))
+        Ui.Run(Sub()
+                   CType(GetType(FileDialog).GetField("fileNameComboBox", ANY).GetValue(d), ComboBox).Text = file
+                   CType(GetType(FileDialog).GetField("openSaveButton", ANY).GetValue(d), Button).PerformClick()
+               End Sub)
+        Dim text As String = ""
+        For Each a As DialogResult In answers
+            text = Box(f, a)
+        Next
+        Ui.Finish(ar)
+        Return text
+    End Function
+
+    Private Shared Function Lines(id As String) As String()
+        Return Sql("SELECT MITU_" & id & "-1 WHERE AUTONO>0 ORDER BY VIEWNO").Rows.Cast(Of DataRow).Select(Function(r) r("ZID").ToString & ":" & r("NAMAE").ToString & ":" & r("KINGAKU").ToString).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub RestoreKeepsAFreeIDOrTakesANewOneAndRefusesADamagedFile()
+        Dim mdi = ClientFormsTests.Start("KR01")
+        Dim ar As IAsyncResult = Nothing
+        Try
+            Project("KR01", 2)
+            Project("KR02", 1)
+            Dim dir As String = Folder("backup3")
+            Dim f = OpenData(mdi, ar)
+            Backup(f, dir, DialogResult.No, "KR01", "KR02")
+            'KR01 is gone from the server: restored under its own ID.
+            Sql("DELETE KENMEIM WHERE IID='KR01'")
+            Sql("DELETE HYOUSHIM WHERE KENMEIID='KR01'")
+            Sql("DELETE MITU_KR01-1 WHERE AUTONO>0")
+            Assert.Equal("バックアップデータの復元終了です。", Restore(f, Path.Combine(dir, "KR01-1.pts"), DialogResult.Yes, DialogResult.OK))
+            Assert.Equal("KR01邸", Sql("SELECT KENMEIM WHERE IID='KR01' AND EDA='1'").Rows(0)("NAMAE").ToString)
+            Assert.Equal({"青木工務店"}, Sql("SELECT HYOUSHIM WHERE KENMEIID='KR01'").Rows.Cast(Of DataRow).Select(Function(r) r("TSAKI").ToString).ToArray())
+            Assert.Equal({"Z01:材料1:2000", "Z02:材料2:2000"}, Lines("KR01"))
+
+            'KR02 still stands: its own ID is refused, a new K yyMM#### ID is taken.
+            Assert.StartsWith("件名データに、同じＩＤ「KR02-1", Restore(f, Path.Combine(dir, "KR02-1.pts"), DialogResult.Yes, DialogResult.OK))
+            Assert.Equal("バックアップデータの復元終了です。", Restore(f, Path.Combine(dir, "KR02-1.pts"), DialogResult.No, DialogResult.Yes, DialogResult.OK))
+            Dim k = Sql("SELECT KENMEIM WHERE NAMAE='KR02邸'").Rows.Cast(Of DataRow).Select(Function(r) r("IID").ToString & "-" & r("EDA").ToString).Where(Function(i) i <> "KR02-1").ToArray()
+            Assert.Single(k)
+            Assert.Matches("^K" & Now.ToString("yyMM") & "\d{4}-1$", k(0))
+            Dim id As String = k(0).Split("-"c)(0)
+            Assert.Single(Sql("SELECT HYOUSHIM WHERE KENMEIID='" & id & "'").Rows)
+            Assert.Equal({"Z01:材料1:2000"}, Lines(id))
+
+            'A file cut after its header record is refused.
+            Dim bad As String = Path.Combine(dir, "bad.pts")
+            Dim bytes = File.ReadAllBytes(Path.Combine(dir, "KR01-1.pts"))
+            File.WriteAllBytes(bad, bytes.Take(4 + BitConverter.ToInt32(bytes, 0)).ToArray())
+            Assert.StartsWith("バックアップファイルが破損しています。", Restore(f, bad, DialogResult.OK))
             Close(f, ar, "FolderBrowserDialog1", "OpenFileDialog1")
         Finally
             ClientFormsTests.Finish(mdi)

@@ -87,7 +87,7 @@ Public Class frmData
             Dim dt_SM As New DataTable
             Dim drSM() As DataRow
             dt_SM = GetMainDT(keyIID, keyEDA)
-            If dt_SM.Rows.Count - 1 <> 0 Then
+            If dt_SM.Rows.Count <> 0 Then
                 drSM = dt_SM.Select("")
                 Me.WriteDr(bakFile, WriteMode.SHOSAI, drSM, dt_SM.Columns)
             End If
@@ -581,7 +581,7 @@ Public Class frmData
 
                 deBuf = PTS.BRetCrypt(buf, True)
                 retStr = PTS.RetCrypt(deBuf, True)
-                sbCrypt.AppendLine(retStr)
+                sbCrypt.Append(retStr & vbCrLf)
                 Application.DoEvents()
             Loop
             fs.Close()
