@@ -174,4 +174,55 @@ Public Class ClientDataListTests
             ClientFormsTests.Finish(mdi)
         End Try
     End Sub
+
+    'Clicks a list's 印刷プレビュー, takes the printer and waits until the preview has rendered every
+    'row of the list (rowCnt, the printed-row counter); returns that count and the pages (PageNo - 1).
+    Private Shared Function Preview(f As frmIchiran, button As String) As Integer()
+        Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, button).PerformClick())
+        Box(f, DialogResult.OK)
+        Dim p = Opened(Of PrintPreviewDialog)()
+        Dim rows As Integer = Field(Of DataTable)(f, If(button = "btnKenmei", "_dtHYOSHI", "_viewDT")).Rows.Count
+        Assert.True(Until(Function() Field(Of Integer)(f, "rowCnt") = rows))
+        Dim pages As Integer = Field(Of Integer)(f, "PageNo") - 1
+        Ui.Run(Sub() p.Close())
+        Ui.Finish(ar)
+        Return {rows, pages}
+    End Function
+
+    <Fact>
+    Public Sub ListsOfEmployeesCustomersAndProjectsArePreviewedFromTheirLayouts()
+        ServerHost.Server()
+        Ui.Run(Sub() M.GetMethod("pubNew").Invoke(Nothing, New Object() {Nothing, Nothing}))
+        For Each s In {"L01','一覧一郎", "L02','一覧二郎"}
+            If Sql("SELECT SHAIN WHERE IID='" & s.Substring(0, 3) & "'").Rows.Count = 0 Then Sql("INSERT SHAIN (IID,NAMAE,PASSWORD) VALUES ('" & s & "','')")
+        Next
+        For Each s In {"L01','一覧工務店", "L02','一覧建材"}
+            If Sql("SELECT TSAKIM WHERE IID='" & s.Substring(0, 3) & "'").Rows.Count = 0 Then Sql("INSERT TSAKIM (IID,NAMAE,SHIIRE) VALUES ('" & s & "','1')")
+        Next
+        Project("KL01", 0)
+        Project("KL02", 0)
+        Dim mdi = ClientFormsTests.Start("KL01")
+        Try
+            Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "ToolBtnIchiran").PerformClick())
+            Dim f = Opened(Of frmIchiran)()
+            Dim shain = Preview(f, "btnShain")
+            Assert.True(shain(0) >= 2)
+            Assert.Equal(1, shain(1))
+            Assert.True(Preview(f, "btnTsaki")(0) >= 2)
+            Dim kenmei = Preview(f, "btnKenmei")
+            Assert.True(kenmei(0) >= 2)
+            Assert.Contains("KL02", Ui.Run(Function() Field(Of DataTable)(f, "_viewDT").Rows.Cast(Of DataRow).Select(Function(r) r("KENMEIID").ToString).ToArray()))
+            'A date range with no cover sheets prints nothing.
+            Ui.Run(Sub()
+                       Ctl(Of DateTimePicker)(f, "dtpSTART").Value = New Date(2001, 1, 1)
+                       Ctl(Of DateTimePicker)(f, "dtpEND").Value = New Date(2001, 1, 31)
+                   End Sub)
+            Dim ar2 = Ui.Start(Sub() Ctl(Of Button)(f, "btnKenmei").PerformClick())
+            Assert.Equal("指定の日付範囲には件名提出情報（表紙情報）がありません。", Box(f, DialogResult.OK))
+            Ui.Finish(ar2)
+            Close(f, ar, "PrintDialog1", "PrintPreviewDialog1")
+        Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
 End Class
