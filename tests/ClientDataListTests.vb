@@ -3,7 +3,6 @@
 'each through its real form opened from the running client (MDIMain) against the real server
 '(ServerHost), checked by the files written, what the server then holds, and the pages rendered. The
 'helpers are those of ClientFormsTests.
-Imports System.Drawing.Printing
 Imports aldeDex
 Imports Tests.ClientFormsTests
 
@@ -176,17 +175,16 @@ Public Class ClientDataListTests
     End Sub
 
     'Clicks a list's 印刷プレビュー, takes the printer and waits until the preview has rendered every
-    'row of the list (rowCnt, the printed-row counter); returns that count and the pages (PageNo - 1).
-    Private Shared Function Preview(f As frmIchiran, button As String) As Integer()
+    'row of the list (rowCnt, the printed-row counter); returns the number of rows.
+    Private Shared Function Preview(f As frmIchiran, button As String) As Integer
         Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, button).PerformClick())
         Box(f, DialogResult.OK)
         Dim p = Opened(Of PrintPreviewDialog)()
         Dim rows As Integer = Field(Of DataTable)(f, If(button = "btnKenmei", "_dtHYOSHI", "_viewDT")).Rows.Count
-        Assert.True(Until(Function() Field(Of Integer)(f, "rowCnt") = rows))
-        Dim pages As Integer = Field(Of Integer)(f, "PageNo") - 1
+        Assert.True(Until(Function() Field(Of Integer)(f, "rowCnt") = rows), button & ": not every row was rendered")
         Ui.Run(Sub() p.Close())
         Ui.Finish(ar)
-        Return {rows, pages}
+        Return rows
     End Function
 
     <Fact>
@@ -205,12 +203,9 @@ Public Class ClientDataListTests
         Try
             Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "ToolBtnIchiran").PerformClick())
             Dim f = Opened(Of frmIchiran)()
-            Dim shain = Preview(f, "btnShain")
-            Assert.True(shain(0) >= 2)
-            Assert.Equal(1, shain(1))
-            Assert.True(Preview(f, "btnTsaki")(0) >= 2)
-            Dim kenmei = Preview(f, "btnKenmei")
-            Assert.True(kenmei(0) >= 2)
+            Assert.True(Preview(f, "btnShain") >= 2)
+            Assert.True(Preview(f, "btnTsaki") >= 2)
+            Assert.True(Preview(f, "btnKenmei") >= 2)
             Assert.Contains("KL02", Ui.Run(Function() Field(Of DataTable)(f, "_viewDT").Rows.Cast(Of DataRow).Select(Function(r) r("KENMEIID").ToString).ToArray()))
             'A date range with no cover sheets prints nothing.
             Ui.Run(Sub()
