@@ -114,14 +114,8 @@ Public Class ClientDataListTests
 
     'Chooses the backup file and answers the restore's boxes in turn; returns the last box's text.
     Private Shared Function Restore(f As frmData, file As String, ParamArray answers() As DialogResult) As String
-        Dim d = Ctl(Of OpenFileDialog)(f, "OpenFileDialog1")
         Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "Button2").PerformClick())
-        'The file chooser takes a file only through its own open button (closed otherwise, it cancels).
-        Assert.True(Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot f))))
-        Ui.Run(Sub()
-                   CType(GetType(FileDialog).GetField("fileNameComboBox", ANY).GetValue(d), ComboBox).Text = file
-                   CType(GetType(FileDialog).GetField("openSaveButton", ANY).GetValue(d), Button).PerformClick()
-               End Sub)
+        PickFile(Ctl(Of OpenFileDialog)(f, "OpenFileDialog1"), file)
         Dim text As String = ""
         For Each a As DialogResult In answers
             text = Box(f, a)

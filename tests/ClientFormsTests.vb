@@ -62,6 +62,17 @@ Public Class ClientFormsTests
         Return text
     End Function
 
+    'Chooses file in the file chooser d that a running click opened: the chooser takes a file only
+    'through its own open button (closed otherwise, it cancels).
+    Friend Shared Sub PickFile(d As FileDialog, file As String)
+        Dim chooser As Form = Ui.Run(Function() CType(GetType(FileDialog).GetField("form", ANY).GetValue(d), Form))
+        Assert.True(Until(Function() Ui.Run(Function() chooser.Visible)), "the file chooser did not open")
+        Ui.Run(Sub()
+                   CType(GetType(FileDialog).GetField("fileNameComboBox", ANY).GetValue(d), ComboBox).Text = file
+                   CType(GetType(FileDialog).GetField("openSaveButton", ANY).GetValue(d), Button).PerformClick()
+               End Sub)
+    End Sub
+
     Friend Shared Sub Click(b As Button)
         Ui.Run(Sub() b.PerformClick())
     End Sub
