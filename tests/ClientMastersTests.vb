@@ -142,12 +142,18 @@ Public Class ClientMastersTests
             Assert.Equal("山田太郎", Ctl(Of TextBox)(f, "txtNAME").Text)
             Assert.Equal("15000(左官)／00020", Ui.Run(Function() Ctl(Of ComboBox)(f, "cmbRoumu").SelectedItem.ToString))
             SetText(Ctl(Of TextBox)(f, "txtTEL"), "03-1111-2222")
+            '参照 picks the path of a qualification file.
+            Dim licence As String = Path.Combine(Application.StartupPath, "Tests.dll")
+            Dim pick = Ui.Start(Sub() Ctl(Of Button)(f, "btnFILE").PerformClick())
+            PickFile(Ctl(Of OpenFileDialog)(f, "OpenFileDialog1"), licence)
+            Ui.Finish(pick)
+            Assert.Equal(licence, Ctl(Of TextBox)(f, "txtFile").Text)
             Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnADD").PerformClick())
             Ui.Answer(DialogResult.Yes)
             Assert.Equal("修正しました。", Ui.Answer())
             Ui.Finish(ar)
             Dim dt = Sql("SELECT SHAIN WHERE IID='S901'")
-            Assert.Equal({"山田太郎", "pw1", "03-1111-2222", "00020"}, {dt.Rows(0)("NAMAE").ToString, dt.Rows(0)("PASSWORD").ToString, dt.Rows(0)("TEL").ToString, dt.Rows(0)("ROUMU").ToString})
+            Assert.Equal({"山田太郎", "pw1", "03-1111-2222", "00020", licence}, {dt.Rows(0)("NAMAE").ToString, dt.Rows(0)("PASSWORD").ToString, dt.Rows(0)("TEL").ToString, dt.Rows(0)("ROUMU").ToString, dt.Rows(0)("SHIKAKUFILE").ToString})
             Assert.Equal(1, dt.Rows.Count)
 
             Assert.Equal("削除しました。", GridDelete(grid, "S902"))
@@ -552,22 +558,28 @@ Public Class ClientMastersTests
         End Try
     End Sub
 
+    '補助項目編集 from 見積り登録 for the master item (内装材 301/001); ar is the open dialog's click.
+    Private Shared Function Hojo(mdi As MDIMain, id As String, item As String, ByRef ar As IAsyncResult) As frmHOJOGenkaAdd
+        Dim est = Estimate(mdi, id)
+        Dim btn = Ctl(Of Button)(est, "Button3")
+        ShowTab(btn)
+        Assert.StartsWith("補助項目を登録するマスターデータを選択後", ClickBox(btn))
+        SetText(Ctl(Of TextBox)(est, "txtIID"), item)
+        SetText(Ctl(Of TextBox)(est, "txtSAGYONAME"), "石膏ボード")
+        SetText(Ctl(Of TextBox)(est, "txtKINGAKU"), "1000")
+        'As picking the master item sets them.
+        SetText(Ctl(Of Label)(est, "lblROOTNO"), "301")
+        SetText(Ctl(Of Label)(est, "lblBUNRUICD"), "001")
+        ar = Ui.Start(Sub() btn.PerformClick())
+        Return Opened(Of frmHOJOGenkaAdd)()
+    End Function
+
     <Fact>
     Public Sub HojoAddsDeletesSavesToHOJOTBLAndAsksBeforeDroppingChanges()
         Dim mdi = ClientFormsTests.Start("KH10", seed:=Sub() Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,TANKA) VALUES ('301','内装材','001','Z0301','0301','石膏ボード','1000')"))
         Try
-            Dim est = Estimate(mdi, "KH10")
-            Dim btn = Ctl(Of Button)(est, "Button3")
-            ShowTab(btn)
-            Assert.StartsWith("補助項目を登録するマスターデータを選択後", ClickBox(btn))
-            SetText(Ctl(Of TextBox)(est, "txtIID"), "Z0301")
-            SetText(Ctl(Of TextBox)(est, "txtSAGYONAME"), "石膏ボード")
-            SetText(Ctl(Of TextBox)(est, "txtKINGAKU"), "1000")
-            'As picking the master item sets them.
-            SetText(Ctl(Of Label)(est, "lblROOTNO"), "301")
-            SetText(Ctl(Of Label)(est, "lblBUNRUICD"), "001")
-            Dim ar = Ui.Start(Sub() btn.PerformClick())
-            Dim f = Opened(Of frmHOJOGenkaAdd)()
+            Dim ar As IAsyncResult = Nothing
+            Dim f = Hojo(mdi, "KH10", "Z0301", ar)
             Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbHANI3").Checked = True)
             Dim add = Ctl(Of Button)(f, "btnTUIKA")
             For Each n In {"txtTUIKATANKA", "txtTUIKASURYO", "txtTUIKAMASHI"}
@@ -596,6 +608,38 @@ Public Class ClientMastersTests
             Assert.Equal("補助用追加修正データの登録完了です!", ClickAbove(f, Ctl(Of Button)(f, "btnHOJOADD")))
             Assert.Equal({"養生費"}, Column("SELECT HOJOTBL WHERE OYAID='Z0301'", "TNAME"))
             Click(close)
+            Ui.Finish(ar)
+        Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HojoSavesACompositeForTheMajorCategoryAndBrowsesTheMasterItems()
+        Dim master = "INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,TANKA) VALUES ('301','内装材','001','{0}','{1}','{2}','{3}')"
+        Dim mdi = ClientFormsTests.Start("KH20", seed:=Sub()
+                                                          Sql(String.Format(master, "Z0311", "0311", "石膏ボード", "1000"))
+                                                          Sql(String.Format(master, "Z0312", "0312", "合板", "2000"))
+                                                      End Sub)
+        Try
+            Dim ar As IAsyncResult = Nothing
+            Dim f = Hojo(mdi, "KH20", "Z0311", ar)
+            Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbHANI1").Checked = True)
+            Dim add = Ctl(Of Button)(f, "btnFUKUGO")
+            SetText(Ctl(Of TextBox)(f, "txtH1"), "1.5")
+            SetText(Ctl(Of TextBox)(f, "txtFUKUGO"), "")
+            Assert.Equal("複合単価の登録名称を入力してください", ClickAbove(f, add))
+            SetText(Ctl(Of TextBox)(f, "txtFUKUGO"), "諸経費")
+            Click(add)
+            Assert.Equal("補助用追加修正データの登録完了です!", ClickAbove(f, Ctl(Of Button)(f, "btnHOJOADD")))
+            Dim h = Sql("SELECT HOJOTBL WHERE TNAME='諸経費'")
+            Assert.Equal({"1", "F", "301", "1.5"}, {h.Rows(0)("HANI").ToString, h.Rows(0)("MODES").ToString, h.Rows(0)("ROOTNO").ToString, h.Rows(0)("SURYO").ToString})
+            '次へ and 前へ step through the master items by their number.
+            Click(Ctl(Of Button)(f, "btnNext"))
+            Assert.Equal("Z0312", Ctl(Of TextBox)(f, "txtZID").Text)
+            Click(Ctl(Of Button)(f, "btnBack"))
+            Assert.Equal("Z0311", Ctl(Of TextBox)(f, "txtZID").Text)
+            Click(Ctl(Of Button)(f, "Button1"))
             Ui.Finish(ar)
         Finally
             ClientFormsTests.Finish(mdi)
