@@ -369,7 +369,7 @@ Partial Public Class frmMITUMORI2
                 JUNJO.Insert(selRow, selectIID)
             End If
 
-            BindMitumori(_KENMEIID, _KENMEIEDA, _KGID, JUNJO, _dtMain, False)
+            _dtMain = BindMitumori(_KENMEIID, _KENMEIEDA, _KGID, JUNJO, _dtMain, False)
 
             SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, _dtMain, _KGID, dgMITU, DGHLISTALL, JUNJO, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, CheckBox3.Checked)
             calTotal()

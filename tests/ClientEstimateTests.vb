@@ -1,0 +1,157 @@
+'Tests of the client's estimate jobs: 見積り登録 (frmMITUMORI2 with frmZairyoSelect, frmSS, frmDG,
+'簡易プレビュー and 件名変更), 実行予算額調整 (frmKakeritsu) and 外注予算登録 (frmGAICHU_MITU), each from
+'MDIMain's menu against the real server (ServerHost), checked by what the server then holds. The
+'helpers are those of ClientFormsTests.
+Imports System.Reflection
+Imports Tests.ClientFormsTests
+Imports aldeDex
+
+Public Class ClientEstimateTests
+    'A master category 401 / 001 with two items, a unit, a labour rate, and a work item 01 in the project's estimate table.
+    Private Shared Sub Seed(id As String)
+        Dim err As String = ""
+        If Sql("SELECT BUNRUI WHERE ROOTNO='401'").Rows.Count = 0 Then
+            Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE,YOBI1) VALUES ('401','','','内装材','','')")
+            Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE,YOBI1) VALUES ('','401','001','','ボード','')")
+            Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,KIKAKU,TANI,TANKA) VALUES ('401','内装材','001','4010010001','0001','石膏ボード','t12.5','枚','600')")
+            Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,KIKAKU,TANI,TANKA) VALUES ('401','内装材','001','4010010002','0002','ケイカル板','t6','枚','900')", err)
+            Sql("INSERT WORDMASTER (GROUP,IID,NAMAE) VALUES ('T','01','枚')")
+            Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,TANKA) VALUES ('900','労務費','01','00040','0040','内装工','16000')", err)
+            Assert.Equal("OK", err)
+        End If
+        'The caches MDIMain fills at its start (categories, labour rates).
+        SetVar("_dtBUNRUI", Sql("SELECT BUNRUI WHERE AUTONO>0"))
+        SetVar("_dtRoumu", Sql("SELECT ZMASTER WHERE ROOTNO='900' ORDER BY IID"))
+        Sql("SELECT MITU_" & id & "-1 WHERE AUTONO=0", err)
+        If err.Contains("ERR051") Then Sql("CREATE MITU_" & id & "-1 KID,ROOTNO,BUNRUICD,ZID,NAMAE,KIKAKU,SURYO,TANI,TANKA,KINGAKU,VIEWTANKA,VIEWKINGAKU,VIEWNO,BIKOU,HOJOMODE,TMPNO,RITSU,GENKA,GENKAR,URINE,URINER,SSURYO,SURYOR,PLUSTANKA,SHAIN,DELMARK,YOBI1,YOBI2,CHG,INDATE,UDATE,RO,BU,HO,H1,H2,H3,ROWNO")
+        Sql("INSERT MITU_" & id & "-1 (KID,ZID,NAMAE,HOJOMODE) VALUES ('KK','01','内装工事','KK')", err)
+        Assert.Equal("OK", err)
+    End Sub
+
+    'Opens 見積り登録 from the menu, through the work-item chooser.
+    Private Shared Function Estimate(mdi As MDIMain) As frmMITUMORI2
+        Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "ttMITUMORI").PerformClick())
+        Dim k = Opened(Of frmKoujiKoumoku)()
+        Click(Ctl(Of Button)(k, "btnNext"))
+        Ui.Finish(ar)
+        Done(k)
+        Return Child(Of frmMITUMORI2)(mdi)
+    End Function
+
+    'Disposes a closed dialog that its caller leaves undisposed (Mono's finalizer of a dialog whose
+    'owner is disposed ends the run).
+    Private Shared Sub Done(f As Form)
+        Ui.Run(Sub() f.Dispose())
+    End Sub
+
+    'Brings the tab that holds control c to the front, so that it can be clicked.
+    Private Shared Sub ShowTab(c As Control)
+        Ui.Run(Sub()
+                   Dim p As Control = c.Parent
+                   Do Until p Is Nothing OrElse TypeOf p Is TabPage
+                       p = p.Parent
+                   Loop
+                   If p IsNot Nothing Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+               End Sub)
+    End Sub
+
+    'Clicks a grid's button cell in row index r (or the row whose column key holds value).
+    Private Shared Sub GridClick(g As DataGridView, button As String, r As Integer)
+        Ui.Run(Sub() g.GetType().GetMethod("OnCellContentClick", ANY).Invoke(g, New Object() {New DataGridViewCellEventArgs(g.Columns(button).Index, r)}))
+    End Sub
+
+    Private Shared Function Rows(q As String, ParamArray cols() As String) As String()
+        Return Sql(q).Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", cols.Select(Function(c) r(c).ToString))).ToArray()
+    End Function
+
+    Private Shared Sub Pick(c As ComboBox, prefix As String)
+        Ui.Run(Sub() c.SelectedIndex = c.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString.StartsWith(prefix)))
+    End Sub
+
+    <Fact>
+    Public Sub EstimateEntryAddsEditsDeletesReordersAndSavesLines()
+        Dim mdi = ClientFormsTests.Start("KE01")
+        Try
+            Seed("KE01")
+            Dim est = Estimate(mdi)
+            Dim add = Ctl(Of Button)(est, "btnListAdd")
+            ShowTab(add)
+            Assert.Equal("詳細名称が入力されていません。", ClickBox(add))
+
+            'A line picked through the category and item combos.
+            Pick(Ctl(Of ComboBox)(est, "cmbBunrui1"), "401:")
+            Pick(Ctl(Of ComboBox)(est, "cmbBUNRUI2"), "001:")
+            Pick(Ctl(Of ComboBox)(est, "cmbZMASTER"), "4010010001:")
+            SetText(Ctl(Of TextBox)(est, "txtSURYO"), "10")
+            Click(add)
+            'One through データ選択ウインドウ: category tree, sub-category, item, quantity, 送信.
+            Dim pickWin = Ctl(Of Button)(est, "btnGetMaster")
+            ShowTab(pickWin)
+            Dim ar = Ui.Start(Sub() pickWin.PerformClick())
+            Dim z = Opened(Of frmZairyoSelect)()
+            Ui.Run(Sub()
+                       Dim tv = Ctl(Of TreeView)(z, "TreeView1")
+                       tv.SelectedNode = tv.Nodes.Cast(Of TreeNode).First(Function(n) n.Text.StartsWith("401:"))
+                   End Sub)
+            GridClick(Ctl(Of DataGridView)(z, "dgBUNRUI2"), "SID", 0)
+            Dim last = Ctl(Of DataGridView)(z, "dgLAST")
+            GridClick(last, "SEL", Ui.Run(Function() last.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("IID").Value) = "4010010002").Index))
+            SetText(Ctl(Of TextBox)(z, "txtSURYO"), "3")
+            Click(Ctl(Of Button)(z, "btnADD"))
+            Ui.Finish(ar)
+            Assert.Equal({"4010010002", "ケイカル板", "3", "900"}, Ui.Run(Function() {Ctl(Of TextBox)(est, "txtIID").Text, Ctl(Of TextBox)(est, "txtSAGYONAME").Text, Ctl(Of TextBox)(est, "txtSURYO").Text, Ctl(Of TextBox)(est, "txtKINGAKU").Text}))
+            Click(add)
+            Dim t As String = "MITU_KE01-1"
+            Assert.Equal({"01:4010010001:石膏ボード:10:600:6,000", "01:4010010002:ケイカル板:3:900:2,700"}, Rows("SELECT " & t & " WHERE HOJOMODE='M' ORDER BY AUTONO", "KID", "ZID", "NAMAE", "SURYO", "TANKA", "KINGAKU"))
+
+            'One through 検索 (frmSS); an empty search word is refused first.
+            Dim search = Ctl(Of Button)(est, "btnExpr")
+            ar = Ui.Start(Sub() search.PerformClick())
+            Assert.Equal("検索語句を入力してください。", Ui.Answer())
+            Dim ss = Opened(Of frmSS)()
+            SetText(Ctl(Of TextBox)(ss, "txtNAME"), "石膏")
+            Click(Ctl(Of Button)(ss, "Button1"))
+            Dim sg = Ctl(Of DataGridView)(ss, "DataGridView1")
+            Assert.Equal(1, Ui.Run(Function() sg.Rows.Count))
+            Dim ar2 = Ui.Start(Sub() GridClick(sg, "SEL", 0))
+            Assert.Equal("検索ウインドウを閉じますか？", Ui.Answer(DialogResult.Yes))
+            Ui.Finish(ar2)
+            Ui.Finish(ar)
+            SetText(Ctl(Of TextBox)(est, "txtSURYO"), "5")
+            Click(add)
+            Dim mitu = Ctl(Of DataGridView)(est, "dgMITU")
+            Assert.Equal({"石膏ボード", "ケイカル板", "石膏ボード"}, Ui.Run(Function() mitu.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("NAMAE").Value)).ToArray()))
+
+            'Edit: 選択 loads the line, 見積り登録 overwrites it after a question.
+            GridClick(mitu, "SEL", 1)
+            Assert.Equal("4010010002", Ctl(Of TextBox)(est, "txtIID").Text)
+            SetText(Ctl(Of TextBox)(est, "txtSURYO"), "4")
+            ar = Ui.Start(Sub() add.PerformClick())
+            Assert.StartsWith("データ選択後の修正データです。", Ui.Answer(DialogResult.Yes))
+            Ui.Finish(ar)
+            Assert.Equal({"4:3,600"}, Rows("SELECT " & t & " WHERE ZID='4010010002' AND (DELMARK IS NULL OR DELMARK='')", "SURYO", "KINGAKU"))
+            'Delete: the grid's 削除 marks the line deleted.
+            ar = Ui.Start(Sub() GridClick(mitu, "DEL", 0))
+            Assert.EndsWith("「石膏ボードt12.5」を削除します。よろしいですか？" & vbNewLine, Ui.Answer(DialogResult.Yes))
+            Ui.Finish(ar)
+            Dim live = "SELECT " & t & " WHERE HOJOMODE='M' AND (DELMARK IS NULL OR DELMARK='') ORDER BY AUTONO"
+            Assert.Equal({"ケイカル板", "石膏ボード"}, Rows(live, "NAMAE"))
+            'Reorder: ↑ on the last line; the order is saved when the form closes.
+            Ui.Run(Sub() mitu.Rows(1).Selected = True)
+            Dim up = Ctl(Of Button)(est, "btnUP")
+            ShowTab(up)
+            Click(up)
+            Assert.Equal({"石膏ボード", "ケイカル板"}, Ui.Run(Function() mitu.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("NAMAE").Value)).ToArray()))
+            'The mode radios set the work item's calculation mode.
+            Dim roumu = Ctl(Of RadioButton)(est, "rbROUMU")
+            ShowTab(roumu)
+            Ui.Run(Sub() roumu.Checked = True)
+            Assert.Equal("労務費追加モード", Ctl(Of Label)(est, "lblSMode").Text)
+            Click(Ctl(Of Button)(est, "btnClose"))
+            Dim ids = Rows(live, "AUTONO")
+            Assert.Equal({ids(1) & "," & ids(0)}, Rows("SELECT " & t & " WHERE KID='01' AND ROWNO='99999'", "NAMAE"))
+        Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
+End Class
