@@ -154,4 +154,70 @@ Public Class ClientEstimateTests
             ClientFormsTests.Finish(mdi)
         End Try
     End Sub
+    'Two estimate lines of the project, as 見積り登録 writes them.
+    Private Shared Sub Lines(id As String)
+        Dim err As String = ""
+        For Each v In {"'4010010001','石膏ボード','10','600','6000','1'", "'4010010002','ケイカル板','3','900','2700','2'"}
+            Sql("INSERT MITU_" & id & "-1 (KID,ROOTNO,BUNRUICD,ZID,NAMAE,SURYO,TANKA,KINGAKU,ROWNO,VIEWNO,TANI,HOJOMODE) VALUES ('01','401','001'," & v & ",'1','枚','M')", err)
+            Assert.Equal("OK", err)
+        Next
+    End Sub
+
+    Private Shared Function Cells(g As DataGridView, col As String) As String()
+        Return Ui.Run(Function() g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(col).Value)).ToArray())
+    End Function
+
+    <Fact>
+    Public Sub KakeritsuFiltersSetsRatesRecalculatesSavesDeletesAndReadsKOUJIK()
+        Dim mdi = ClientFormsTests.Start("KA01")
+        Try
+            Seed("KA01")
+            Lines("KA01")
+            Menu(mdi, "ttKAKERITSU")
+            Dim f = Child(Of frmKakeritsu)(mdi)
+            Dim g = Ctl(Of DataGridView)(f, "DataGridView1")
+            Assert.Equal({"石膏ボード", "ケイカル板"}, Cells(g, "NAMAE"))
+            'Filter by category and back.
+            Pick(Ctl(Of ComboBox)(f, "cmbSBUNRUI"), "001:")
+            Assert.Equal(2, Ui.Run(Function() g.Rows.Count))
+            Pick(Ctl(Of ComboBox)(f, "cmbKOJIKOUMOKU"), "01:")
+            Assert.Equal(2, Ui.Run(Function() g.Rows.Count))
+            'A rate typed in the grid; closing before saving asks, and No keeps the form.
+            Ui.Run(Sub()
+                       g.Rows(0).Cells("GENKAR").Value = "0.8"
+                       g.Rows(1).Cells("URINER").Value = "1.2"
+                   End Sub)
+            Assert.StartsWith("データの修正・追加がありますがサーバーに登録していません。", ClickBox(Ctl(Of Button)(f, "btnClose"), DialogResult.No))
+            Assert.Equal("計算処理が終了しました。", ClickBox(Ctl(Of Button)(f, "btnReCal")))
+            Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnADD").PerformClick())
+            Assert.StartsWith("掛率データをサーバーへ登録します。", Ui.Answer())
+            Assert.StartsWith("データ登録完了です。" & vbCrLf & "最適化処理を実行しますか？", Ui.Answer(DialogResult.Yes))
+            Assert.Equal("最適化終了です。", Ui.Answer())
+            Ui.Finish(ar)
+            Dim t = "SELECT MITU_KA01-1 WHERE HOJOMODE='M' AND (DELMARK IS NULL OR DELMARK='') ORDER BY AUTONO"
+            Assert.Equal({"石膏ボード:0.8:1", "ケイカル板:1:1.2"}, Rows(t, "NAMAE", "GENKAR", "URINER"))
+            'The grid's 削除 marks a saved line deleted.
+            ar = Ui.Start(Sub() GridClick(g, "DEL", 0))
+            Ui.Answer(DialogResult.Yes)
+            Assert.Equal("削除しました。", Ui.Answer())
+            Ui.Finish(ar)
+            Assert.Equal({"ケイカル板"}, Rows(t, "NAMAE"))
+            '件名選択 reads the chosen project's work items from KOUJIK.
+            Sql("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('KA02','1','別予算邸')")
+            Sql("INSERT KOUJIK (KENMEIID,EDA,MODE,IID,OYAID,NAMAE) VALUES ('KA02','1','S','05','','外構工事')")
+            ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnKenmei").PerformClick())
+            Dim sk = Opened(Of frmSelectKenmei)()
+            Ui.Run(Sub()
+                       Dim l = Ctl(Of ListBox)(sk, "ListBox1")
+                       l.SelectedIndex = l.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString.StartsWith("KA02-1:"))
+                   End Sub)
+            Click(Ctl(Of Button)(sk, "btnNext"))
+            Ui.Finish(ar)
+            Done(sk)
+            Assert.Equal({"05:外構工事"}, Ui.Run(Function() Ctl(Of ComboBox)(f, "cmbKOJIKOUMOKU").Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
+            Assert.Equal("KA02", Ctl(Of TextBox)(f, "txtKenmeiID").Text)
+        Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
 End Class

@@ -125,6 +125,7 @@ Public Class frmKakeritsu
                             Exit Sub
                         End If
 
+                        strSQL = "UPDATE MITU_" & _KENMEIID & "-" & _KENMEIEDA & " (DELMARK) VALUES ('1') WHERE AUTONO=" & strSystemID
                         dtTmp = pubModule.QueryDTData(strSQL, msg)
 
                         If msg = "OK" Then
@@ -832,7 +833,7 @@ Public Class frmKakeritsu
             lblUTOTAL.Text = uTOTOL.ToString("#,##0.00")
             lblGTOTAL.Text = gTOTAL.ToString("#,##0.00")
 
-            Call PTS.GridBind(dtV, DataGridView1, colname, False, False, colnameO, False, True, True)
+            Call PTS.GridBind(dtV, DataGridView1, colname, False, False, colnameO, True, True, True)
             Dim rows() As DataRow
 
             Dim sBUNRUI As String = ""
@@ -1819,5 +1820,6 @@ Public Class frmKakeritsu
         _isValueChg = False
 
         DataGridView1.Rows(e.RowIndex).Cells("CHG").Value = "1"
+        _isValueChg = True
     End Sub
 End Class
