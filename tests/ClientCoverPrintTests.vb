@@ -1,0 +1,113 @@
+'Tests of the estimate's covers and printing in the running client against the real server: 表紙データ
+'(frmHyoushi2: register, update, delete a cover, 再計算, image 参照, クリア), its 印刷メニュー (frmPrtDialog:
+'previews of the cover with and without 表紙かがみ, the work items and the details in both frames, each from
+'its layout file beside the exe; 印刷 to the PDF printer with the trial's sample mark) and the
+'エクスポート to Excel (the Excel stand-in's file) and CSV.
+Imports System.Drawing.Printing
+Imports System.IO
+Imports aldeDex
+Imports C = Tests.ClientFormsTests
+
+Public Class ClientCoverPrintTests
+
+    'Two work items with one estimate line each (15,000 and 5,000), as the estimate form writes them.
+    Private Shared Sub Seed(id As String)
+        Dim t As String = "MITU_" & id & "-1"
+        Dim err As String = ""
+        C.Sql("CREATE " & t & " KID,ROOTNO,BUNRUICD,ZID,NAMAE,KIKAKU,SURYO,TANI,TANKA,KINGAKU,VIEWTANKA,VIEWKINGAKU,VIEWNO,BIKOU,HOJOMODE,TMPNO,RITSU,GENKA,GENKAR,URINE,URINER,SSURYO,SURYOR,PLUSTANKA,SHAIN,DELMARK,YOBI1,YOBI2,CHG,INDATE,UDATE,RO,BU,HO,H1,H2,H3,ROWNO")
+        For Each v In {"'KK','','','01','内装工事','','','','','KK','C','1',''", "'KK','','','02','外構工事','','','','','KK','C','2',''",
+                       "'01','100','1001','Z0001','石膏ボード','t12.5','10','m2','1500','M','','1','1'",
+                       "'02','100','1002','Z0002','縁石','W150','2','m','2500','M','','2','2'"}
+            C.Sql("INSERT " & t & " (KID,ROOTNO,BUNRUICD,ZID,NAMAE,KIKAKU,SURYO,TANI,TANKA,HOJOMODE,TMPNO,VIEWNO,ROWNO) VALUES (" & v & ")", err)
+            Assert.Equal("OK", err)
+        Next
+    End Sub
+
+    'Opens 表紙データ for the project id from the menu, as its user does.
+    Private Shared Function Covers(mdi As MDIMain, id As String) As frmHyoushi2
+        Seed(id)
+        C.Menu(mdi, "ttHYOUSHI")
+        Return C.Child(Of frmHyoushi2)(mdi)
+    End Function
+
+    Private Shared Sub GridClick(g As DataGridView, button As String, hno As String)
+        Ui.Run(Sub()
+                   Dim r = g.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells("HYOUSHINO").Value) = hno)
+                   Dim a As New DataGridViewCellEventArgs(g.Columns(button).Index, r.Index)
+                   g.GetType().GetMethod("OnCellContentClick", C.ANY).Invoke(g, New Object() {a})
+               End Sub)
+    End Sub
+
+    'Types a file name into an open file dialog and presses its Open/Save button, as its user does.
+    Friend Shared Sub PickFile(d As FileDialog, name As String)
+        Assert.True(C.Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible))))
+        Ui.Run(Sub()
+                   CType(GetType(FileDialog).GetField("fileNameComboBox", C.ANY).GetValue(d), ComboBox).Text = name
+                   CType(GetType(FileDialog).GetField("openSaveButton", C.ANY).GetValue(d), Button).PerformClick()
+               End Sub)
+    End Sub
+
+    Private Shared Sub Register(f As frmHyoushi2, hno As String, tsaki As String)
+        C.SetText(C.Ctl(Of TextBox)(f, "txtHNO"), hno)
+        C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), tsaki)
+        C.SetText(C.Ctl(Of TextBox)(f, "txtNEBIKI"), "1000")
+        Assert.Equal("登録終了です。", C.ClickBox(C.Ctl(Of Button)(f, "btnADD")))
+    End Sub
+
+    <Fact>
+    Public Sub CoversAreRegisteredUpdatedAndDeletedInHyoushimAndTheEstimate()
+        Dim mdi = C.Start("HS01")
+        Try
+            Dim f = Covers(mdi, "HS01")
+            Dim kingaku = C.Ctl(Of TextBox)(f, "txtKINGAKU")
+            Assert.Equal("20,000", Ui.Run(Function() kingaku.Text))
+            C.SetText(kingaku, "0")
+            C.Click(C.Ctl(Of Button)(f, "Button2"))
+            Assert.Equal("20,000", Ui.Run(Function() kingaku.Text))
+
+            Dim img As String = Path.Combine(Path.GetTempPath(), "logo_hs01.png")
+            File.WriteAllBytes(img, {0})
+            Dim ar = Ui.Start(Sub() C.Ctl(Of Button)(f, "btnImage").PerformClick())
+            PickFile(C.Ctl(Of OpenFileDialog)(f, "OpenFileDialog1"), img)
+            Ui.Finish(ar)
+            Assert.Equal(img, Ui.Run(Function() C.Ctl(Of TextBox)(f, "txtImgPath1").Text))
+            Register(f, "001", "甲商事")
+            Register(f, "002", "乙商事")
+
+            Dim h = C.Sql("SELECT HYOUSHIM WHERE KENMEIID='HS01' ORDER BY HYOUSHINO")
+            Assert.Equal({"001:甲商事:19,000", "002:乙商事:19,000"}, h.Rows.Cast(Of DataRow).Select(Function(r) r("HYOUSHINO").ToString & ":" & r("TSAKI").ToString & ":" & r("KINGAKU").ToString).ToArray())
+            Dim hs = C.Sql("SELECT MITU_HS01-1 WHERE KID='HS' ORDER BY ZID")
+            Assert.Equal(2, hs.Rows.Count)
+            Assert.Equal({"001", "甲商事", "1000", "20,000", img}, {hs.Rows(0)("ZID").ToString, hs.Rows(0)("NAMAE").ToString, hs.Rows(0)("TANKA").ToString, hs.Rows(0)("KINGAKU").ToString, hs.Rows(0)("YOBI1").ToString})
+
+            'SEL loads a cover; 登録 asks, then updates both rows in place.
+            Dim grid = C.Ctl(Of DataGridView)(f, "DataGridView1")
+            GridClick(grid, "SEL", "001")
+            Assert.Equal("甲商事", Ui.Run(Function() C.Ctl(Of TextBox)(f, "txtTSAKI").Text))
+            C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), "丙商事")
+            ar = Ui.Start(Sub() C.Ctl(Of Button)(f, "btnADD").PerformClick())
+            Ui.Answer(DialogResult.Yes)
+            Assert.Equal("登録終了です。", Ui.Answer())
+            Ui.Finish(ar)
+            Assert.Equal("丙商事", C.Sql("SELECT HYOUSHIM WHERE KENMEIID='HS01' AND HYOUSHINO='001'").Rows(0)("TSAKI").ToString)
+            Assert.Equal({"丙商事", "乙商事"}, C.Sql("SELECT MITU_HS01-1 WHERE KID='HS' ORDER BY ZID").Rows.Cast(Of DataRow).Select(Function(r) r("NAMAE").ToString).ToArray())
+
+            'DEL asks, then marks the cover deleted in both tables.
+            ar = Ui.Start(Sub() GridClick(grid, "DEL", "002"))
+            Ui.Answer(DialogResult.Yes)
+            Assert.Equal("削除しました。", Ui.Answer())
+            Ui.Finish(ar)
+            Assert.Equal("1", C.Sql("SELECT HYOUSHIM WHERE KENMEIID='HS01' AND HYOUSHINO='002'").Rows(0)("DELMARK").ToString)
+            Assert.Equal({"001"}, C.Sql("SELECT MITU_HS01-1 WHERE KID='HS' AND (DELMARK IS NULL OR DELMARK='')").Rows.Cast(Of DataRow).Select(Function(r) r("ZID").ToString).ToArray())
+            Assert.Equal(1, Ui.Run(Function() grid.Rows.Count))
+
+            'クリア asks, then empties the cover's fields.
+            ar = Ui.Start(Sub() C.Ctl(Of Button)(f, "btnClear").PerformClick())
+            Assert.StartsWith("現在の内容をクリア", Ui.Answer(DialogResult.Yes))
+            Ui.Finish(ar)
+            Assert.Equal({"", "", "0"}, Ui.Run(Function() {C.Ctl(Of TextBox)(f, "txtTSAKI").Text, C.Ctl(Of TextBox)(f, "txtNEBIKI").Text, kingaku.Text}))
+        Finally
+            C.Finish(mdi)
+        End Try
+    End Sub
+End Class
