@@ -10,10 +10,13 @@ Imports C = Tests.ClientFormsTests
 
 Public Class ClientCoverPrintTests
 
-    'Two work items with one estimate line each (15,000 and 5,000), as the estimate form writes them.
+    'Two work items with one estimate line each (15,000 and 5,000), as the estimate form writes them,
+    'and the company row that frmLogin caches.
     Private Shared Sub Seed(id As String)
         Dim t As String = "MITU_" & id & "-1"
         Dim err As String = ""
+        If C.Sql("SELECT JISHAM WHERE IID='001'").Rows.Count = 0 Then C.Sql("INSERT JISHAM (IID,NAMAE,TEL) VALUES ('001','株式会社テスト建設','03-0000-0000')")
+        C.SetVar("_dtJISHA", C.Sql("SELECT JISHAM WHERE IID='001'"))
         C.Sql("CREATE " & t & " KID,ROOTNO,BUNRUICD,ZID,NAMAE,KIKAKU,SURYO,TANI,TANKA,KINGAKU,VIEWTANKA,VIEWKINGAKU,VIEWNO,BIKOU,HOJOMODE,TMPNO,RITSU,GENKA,GENKAR,URINE,URINER,SSURYO,SURYOR,PLUSTANKA,SHAIN,DELMARK,YOBI1,YOBI2,CHG,INDATE,UDATE,RO,BU,HO,H1,H2,H3,ROWNO")
         For Each v In {"'KK','','','01','内装工事','','','','','KK','C','1',''", "'KK','','','02','外構工事','','','','','KK','C','2',''",
                        "'01','100','1001','Z0001','石膏ボード','t12.5','10','m2','1500','M','','1','1'",
@@ -52,6 +55,59 @@ Public Class ClientCoverPrintTests
         C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), tsaki)
         C.SetText(C.Ctl(Of TextBox)(f, "txtNEBIKI"), "1000")
         Assert.Equal("登録終了です。", C.ClickBox(C.Ctl(Of Button)(f, "btnADD")))
+    End Sub
+
+    'Answers the newest box above the modal form parent and returns its text.
+    Private Shared Function Box(parent As Form, Optional result As DialogResult = DialogResult.OK) As String
+        Dim text As String = Nothing
+        Assert.True(C.Until(Function()
+                                text = Ui.Run(Function()
+                                                  Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot parent)
+                                                  If b Is Nothing Then Return Nothing
+                                                  Dim fld = b.GetType().GetField("msgbox_text", C.ANY)
+                                                  b.DialogResult = result
+                                                  Return If(fld IsNot Nothing, CStr(fld.GetValue(b)), b.Text)
+                                              End Function)
+                                Return text IsNot Nothing
+                            End Function), "no box opened")
+        Return text
+    End Function
+
+    'Opens the 印刷メニュー from the cover form (a modal dialog that the cover form disposes).
+    Private Shared Function PrintMenu(f As frmHyoushi2, ByRef ar As IAsyncResult) As frmPrtDialog
+        ar = Ui.Start(Sub() C.Ctl(Of Button)(f, "btnPreview").PerformClick())
+        Return C.Opened(Of frmPrtDialog)()
+    End Function
+
+    'Goes through one document of 印刷プレビュー: its notice, the printer dialog (OK on the default printer), then the preview, whose
+    'document is rendered page by page (as the preview does) before the preview is closed. Returns the
+    'notice and the pages rendered.
+    Private Shared Function Preview(p As frmPrtDialog) As String
+        Dim notice As String = Box(p)
+        Dim pd = C.Ctl(Of PrintDialog)(p, "PrintDialog1")
+        Assert.True(C.Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot p))))
+        Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", C.ANY).GetValue(pd), Button).PerformClick())
+        Dim d = C.Opened(Of PrintPreviewDialog)()
+        Dim pages As Integer
+        Dim ar = Ui.Start(Sub()
+                              Dim pc As New PreviewPrintController
+                              d.Document.PrintController = pc
+                              d.Document.Print()
+                              d.Document.PrintController = Nothing
+                              pages = pc.GetPreviewPageInfo().Length
+                          End Sub)
+        Ui.Finish(ar)
+        Ui.Run(Sub() d.DialogResult = DialogResult.Cancel)
+        Return notice & pages
+    End Function
+
+    Private Shared Sub Check(p As frmPrtDialog, ParamArray names() As String)
+        Ui.Run(Sub()
+                   For Each n In {"chkHYOSHI", "chkKAGAMI", "CHKKOUJI", "CHKSHOSAI", "rbBETSU", "rbLastKadd"}
+                       Dim x = C.Ctl(Of Object)(p, n)
+                       If TypeOf x Is CheckBox Then CType(x, CheckBox).Checked = names.Contains(n) Else CType(x, RadioButton).Checked = names.Contains(n)
+                   Next
+               End Sub)
     End Sub
 
     <Fact>
@@ -106,6 +162,33 @@ Public Class ClientCoverPrintTests
             Assert.StartsWith("現在の内容をクリア", Ui.Answer(DialogResult.Yes))
             Ui.Finish(ar)
             Assert.Equal({"", "", "0"}, Ui.Run(Function() {C.Ctl(Of TextBox)(f, "txtTSAKI").Text, C.Ctl(Of TextBox)(f, "txtNEBIKI").Text, kingaku.Text}))
+        Finally
+            C.Finish(mdi)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub PrintMenuPreviewsTheCoverTheWorkItemsAndTheDetailsFromTheirLayouts()
+        Dim mdi = C.Start("HP01")
+        Try
+            Dim f = Covers(mdi, "HP01")
+            C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), "甲商事")
+            Dim ar As IAsyncResult = Nothing
+            Dim p = PrintMenu(f, ar)
+            'The cover with its letter (two pages), the work items, and the details in one frame.
+            Check(p, "chkHYOSHI", "chkKAGAMI", "CHKKOUJI", "CHKSHOSAI", "rbLastKadd")
+            Dim run = Ui.Start(Sub() C.Ctl(Of Button)(p, "btnPreview").PerformClick())
+            Assert.Equal("表紙を印刷します。2", Preview(p))
+            Assert.Equal("工事項目を印刷します。1", Preview(p))
+            Assert.Equal("見積り明細を印刷します。1", Preview(p))
+            Ui.Finish(run)
+            'The cover alone, and the details with the separately aggregated costs in their own frame.
+            Check(p, "chkHYOSHI", "CHKSHOSAI", "rbBETSU")
+            run = Ui.Start(Sub() C.Ctl(Of Button)(p, "btnPreview").PerformClick())
+            Assert.Equal("表紙を印刷します。1", Preview(p))
+            Assert.Equal("見積り明細を印刷します。1", Preview(p))
+            Ui.Finish(run)
+            C.Click(C.Ctl(Of Button)(p, "btnClose"))
+            Ui.Finish(ar)
         Finally
             C.Finish(mdi)
         End Try

@@ -640,9 +640,9 @@ Partial Module pubModule
                     ShosaiDT.ImportRow(dr1(cnt))
                 Next
                 dr1 = dtShosai.Select("HOJOMODE<>'M'", "KID,VIEWNO") '補助のみ抽出
+                ' ImportRow fills only the columns HOJODT already has, so it takes the schema first.
+                If HOJODT.Columns.Count = 0 Then HOJODT = dtShosai.Clone
                 For cnt = 0 To dr1.Length - 1
-                    ' ImportRow fills only the columns HOJODT already has, so the caller must pass
-                    ' it with the schema.
                     HOJODT.ImportRow(dr1(cnt))
                 Next
             Case _ShuKeiMode.D
