@@ -93,7 +93,8 @@ Public Class frmGAICHU_NIPPO
             Dim sagyoName As String = ""
             sagyoName = DataGridView1.Rows(e.RowIndex).Cells("NAMAE").Value
             If pubModule.PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.削除, "", "", "システムID：" & id, sagyoName) = Windows.Forms.DialogResult.Yes Then
-
+                dt = pubModule.QueryDTData("DELETE GNIPPO WHERE AUTONO=" & id, msg)
+                GetNIPPODATA()
             End If
         End If
     End Sub
