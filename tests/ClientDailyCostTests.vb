@@ -125,4 +125,67 @@ Public Class ClientDailyCostTests
             ClientFormsTests.Finish(mdi)
         End Try
     End Sub
+    'A project with one estimate line (石膏ボード under 内装材/ボード類), its daily reports in this month's
+    'and last month's NIPPO tables, and a subcontract (GAICHU) line, as the forms would have stored them.
+    Private Shared Sub CostProject(id As String)
+        Dim err As String = ""
+        If Sql("SELECT BUNRUI WHERE ROOTNO='301'").Rows.Count = 0 Then
+            Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE) VALUES ('301','','','内装材','')")
+            Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE) VALUES ('','301','001','','ボード類')")
+        End If
+        SetVar("_dtBUNRUI", Sql("SELECT BUNRUI WHERE AUTONO>0"))
+        Sql("CREATE MITU_" & id & "-1 KID,ROOTNO,BUNRUICD,ZID,NAMAE,KIKAKU,SURYO,TANI,TANKA,KINGAKU,VIEWTANKA,VIEWKINGAKU,VIEWNO,BIKOU,HOJOMODE,TMPNO,RITSU,GENKA,GENKAR,URINE,URINER,SSURYO,SURYOR,PLUSTANKA,SHAIN,DELMARK,YOBI1,YOBI2,CHG,INDATE,UDATE,RO,BU,HO,H1,H2,H3,ROWNO")
+        Sql("INSERT MITU_" & id & "-1 (KID,ZID,NAMAE,HOJOMODE) VALUES ('KK','01','内装工事','KK')", err)
+        Assert.Equal("OK", err)
+        Sql("INSERT MITU_" & id & "-1 (KID,ROOTNO,BUNRUICD,ZID,NAMAE,SURYO,TANI,TANKA,HOJOMODE,GENKAR,URINER,SURYOR,ROWNO,VIEWNO) VALUES ('01','301','001','Z0301','石膏ボード','10','枚','1000','M','0.8','1.2','1','1','1')", err)
+        Assert.Equal("OK", err)
+        For Each mo In {Now, Now.AddMonths(-1)}
+            Dim t As String = "NIPPO_" & mo.ToString("yyMM")
+            Sql("SELECT " & t & " WHERE AUTONO=0", err)
+            If err.Contains("ERR051") Then Sql("CREATE " & t & " YMD,MODE,KENMEIID,KENMEIEDA,KENMEI,TANTO,ZID,NAMAE,KIKAKU,SURYO,TANI,TANKA,SAGYOS,SAGYOE,SAGYOT,SHIIRE,ROOTNO,BUNRUICD,KID,INDATE,UDATE")
+        Next
+        Dim ymd As String = Now.ToString("yyyyMM") & "01"
+        Sql("INSERT NIPPO_" & Now.ToString("yyMM") & " (YMD,MODE,KENMEIID,KENMEIEDA,KENMEI,TANTO,NAMAE,SURYO,TANI,TANKA,ROOTNO,BUNRUICD,KID,SHIIRE) VALUES ('" & ymd & "','Z:材料・作業','" & id & "','1','原価邸','T01:日報太郎','石膏ボード','12','枚','900','301','001','01','G01:山田工務店')", err)
+        Assert.Equal("OK", err)
+        Sql("INSERT NIPPO_" & Now.ToString("yyMM") & " (YMD,MODE,KENMEIID,KENMEIEDA,KENMEI,TANTO,NAMAE,SURYO,TANI,TANKA,SAGYOS,SAGYOE,SAGYOT) VALUES ('" & ymd & "','T:作業時間','" & id & "','1','原価邸','T01:日報太郎','作業時間','8','時間','2500','8:00','16:00','8')", err)
+        Sql("INSERT NIPPO_" & Now.AddMonths(-1).ToString("yyMM") & " (YMD,MODE,KENMEIID,KENMEIEDA,KENMEI,TANTO,NAMAE,SURYO,TANI,TANKA,SAGYOS,SAGYOE,SAGYOT) VALUES ('" & Now.AddMonths(-1).ToString("yyyyMM") & "02','T:作業時間','" & id & "','1','原価邸','T01:日報太郎','作業時間','4','時間','2500','8:00','12:00','4')", err)
+        Sql("SELECT GAICHU WHERE AUTONO=0", err)
+        If err.Contains("ERR051") Then Sql("CREATE GAICHU KENMEIID,EDA,ROOTNO,BUNRUICD,NAMAE,KIKAKU,GAICHUCD,GAICHU,SURYO,TANKA,BIKOU,YOBI1,YOBI2,CHG,DELMARK,INDATE,UDATE")
+        Sql("INSERT GAICHU (KENMEIID,EDA,ROOTNO,BUNRUICD,NAMAE,GAICHUCD,GAICHU,SURYO,TANKA) VALUES ('" & id & "','1','301','001','石膏ボード','G01','山田工務店','1','5000')", err)
+        Assert.Equal("OK", err)
+    End Sub
+
+    Private Shared Function Rows(g As DataGridView, ParamArray cols() As String) As String()
+        Return Ui.Run(Function() CType(g.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", cols.Select(Function(c) r(c).ToString))).ToArray())
+    End Function
+
+    <Fact>
+    Public Sub GenkaShowsBudgetActualsAndDifferenceByGrouping()
+        Dim mdi = ClientFormsTests.Start("KC01", True)
+        Try
+            CostProject("KC01")
+            Menu(mdi, "ToolStripButton4")
+            Dim f = Opened(Of frmGENKA_JIKKO)()
+            Dim g = Ctl(Of DataGridView)(f, "DataGridView1")
+            Dim cols = {"NAMAE", "GENKA", "MITUMORI", "NIPPO", "GAICHUKINGAKU", "SA"}
+            '見積原価, 提出金額, 完成工事原価 (this month's reports), 外注金額 and 差額, by 大分類, 小分類, then 全明細.
+            Dim expect = {"|8,000|12,000|10,800|5,000|1,200", "|0|0|20,000|0|▲20,000"}
+            Assert.Equal({"内装材" & expect(0), "労務費" & expect(1)}, Rows(g, cols))
+            Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup2").Checked = True)
+            Click(Ctl(Of Button)(f, "btnSTART"))
+            Assert.Equal({"ボード類" & expect(0), "労務費" & expect(1)}, Rows(g, cols))
+            Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup3").Checked = True)
+            Click(Ctl(Of Button)(f, "btnSTART"))
+            Assert.Equal({"石膏ボード" & expect(0), "作業時間" & expect(1)}, Rows(g, cols))
+
+            '別月データ取得 from last month adds that month's reports.
+            Ui.Run(Sub() Ctl(Of DateTimePicker)(f, "dtpSTART").Value = Now.AddMonths(-1))
+            Click(Ctl(Of Button)(f, "btnNIPPO"))
+            Assert.Equal({"石膏ボード" & expect(0), "作業時間|0|0|30,000|0|▲30,000"}, Rows(g, cols))
+            Assert.Equal("-32,800", Ui.Run(Function() Ctl(Of Label)(f, "lblSA_TOTAL").Text))
+        Finally
+            Ui.Run(Sub() Application.OpenForms.OfType(Of frmGENKA_JIKKO)().ToList().ForEach(Sub(x) x.Close()))
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
 End Class

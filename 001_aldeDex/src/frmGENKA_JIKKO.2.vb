@@ -54,12 +54,11 @@ Partial Public Class frmGENKA_JIKKO
     '初期ロード関数
     Private Sub InitOriginal()
 
-        ' Clear removes rows only. The Columns.Add calls below would throw on a second run against
-        ' the same tables, so this must run once per form.
-        dtL.Clear() '大分類
-        dtS.Clear() '小分類
-        dtM.Clear() '名前
-        _dtMain.Clear()
+        ' Rows and columns are both cleared, so that 件名変更 and 別月データ取得 can run this again.
+        dtL.Clear() : dtL.Columns.Clear() '大分類
+        dtS.Clear() : dtS.Columns.Clear() '小分類
+        dtM.Clear() : dtM.Columns.Clear() '名前
+        _dtMain.Clear() : _dtMain.Columns.Clear()
 
         '一覧作成
         dtL.Columns.Add("ROOTNO")
@@ -88,10 +87,6 @@ Partial Public Class frmGENKA_JIKKO
 
 
         Try
-            ' Sets the first day of the current month at noon, parsed from text with the current
-            ' culture.
-            dtpSTART.Value = (Now.ToString("yyyy/MM") & "/01 12:00:00")
-            dtpEND.Value = Now
             GetKenmeiData()
             ' The order matters here. BindKK is built from the estimate table, and retViewDT then
             ' replaces that table using it, before the three loads and setData_ctrl read it.
@@ -519,6 +514,10 @@ Partial Public Class frmGENKA_JIKKO
         dlg.Refresh()
         ' Init must come first because InitOriginal loads data for the project that Init sets.
         Call Init()
+        ' Sets the first day of the current month at noon, parsed from text with the current
+        ' culture. 別月データ取得 then reads the months the user picks.
+        dtpSTART.Value = (Now.ToString("yyyy/MM") & "/01 12:00:00")
+        dtpEND.Value = Now
         Call InitOriginal()
         dlg.Close()
     End Sub

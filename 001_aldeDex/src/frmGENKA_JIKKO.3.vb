@@ -59,6 +59,7 @@ Partial Public Class frmGENKA_JIKKO
             SQLtxt = SQLtxt & " WHERE KENMEIID='" & txtKenmeiID.Text & "' AND KENMEIEDA='" & txtKENMEIEDA.Text & "'"
             SQLtxt = SQLtxt & " ORDER BY YMD"
             dtWork = QueryDTData(SQLtxt, N2)
+            dtWork.PrimaryKey = Nothing 'AUTONO repeats across the months: every month's rows are kept
             If _dtNIPPO.Rows.Count > 0 Then
                 _dtNIPPO.Merge(dtWork)
             Else
@@ -234,7 +235,7 @@ Partial Public Class frmGENKA_JIKKO
                 '「作業時間」をトラップしない
                 If ROOTNO.Substring(0, 2) = "90" Or ROOTNO.Substring(0, 2) = "99" Or ROOTNO = "NOID" Then
                 Else
-                    COT2 = dtKK.Select("KENMEIID='" & _KENMEIID & "' AND EDA='" & _KENMEIEDA & "' AND IID='" & KID & "'")
+                    COT2 = dtKK.Select("IID='" & KID & "'")
                     If COT2.Length > 0 Then
                         KNAME = COT2(0).Item("NAMAE").ToString
                     End If
@@ -277,6 +278,7 @@ Partial Public Class frmGENKA_JIKKO
 
             'メインデータテーブルへの格納
             Dim flgkid As String = dtData.Rows(i).Item("AUTONO").ToString
+            If MODEs = GETMODES.NIPPO Then flgkid = dtData.Rows(i).Item("YMD").ToString & flgkid 'AUTONO repeats across the months' tables
             Dim TABLENAME As String = ""
             Select Case MODEs
                 Case GETMODES.NIPPO
