@@ -188,4 +188,83 @@ Public Class ClientDailyCostTests
             ClientFormsTests.Finish(mdi)
         End Try
     End Sub
+    'Reports of the employee T01 on the 28th two months ago (work time of one project, material of
+    'another from a supplier) and on the 1st of last month: a range over two monthly NIPPO tables.
+    <Fact>
+    Public Sub ShukinTotalsOverTwoMonthsAndPrintsTheAttendanceList()
+        Dim mdi = ClientFormsTests.Start("KS01", True)
+        Try
+            Dim d1 = New Date(Now.AddMonths(-2).Year, Now.AddMonths(-2).Month, 28)
+            Dim d2 = New Date(Now.AddMonths(-1).Year, Now.AddMonths(-1).Month, 1)
+            Dim cols As String = " (YMD,MODE,KENMEIID,KENMEIEDA,KENMEI,TANTO,NAMAE,SURYO,TANKA,SAGYOS,SAGYOE,SAGYOT,SHIIRE) VALUES ('"
+            For Each v In {d1.ToString("yyyyMMdd") & "','T:作業時間','KS01','1','集計邸','T01:日報太郎','作業時間','8','2000','7:30','17:30','8','",
+                           d1.ToString("yyyyMMdd") & "','Z:材料・作業','KS02','1','別件邸','T01:日報太郎','生コン','3','5000','','','','S01:東邦建材",
+                           d2.ToString("yyyyMMdd") & "','T:作業時間','KS01','1','集計邸','T01:日報太郎','作業時間','4','1000','8:00','12:00','4','"}
+                Dim t As String = "NIPPO_" & v.Substring(2, 4)
+                Dim err As String = ""
+                Sql("SELECT " & t & " WHERE AUTONO=0", err)
+                If err.Contains("ERR051") Then Sql("CREATE " & t & " YMD,MODE,KENMEIID,KENMEIEDA,KENMEI,TANTO,ZID,NAMAE,KIKAKU,SURYO,TANI,TANKA,SAGYOS,SAGYOE,SAGYOT,SHIIRE,ROOTNO,BUNRUICD,KID,INDATE,UDATE")
+                Sql("INSERT " & t & cols & v & "')", err)
+                Assert.Equal("OK", err)
+            Next
+            Menu(mdi, "ToolStripMenuItemNippouHOSEI")
+            Dim f = Child(Of frmSHUKIN)(mdi)
+            Dim run = Ctl(Of Button)(f, "btnSTART")
+            Ui.Run(Sub()
+                       Ctl(Of DateTimePicker)(f, "dtpSTART").Value = d1
+                       Ctl(Of DateTimePicker)(f, "dtpEND").Value = d1.AddDays(-1)
+                   End Sub)
+            Assert.Equal("日付の範囲を確認してください。", ClickBox(run))
+            Ui.Run(Sub() Ctl(Of DateTimePicker)(f, "dtpEND").Value = d2)
+
+            '集計表示実行: 総作業費用 and 総作業時間 by day, employee, supplier and project.
+            Dim totals = Function(rb As String) As String()
+                             Ui.Run(Sub() Ctl(Of RadioButton)(f, rb).Checked = True)
+                             Click(run)
+                             Return Rows(Ctl(Of DataGridView)(f, "dgSHUKEI2"), "KEY", "TOTAL", "TOTALTIME").OrderBy(Function(x) x).ToArray()
+                         End Function
+            Assert.Equal({d1.ToString("yyyyMMdd") & "|7000|8", d2.ToString("yyyyMMdd") & "|1000|4"}, totals("rbDay"))
+            Assert.Equal({"T01:日報太郎|8000|12"}, totals("rbSHAIN"))
+            Assert.Equal({"|3000|12", "S01:東邦建材|5000|"}, totals("rbSHIIRE"))
+            Assert.Equal({"(KS01-1)集計邸|3000|12", "(KS02-1)別件邸|5000|"}, totals("rbKENMEI"))
+
+            '出勤リスト印刷 of the start month, from the layout beside the exe wherever the client was started.
+            Dim cwd As String = Environment.CurrentDirectory
+            Environment.CurrentDirectory = Path.GetTempPath()
+            Dim since As Date = Date.UtcNow.AddSeconds(-1)
+            Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnPRT").PerformClick())
+            Try
+                Assert.Equal(d1.Month & "月分の全社員の出勤リストを発行します。よろしいですか？", Ui.Answer(DialogResult.Yes))
+                Dim pd = Ctl(Of PrintDialog)(f, "PrintDialog1")
+                Assert.True(Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible))))
+                Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", ANY).GetValue(pd), Button).PerformClick())
+                Dim d = Opened(Of PrintPreviewDialog)()
+                'The preview's pages, rendered as the preview renders them, from the layout's rows.
+                Dim pc As New PreviewPrintController
+                Ui.Run(Sub() d.Document.PrintController = pc)
+                Ui.Finish(Ui.Start(Sub() d.Document.Print()))
+                Assert.Equal((CType(GetVar("_dtSHAIN"), DataTable).Rows.Count + 4) \ 5, pc.GetPreviewPageInfo().Length)
+                Assert.Equal(36, Field(Of DataTable)(f, "dtFILE").Rows.Count)
+                'Its 印刷 sends them to the printer.
+                Ui.Run(Sub() d.Document.PrintController = New StandardPrintController)
+                Ui.Finish(Ui.Start(Sub() d.Document.Print()))
+                Ui.Run(Sub() d.DialogResult = DialogResult.Cancel)
+                Ui.Finish(ar)
+            Finally
+                Environment.CurrentDirectory = cwd
+            End Try
+            Dim text As String = ""
+            Assert.True(Until(Function()
+                                  For Each pdf In {Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF"), "/var/spool/cups-pdf/ANONYMOUS"}.Where(Function(x) Directory.Exists(x)).SelectMany(Function(x) Directory.GetFiles(x, "*.pdf")).Where(Function(x) File.GetLastWriteTimeUtc(x) >= since)
+                                      Dim pt = Process.Start(New ProcessStartInfo("pdftotext", pdf & " -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                                      text = pt.StandardOutput.ReadToEnd()
+                                      pt.WaitForExit()
+                                      If text.Contains("日報太郎") Then Return True
+                                  Next
+                                  Return False
+                              End Function), "no attendance list reached the printer")
+        Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
 End Class

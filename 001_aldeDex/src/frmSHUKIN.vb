@@ -108,13 +108,14 @@ Public Class frmSHUKIN
         Dim TDATE As Date = dtpSTART.Value
         _dtNIPPO.Clear()
         _dtNIPPO.Columns.Clear()
-        Do While TDATE <= dtpEND.Value
+        Do While TDATE.ToString("yyyyMM") <= dtpEND.Value.ToString("yyyyMM")
             Dim ERRNO As String = ""
             Dim SQL As String = ""
             Dim dtTMP As New DataTable
             Dim YM As String = "NIPPO_" & TDATE.ToString("yyMM")
             SQL = "SELECT " & YM & " WHERE AUTONO>0 ORDER BY YMD"
             dtTMP = QueryDTData(SQL, ERRNO)
+            dtTMP.PrimaryKey = Nothing 'AUTONO repeats across the months: every month's rows are kept
             ' Until a month returns rows, each result replaces the table outright, so the schema
             ' comes from the first month with data. Later months are merged into it.
             If _dtNIPPO.Rows.Count > 0 Then
@@ -503,8 +504,8 @@ Public Class frmSHUKIN
     Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.BeginPrint
         '印刷の前に必要設定データを取り出す
         TantoCnt = 0
-        ' The path is relative, so the layout file is looked up in the current working directory.
-        Dim LDFILE As String = "SHUKKIN.txt"
+        ' The layout file ships beside the exe.
+        Dim LDFILE As String = Application.StartupPath & "\SHUKKIN.txt"
 
         If File.Exists(LDFILE) = False Then
             PTS.ShowMsg(MsgType.ERR, "出勤リスト印刷用情報ファイルが見つかりません。", "印刷エラー", "", "")
