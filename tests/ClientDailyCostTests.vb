@@ -18,8 +18,8 @@ Public Class ClientDailyCostTests
                         End Sub)
     End Function
 
-    Private Shared Function Col(q As String, name As String) As String()
-        Return Sql(q).Rows.Cast(Of DataRow)().Select(Function(r) r(name).ToString).ToArray()
+    Private Shared Function Col(q As String, ParamArray names() As String) As String()
+        Return Sql(q).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", names.Select(Function(n) r(n).ToString))).ToArray()
     End Function
 
     <Fact>
@@ -264,6 +264,42 @@ Public Class ClientDailyCostTests
                                   Return False
                               End Function), "no attendance list reached the printer")
         Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub GenkaSavesFreeInformationFromTheFormAndTheGrid()
+        Dim mdi = ClientFormsTests.Start("KC02", True)
+        Try
+            CostProject("KC02")
+            Menu(mdi, "ToolStripButton4")
+            Dim f = Opened(Of frmGENKA_JIKKO)()
+            Dim add = Ctl(Of Button)(f, "btnKIJI_ADD")
+            Assert.Equal("登録する分類を選択してください。", ClickBox(add))
+            Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup3").Checked = True)
+            Click(Ctl(Of Button)(f, "btnSTART"))
+
+            'フリー情報登録 of the second line (作業時間): 実行予算額, 増減 and a note.
+            Ui.Run(Sub() Ctl(Of ComboBox)(f, "cmbBUNRUI2").SelectedItem = "作業時間")
+            SetText(Ctl(Of TextBox)(f, "txtYGAIF"), "25000")
+            SetText(Ctl(Of TextBox)(f, "txtYGAIB"), "22000")
+            SetText(Ctl(Of TextBox)(f, "txtZOGEN"), "-3000")
+            SetText(Ctl(Of TextBox)(f, "txtKIJI"), "応援1名")
+            Dim ar = Ui.Start(Sub() add.PerformClick())
+            Assert.StartsWith("登録分類データにフリー入力のデータを登録します。", Ui.Answer(DialogResult.Yes))
+            Assert.Equal("登録しました。", Ui.Answer())
+            Ui.Finish(ar)
+            Dim q As String = "SELECT JK_KIJI WHERE KENMEIID='KC02' ORDER BY AUTONO"
+            Assert.Equal({"8000|8000|作業時間|25000|22000|-3000|応援1名"}, Col(q, "ROOTNO", "BUNRUICD", "NAMAE", "JIKKO1", "JIKKO2", "ZOGEN", "KIJI"))
+
+            'Editing a cell of the grid saves its line (石膏ボード) too; 表示 shows what is saved.
+            Dim g = Ctl(Of DataGridView)(f, "DataGridView1")
+            Ui.Run(Sub() g.Rows(0).Cells("BIKOU").Value = "搬入済")
+            Assert.Equal({"8000|8000|作業時間|25000|22000|-3000|応援1名", "301|001|石膏ボード||||搬入済"}, Col(q, "ROOTNO", "BUNRUICD", "NAMAE", "JIKKO1", "JIKKO2", "ZOGEN", "KIJI"))
+            Click(Ctl(Of Button)(f, "btnSTART"))
+            Assert.Equal({"石膏ボード|||搬入済", "作業時間|25,000|22,000|応援1名"}, Rows(g, "NAMAE", "JIKKO1", "JIKKO2", "BIKOU"))
+        Finally
+            Ui.Run(Sub() Application.OpenForms.OfType(Of frmGENKA_JIKKO)().ToList().ForEach(Sub(x) x.Close()))
             ClientFormsTests.Finish(mdi)
         End Try
     End Sub

@@ -106,12 +106,15 @@ Partial Public Class frmGENKA_JIKKO
         End Try
     End Sub
 
+    Private _dtKIJIKEY As New DataTable
+
     ''' <summary>
     ''' Rebuilds the item combo from _dtMain with one entry per distinct key of the current
     ''' grouping, in first-seen order. Afterwards nothing is selected and the note box is cleared.
     ''' </summary>
     Private Sub SetKIJI_CMB()
         Dim tDT As New DataTable
+        _dtKIJIKEY = tDT 'the key of each combo item, in the combo's (and the grid's) order
         tDT.Columns.Add("ROOTNO")
         tDT.Columns.Add("BUNRUICD")
         tDT.Columns.Add("NAMAE")

@@ -328,7 +328,7 @@ Partial Public Class frmGENKA_JIKKO
             sErr = ""
             dt = New DataTable
             WHERE = ""
-            dr = _dtMain.Rows(IDX)
+            dr = _dtKIJIKEY.Rows(IDX)
             ROOTNO = ""
             BUNRUICD = ""
             NAMAE = ""
@@ -439,8 +439,7 @@ Partial Public Class frmGENKA_JIKKO
 
         IDX = cmbBUNRUI2.SelectedIndex
 
-        ' The combo index doubles as the row index into _dtMain and the grid, so the combo items
-        ' must follow the grid's row order.
+        ' The combo index is also the grid's row index: the combo items follow the grid's row order.
         If ADD_Data(IDX, txtKIJI.Text, txtYGAIF.Text, txtYGAIB.Text, txtZOGEN.Text) = True Then
             '登録成功！
             isValueChg = True
@@ -600,8 +599,8 @@ Partial Public Class frmGENKA_JIKKO
         ZG = DataGridView1.Rows(e.RowIndex).Cells("ZOGEN").Value.ToString
         BK = DataGridView1.Rows(e.RowIndex).Cells("BIKOU").Value.ToString
 
-        ' Editing any cell saves all four values of the row, using the grid row index as the
-        ' _dtMain index.
+        ' Editing any cell saves all four values of the row, under the key of the combo item with
+        ' the grid row's index.
         Call ADD_Data(i, BK, JK1, JK2, ZG)
 
         isValueChg = False
