@@ -57,8 +57,9 @@ Public Class ClientMastersTests
         Return text
     End Function
 
-    Private Shared Function Column(q As String, col As String) As String()
-        Return Sql(q).Rows.Cast(Of DataRow)().Select(Function(r) r(col).ToString).ToArray()
+    'The values of the columns cols, joined, of each row that the query answers.
+    Private Shared Function Column(q As String, ParamArray cols() As String) As String()
+        Return Sql(q).Rows.Cast(Of DataRow)().Select(Function(r) String.Concat(cols.Select(Function(c) r(c).ToString))).ToArray()
     End Function
 
     'A labour-rate category (BUNRUI under OYAID 900), as 材料マスター registers it, for diaROUMU's combo.
@@ -258,7 +259,7 @@ Public Class ClientMastersTests
             ClickAbove(f, Ctl(Of Button)(f, "btnROOTADD"), DialogResult.Yes)
             SetText(Ctl(Of TextBox)(f, "txtROOTNAME"), "外装材")
             Assert.StartsWith("登録済みデータの「102 外装」を", ClickAbove(f, Ctl(Of Button)(f, "btnROOTADD"), DialogResult.Yes))
-            Assert.Equal({"内装材", "外装材"}, Column("SELECT BUNRUI WHERE OYAID='' AND AUTONO>0 ORDER BY ROOTNO", "OYANAME").Where(Function(n) n.EndsWith("装材")).ToArray())
+            Assert.Equal({"101内装材", "102外装材"}, Column("SELECT BUNRUI WHERE OYAID='' AND AUTONO>0 ORDER BY ROOTNO", "ROOTNO", "OYANAME").Where(Function(n) n.StartsWith("10")).ToArray())
 
             Dim roots = Ctl(Of ListBox)(f, "lstROOT")
             Ui.Run(Sub() ListPick(roots, "101:"))
