@@ -164,7 +164,7 @@ Public Class ClientEstimateTests
     End Sub
 
     Private Shared Function Cells(g As DataGridView, col As String) As String()
-        Return Ui.Run(Function() g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(col).Value)).ToArray())
+        Return Ui.Run(Function() g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(col).Value.ToString).ToArray())
     End Function
 
     <Fact>
@@ -216,6 +216,62 @@ Public Class ClientEstimateTests
             Done(sk)
             Assert.Equal({"05:外構工事"}, Ui.Run(Function() Ctl(Of ComboBox)(f, "cmbKOJIKOUMOKU").Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
             Assert.Equal("KA02", Ctl(Of TextBox)(f, "txtKenmeiID").Text)
+        Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub GaichuShowsByCategoryRegistersABudgetAndItsFilesSelectsAndChangesProject()
+        Dim mdi = ClientFormsTests.Start("KG01")
+        Try
+            Seed("KG01")
+            Lines("KG01")
+            Sql("INSERT TSAKIM (IID,NAMAE,GAICHU) VALUES ('G901','左官工業','1')")
+            SetVar("_dtTSAKIM", Sql("SELECT TSAKIM WHERE AUTONO>0 ORDER BY IID"))
+            Menu(mdi, "tsmGAICHU_MITU")
+            Dim f = Child(Of frmGAICHU_MITU)(mdi)
+            Dim g = Ctl(Of DataGridView)(f, "DataGridView1")
+            '表示 by 大分類, 小分類 and 全明細.
+            Assert.Equal({"内装材"}, Cells(g, "OYANAME"))
+            Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup2").Checked = True)
+            Click(Ctl(Of Button)(f, "btnSTART"))
+            Assert.Equal({"ボード"}, Cells(g, "OYANAME"))
+            Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup3").Checked = True)
+            Click(Ctl(Of Button)(f, "btnSTART"))
+            Assert.Equal({"石膏ボード", "ケイカル板"}, Cells(g, "NAMAE"))
+            Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup1").Checked = True)
+
+            Dim reg = Ctl(Of Button)(f, "btnGAICHU")
+            Assert.Equal("外注名称を選択してください。", ClickBox(reg))
+            Pick(Ctl(Of ComboBox)(f, "cmbGAICHU"), "G901:")
+            Assert.Equal("金額を入力してください。", ClickBox(reg))
+            SetText(Ctl(Of TextBox)(f, "txtGAICHU"), "5000")
+            SetText(Ctl(Of TextBox)(f, "txtMITU_File"), "/tmp/mitu.pdf")
+            SetText(Ctl(Of TextBox)(f, "txtCHUMON_File"), "/tmp/chumon.pdf")
+            Dim ar = Ui.Start(Sub() reg.PerformClick())
+            Assert.StartsWith("分類データに外注名称と外注金額を登録します。", Ui.Answer(DialogResult.Yes))
+            Assert.Equal("登録しました", Ui.Answer())
+            Ui.Finish(ar)
+            Assert.Equal({"0:0:G901:左官工業::/tmp/mitu.pdf:/tmp/chumon.pdf", "401:-:G901:左官工業:5000::"}, Rows("SELECT GAICHU WHERE KENMEIID='KG01' ORDER BY ROOTNO", "ROOTNO", "BUNRUICD", "GAICHUCD", "GAICHU", "TANKA", "YOBI1", "YOBI2"))
+            'The 大分類 view shows the budget beside the category's estimate.
+            Assert.Equal({"左官工業:5,000"}, Ui.Run(Function() g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("GAICHU").Value.ToString & ":" & r.Cells("TANKA").Value.ToString).ToArray()))
+            '選択 loads a saved budget row back into the fields.
+            SetText(Ctl(Of TextBox)(f, "txtGAICHU"), "")
+            GridClick(Ctl(Of DataGridView)(f, "dgGAICHU"), "SEL", 0)
+            Assert.Equal("5,000", Ctl(Of TextBox)(f, "txtGAICHU").Text)
+            '別件名選択
+            Sql("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('KG02','1','別外注邸')")
+            ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnKenmei").PerformClick())
+            Dim sk = Opened(Of frmSelectKenmei)()
+            Ui.Run(Sub()
+                       Dim l = Ctl(Of ListBox)(sk, "ListBox1")
+                       l.SelectedIndex = l.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString.StartsWith("KG02-1:"))
+                   End Sub)
+            Click(Ctl(Of Button)(sk, "btnNext"))
+            Ui.Finish(ar)
+            Done(sk)
+            Assert.Equal("KG02", Ctl(Of TextBox)(f, "txtKenmeiID").Text)
+            Assert.Equal(0, Ui.Run(Function() Ctl(Of DataGridView)(f, "dgGAICHU").Rows.Count))
         Finally
             ClientFormsTests.Finish(mdi)
         End Try

@@ -450,7 +450,7 @@ Public Class frmGAICHU_MITU
                             tTANKA += CDec(pubModule.PTS.CKanmaI(dt.Rows(ic)("TANKA").ToString))
                             If ic = 0 Then
                                 dtGRP.Rows(ir)("TANKA") = pubModule.PTS.CKanmaI(dt.Rows(ic)("TANKA").ToString)
-                                dtGRP.Rows(ir)("GAICHU") = pubModule.PTS.CKanmaI(dt.Rows(ic)("GAICHU").ToString)
+                                dtGRP.Rows(ir)("GAICHU") = dt.Rows(ic)("GAICHU").ToString
                             Else
                                 ' Each subcontractor after the first gets its own row, holding
                                 ' only names, keys, TANKA and GAICHU. GENKA, MITUMORI and SA stay
@@ -458,7 +458,7 @@ Public Class frmGAICHU_MITU
                                 ' in the grid.
                                 Dim dr2X As DataRow = dtGRP.NewRow
                                 dr2X("TANKA") = pubModule.PTS.CKanmaI(dt.Rows(ic)("TANKA").ToString)
-                                dr2X("GAICHU") = pubModule.PTS.CKanmaI(dt.Rows(ic)("GAICHU").ToString)
+                                dr2X("GAICHU") = dt.Rows(ic)("GAICHU").ToString
                                 Select Case MyMode
                                     Case MODES.DAI_VIEW
                                         dr2X("OYANAME") = dtGRP.Rows(ir)("OYANAME").ToString
