@@ -276,4 +276,63 @@ Public Class ClientEstimateTests
             ClientFormsTests.Finish(mdi)
         End Try
     End Sub
+    <Fact>
+    Public Sub EstimateEntryBigGridHandsEditsBackPreviewsDetailsAndChangesProject()
+        Dim mdi = ClientFormsTests.Start("KE02")
+        Try
+            Seed("KE02")
+            Lines("KE02")
+            SetVar("_dtJISHA", Sql("SELECT JISHAM WHERE IID='001'"))
+            Dim est = Estimate(mdi)
+            Dim mitu = Ctl(Of DataGridView)(est, "dgMITU")
+            '拡大グリッド表示: a name edited there comes back to the estimate's grid with 修正を反映.
+            Click(Ctl(Of Button)(est, "Button6"))
+            Dim dg = Opened(Of frmDG)()
+            Ui.Run(Sub() Ctl(Of DataGridView)(dg, "dgMITU").Rows(1).Cells("NAMAE").Value = "ケイカル板（耐火）")
+            Assert.Equal("データを更新しました。", ClickBox(Ctl(Of Button)(dg, "btnADD")))
+            Assert.Equal({"石膏ボード", "ケイカル板（耐火）"}, Cells(mitu, "NAMAE"))
+            Click(Ctl(Of Button)(dg, "btnClose"))
+            Done(dg)
+
+            '簡易プレビュー: the details page, from MITSUT.txt, as the preview renders it.
+            Dim ar = Ui.Start(Sub() Ctl(Of Button)(est, "Button2").PerformClick())
+            Dim p = Opened(Of frmPrtDialog)()
+            Ui.Run(Sub() Ctl(Of CheckBox)(p, "CHKSHOSAI").Checked = True)
+            Dim ar2 = Ui.Start(Sub() Ctl(Of Button)(p, "btnPreview").PerformClick())
+            Assert.Equal("見積り明細を印刷します。", Ui.Answer())
+            Dim pd = Ctl(Of PrintDialog)(p, "PrintDialog1")
+            Assert.True(Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot p))))
+            Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", ANY).GetValue(pd), Button).PerformClick())
+            Dim pv = Opened(Of PrintPreviewDialog)()
+            Dim pages = Ui.Run(Function()
+                                   Dim pc As New Drawing.Printing.PreviewPrintController
+                                   pv.Document.PrintController = pc
+                                   pv.Document.Print()
+                                   pv.Document.PrintController = Nothing
+                                   Return pc.GetPreviewPageInfo().Length
+                               End Function)
+            Assert.Equal(1, pages)
+            Ui.Run(Sub() pv.DialogResult = DialogResult.Cancel)
+            Ui.Finish(ar2)
+            Click(Ctl(Of Button)(p, "btnClose"))
+            Ui.Finish(ar)
+
+            '件名変更 switches to another project and its work items.
+            Sql("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('KE03','1','変更先邸')")
+            Seed("KE03")
+            ar = Ui.Start(Sub() Ctl(Of Button)(est, "btnKenmei").PerformClick())
+            Dim sk = Opened(Of frmSelectKenmei)()
+            Ui.Run(Sub()
+                       Dim l = Ctl(Of ListBox)(sk, "ListBox1")
+                       l.SelectedIndex = l.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString.StartsWith("KE03-1:"))
+                   End Sub)
+            Click(Ctl(Of Button)(sk, "btnNext"))
+            Ui.Finish(ar)
+            Done(sk)
+            Assert.Equal({"KE03", "変更先邸"}, Ui.Run(Function() {Ctl(Of Label)(est, "lblKENMEIID").Text, Ctl(Of TextBox)(est, "txtKENMEI").Text}))
+            Assert.Empty(Cells(mitu, "NAMAE"))
+        Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
 End Class

@@ -313,6 +313,7 @@ Partial Public Class frmMITUMORI2
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         frmD = New frmDG
+        frmD.frmMAIN = Me
         frmD.DT = _dtMain
         Dim KID As String = "-"
         If ComboBox1.SelectedIndex >= 0 Then

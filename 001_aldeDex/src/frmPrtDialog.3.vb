@@ -93,12 +93,12 @@ Partial Public Class frmPrtDialog
             PTS.ShowMsg(PTSClass.MsgType.others, "見積り明細を印刷します。", "印刷処理", "", "")
             ' Same fallback as for KOUMOKU.
             If PrinterName_SHOSAI = "" Then PrinterName_SHOSAI = PrinterName_HYOUSHI
-            PrintDocument3.PrinterSettings.PrinterName = PrinterName_SHOSAI
             PrintDocument3.DefaultPageSettings.Margins.Bottom = 0
             PrintDocument3.DefaultPageSettings.Margins.Left = 0
             PrintDocument3.DefaultPageSettings.Margins.Right = 0
             PrintDocument3.DefaultPageSettings.Margins.Top = 0
             PrintDocument3.DefaultPageSettings.Landscape = True
+            PrintDocument3.PrinterSettings.PrinterName = PrinterName_SHOSAI
             PrintDocument3.PrinterSettings.DefaultPageSettings.Landscape = True
             Me.PrintDialog1.PrinterSettings = PrintDocument3.PrinterSettings
             PrintDialog1.PrinterSettings.DefaultPageSettings.Landscape = True
