@@ -188,20 +188,31 @@ Public Class ClientEstimateTests
                        g.Rows(1).Cells("URINER").Value = "1.2"
                    End Sub)
             Assert.StartsWith("データの修正・追加がありますがサーバーに登録していません。", ClickBox(Ctl(Of Button)(f, "btnClose"), DialogResult.No))
+            '諸経費・管理費: an overhead (9900) of 10% over the work (frmADD_Keihi); 再計算 prices it.
+            Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnBUNRUIADD").PerformClick())
+            Dim kh = Opened(Of frmADD_Keihi)()
+            Ui.Run(Sub()
+                       Dim r = CType(Ctl(Of DataGridView)(kh, "DataGridView1").DataSource, DataTable).Select("BUNRUICD='9900'")(0)
+                       r("CHK") = "1" : r("RITSU") = "10"
+                   End Sub)
+            Click(Ctl(Of Button)(kh, "btnADD"))
+            Ui.Finish(ar)
             Assert.Equal("計算処理が終了しました。", ClickBox(Ctl(Of Button)(f, "btnReCal")))
-            Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnADD").PerformClick())
+            ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnADD").PerformClick())
             Assert.StartsWith("掛率データをサーバーへ登録します。", Ui.Answer())
             Assert.StartsWith("データ登録完了です。" & vbCrLf & "最適化処理を実行しますか？", Ui.Answer(DialogResult.Yes))
             Assert.Equal("最適化終了です。", Ui.Answer())
             Ui.Finish(ar)
             Dim t = "SELECT MITU_KA01-1 WHERE HOJOMODE='M' AND (DELMARK IS NULL OR DELMARK='') ORDER BY AUTONO"
-            Assert.Equal({"石膏ボード:0.8:1", "ケイカル板:1:1.2"}, Rows(t, "NAMAE", "GENKAR", "URINER"))
+            Assert.Equal({"石膏ボード:0.8:1", "ケイカル板:1:1.2", "一般管理費:0.1:0.1"}, Rows(t, "NAMAE", "GENKAR", "URINER"))
+            'The overhead is saved as a line and as a work item.
+            Assert.Equal({"9900:9900:一般管理費:0.1:870", "KK::一般管理費::0.1"}, Rows("SELECT MITU_KA01-1 WHERE ZID='9900'", "KID", "BUNRUICD", "NAMAE", "URINER", "TANKA"))
             'The grid's 削除 marks a saved line deleted.
             ar = Ui.Start(Sub() GridClick(g, "DEL", 0))
             Ui.Answer(DialogResult.Yes)
             Assert.Equal("削除しました。", Ui.Answer())
             Ui.Finish(ar)
-            Assert.Equal({"ケイカル板"}, Rows(t, "NAMAE"))
+            Assert.Equal({"ケイカル板", "一般管理費"}, Rows(t, "NAMAE"))
             '件名選択 reads the chosen project's work items from KOUJIK.
             Sql("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('KA02','1','別予算邸')")
             Sql("INSERT KOUJIK (KENMEIID,EDA,MODE,IID,OYAID,NAMAE) VALUES ('KA02','1','S','05','','外構工事')")
