@@ -2,7 +2,6 @@
 '簡易プレビュー and 件名変更), 実行予算額調整 (frmKakeritsu) and 外注予算登録 (frmGAICHU_MITU), each from
 'MDIMain's menu against the real server (ServerHost), checked by what the server then holds. The
 'helpers are those of ClientFormsTests.
-Imports System.Reflection
 Imports Tests.ClientFormsTests
 Imports aldeDex
 
@@ -55,7 +54,7 @@ Public Class ClientEstimateTests
                End Sub)
     End Sub
 
-    'Clicks a grid's button cell in row index r (or the row whose column key holds value).
+    'Clicks a grid's button cell in row r.
     Private Shared Sub GridClick(g As DataGridView, button As String, r As Integer)
         Ui.Run(Sub() g.GetType().GetMethod("OnCellContentClick", ANY).Invoke(g, New Object() {New DataGridViewCellEventArgs(g.Columns(button).Index, r)}))
     End Sub
@@ -64,8 +63,21 @@ Public Class ClientEstimateTests
         Return Sql(q).Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", cols.Select(Function(c) r(c).ToString))).ToArray()
     End Function
 
-    Private Shared Sub Pick(c As ComboBox, prefix As String)
-        Ui.Run(Sub() c.SelectedIndex = c.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString.StartsWith(prefix)))
+    'Clicks b, which opens the project chooser, and chooses the project key ("ID-EDA") there.
+    Private Shared Sub ChooseProject(b As Button, key As String)
+        Dim ar = Ui.Start(Sub() b.PerformClick())
+        Dim sk = Opened(Of frmSelectKenmei)()
+        Pick(Ctl(Of ListBox)(sk, "ListBox1"), key & ":")
+        Click(Ctl(Of Button)(sk, "btnNext"))
+        Ui.Finish(ar)
+        Done(sk)
+    End Sub
+
+    Private Shared Sub Pick(c As ListControl, prefix As String)
+        Ui.Run(Sub()
+                   Dim items = If(TypeOf c Is ComboBox, CType(c, ComboBox).Items.Cast(Of Object), CType(c, ListBox).Items.Cast(Of Object))
+                   c.SelectedIndex = items.ToList().FindIndex(Function(i) i.ToString.StartsWith(prefix))
+               End Sub)
     End Sub
 
     <Fact>
@@ -216,15 +228,7 @@ Public Class ClientEstimateTests
             '件名選択 reads the chosen project's work items from KOUJIK.
             Sql("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('KA02','1','別予算邸')")
             Sql("INSERT KOUJIK (KENMEIID,EDA,MODE,IID,OYAID,NAMAE) VALUES ('KA02','1','S','05','','外構工事')")
-            ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnKenmei").PerformClick())
-            Dim sk = Opened(Of frmSelectKenmei)()
-            Ui.Run(Sub()
-                       Dim l = Ctl(Of ListBox)(sk, "ListBox1")
-                       l.SelectedIndex = l.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString.StartsWith("KA02-1:"))
-                   End Sub)
-            Click(Ctl(Of Button)(sk, "btnNext"))
-            Ui.Finish(ar)
-            Done(sk)
+            ChooseProject(Ctl(Of Button)(f, "btnKenmei"), "KA02-1")
             Assert.Equal({"05:外構工事"}, Ui.Run(Function() Ctl(Of ComboBox)(f, "cmbKOJIKOUMOKU").Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
             Assert.Equal("KA02", Ctl(Of TextBox)(f, "txtKenmeiID").Text)
         Finally
@@ -272,15 +276,7 @@ Public Class ClientEstimateTests
             Assert.Equal("5,000", Ctl(Of TextBox)(f, "txtGAICHU").Text)
             '別件名選択
             Sql("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('KG02','1','別外注邸')")
-            ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnKenmei").PerformClick())
-            Dim sk = Opened(Of frmSelectKenmei)()
-            Ui.Run(Sub()
-                       Dim l = Ctl(Of ListBox)(sk, "ListBox1")
-                       l.SelectedIndex = l.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString.StartsWith("KG02-1:"))
-                   End Sub)
-            Click(Ctl(Of Button)(sk, "btnNext"))
-            Ui.Finish(ar)
-            Done(sk)
+            ChooseProject(Ctl(Of Button)(f, "btnKenmei"), "KG02-1")
             Assert.Equal("KG02", Ctl(Of TextBox)(f, "txtKenmeiID").Text)
             Assert.Equal(0, Ui.Run(Function() Ctl(Of DataGridView)(f, "dgGAICHU").Rows.Count))
         Finally
@@ -331,15 +327,7 @@ Public Class ClientEstimateTests
             '件名変更 switches to another project and its work items.
             Sql("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('KE03','1','変更先邸')")
             Seed("KE03")
-            ar = Ui.Start(Sub() Ctl(Of Button)(est, "btnKenmei").PerformClick())
-            Dim sk = Opened(Of frmSelectKenmei)()
-            Ui.Run(Sub()
-                       Dim l = Ctl(Of ListBox)(sk, "ListBox1")
-                       l.SelectedIndex = l.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString.StartsWith("KE03-1:"))
-                   End Sub)
-            Click(Ctl(Of Button)(sk, "btnNext"))
-            Ui.Finish(ar)
-            Done(sk)
+            ChooseProject(Ctl(Of Button)(est, "btnKenmei"), "KE03-1")
             Assert.Equal({"KE03", "変更先邸"}, Ui.Run(Function() {Ctl(Of Label)(est, "lblKENMEIID").Text, Ctl(Of TextBox)(est, "txtKENMEI").Text}))
             Assert.Empty(Cells(mitu, "NAMAE"))
         Finally
