@@ -2,7 +2,6 @@
 '簡易プレビュー and 件名変更), 実行予算額調整 (frmKakeritsu) and 外注予算登録 (frmGAICHU_MITU), each from
 'MDIMain's menu against the real server (ServerHost), checked by what the server then holds. The
 'helpers are those of ClientFormsTests.
-Imports System.Reflection
 Imports Tests.ClientFormsTests
 Imports aldeDex
 
@@ -55,7 +54,7 @@ Public Class ClientEstimateTests
                End Sub)
     End Sub
 
-    'Clicks a grid's button cell in row index r (or the row whose column key holds value).
+    'Clicks a grid's button cell in row r.
     Private Shared Sub GridClick(g As DataGridView, button As String, r As Integer)
         Ui.Run(Sub() g.GetType().GetMethod("OnCellContentClick", ANY).Invoke(g, New Object() {New DataGridViewCellEventArgs(g.Columns(button).Index, r)}))
     End Sub
@@ -64,8 +63,21 @@ Public Class ClientEstimateTests
         Return Sql(q).Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", cols.Select(Function(c) r(c).ToString))).ToArray()
     End Function
 
-    Private Shared Sub Pick(c As ComboBox, prefix As String)
-        Ui.Run(Sub() c.SelectedIndex = c.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString.StartsWith(prefix)))
+    'Clicks b, which opens the project chooser, and chooses the project key ("ID-EDA") there.
+    Private Shared Sub ChooseProject(b As Button, key As String)
+        Dim ar = Ui.Start(Sub() b.PerformClick())
+        Dim sk = Opened(Of frmSelectKenmei)()
+        Pick(Ctl(Of ListBox)(sk, "ListBox1"), key & ":")
+        Click(Ctl(Of Button)(sk, "btnNext"))
+        Ui.Finish(ar)
+        Done(sk)
+    End Sub
+
+    Private Shared Sub Pick(c As ListControl, prefix As String)
+        Ui.Run(Sub()
+                   Dim items = If(TypeOf c Is ComboBox, CType(c, ComboBox).Items.Cast(Of Object), CType(c, ListBox).Items.Cast(Of Object))
+                   c.SelectedIndex = items.ToList().FindIndex(Function(i) i.ToString.StartsWith(prefix))
+               End Sub)
     End Sub
 
     <Fact>
@@ -164,7 +176,7 @@ Public Class ClientEstimateTests
     End Sub
 
     Private Shared Function Cells(g As DataGridView, col As String) As String()
-        Return Ui.Run(Function() g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(col).Value)).ToArray())
+        Return Ui.Run(Function() g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(col).Value.ToString).ToArray())
     End Function
 
     <Fact>
@@ -188,34 +200,136 @@ Public Class ClientEstimateTests
                        g.Rows(1).Cells("URINER").Value = "1.2"
                    End Sub)
             Assert.StartsWith("データの修正・追加がありますがサーバーに登録していません。", ClickBox(Ctl(Of Button)(f, "btnClose"), DialogResult.No))
+            '諸経費・管理費: an overhead (9900) of 10% over the work (frmADD_Keihi); 再計算 prices it.
+            Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnBUNRUIADD").PerformClick())
+            Dim kh = Opened(Of frmADD_Keihi)()
+            Ui.Run(Sub()
+                       Dim r = CType(Ctl(Of DataGridView)(kh, "DataGridView1").DataSource, DataTable).Select("BUNRUICD='9900'")(0)
+                       r("CHK") = "1" : r("RITSU") = "10"
+                   End Sub)
+            Click(Ctl(Of Button)(kh, "btnADD"))
+            Ui.Finish(ar)
             Assert.Equal("計算処理が終了しました。", ClickBox(Ctl(Of Button)(f, "btnReCal")))
-            Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnADD").PerformClick())
+            ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnADD").PerformClick())
             Assert.StartsWith("掛率データをサーバーへ登録します。", Ui.Answer())
             Assert.StartsWith("データ登録完了です。" & vbCrLf & "最適化処理を実行しますか？", Ui.Answer(DialogResult.Yes))
             Assert.Equal("最適化終了です。", Ui.Answer())
             Ui.Finish(ar)
             Dim t = "SELECT MITU_KA01-1 WHERE HOJOMODE='M' AND (DELMARK IS NULL OR DELMARK='') ORDER BY AUTONO"
-            Assert.Equal({"石膏ボード:0.8:1", "ケイカル板:1:1.2"}, Rows(t, "NAMAE", "GENKAR", "URINER"))
+            Assert.Equal({"石膏ボード:0.8:1", "ケイカル板:1:1.2", "一般管理費:0.1:0.1"}, Rows(t, "NAMAE", "GENKAR", "URINER"))
+            'The overhead is saved as a line and as a work item.
+            Assert.Equal({"9900:9900:一般管理費:0.1:870", "KK::一般管理費::0.1"}, Rows("SELECT MITU_KA01-1 WHERE ZID='9900'", "KID", "BUNRUICD", "NAMAE", "URINER", "TANKA"))
             'The grid's 削除 marks a saved line deleted.
             ar = Ui.Start(Sub() GridClick(g, "DEL", 0))
             Ui.Answer(DialogResult.Yes)
             Assert.Equal("削除しました。", Ui.Answer())
             Ui.Finish(ar)
-            Assert.Equal({"ケイカル板"}, Rows(t, "NAMAE"))
+            Assert.Equal({"ケイカル板", "一般管理費"}, Rows(t, "NAMAE"))
             '件名選択 reads the chosen project's work items from KOUJIK.
             Sql("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('KA02','1','別予算邸')")
             Sql("INSERT KOUJIK (KENMEIID,EDA,MODE,IID,OYAID,NAMAE) VALUES ('KA02','1','S','05','','外構工事')")
-            ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnKenmei").PerformClick())
-            Dim sk = Opened(Of frmSelectKenmei)()
-            Ui.Run(Sub()
-                       Dim l = Ctl(Of ListBox)(sk, "ListBox1")
-                       l.SelectedIndex = l.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString.StartsWith("KA02-1:"))
-                   End Sub)
-            Click(Ctl(Of Button)(sk, "btnNext"))
-            Ui.Finish(ar)
-            Done(sk)
+            ChooseProject(Ctl(Of Button)(f, "btnKenmei"), "KA02-1")
             Assert.Equal({"05:外構工事"}, Ui.Run(Function() Ctl(Of ComboBox)(f, "cmbKOJIKOUMOKU").Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
             Assert.Equal("KA02", Ctl(Of TextBox)(f, "txtKenmeiID").Text)
+        Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub GaichuShowsByCategoryRegistersABudgetAndItsFilesSelectsAndChangesProject()
+        Dim mdi = ClientFormsTests.Start("KG01")
+        Try
+            Seed("KG01")
+            Lines("KG01")
+            Sql("INSERT TSAKIM (IID,NAMAE,GAICHU) VALUES ('G901','左官工業','1')")
+            SetVar("_dtTSAKIM", Sql("SELECT TSAKIM WHERE AUTONO>0 ORDER BY IID"))
+            Menu(mdi, "tsmGAICHU_MITU")
+            Dim f = Child(Of frmGAICHU_MITU)(mdi)
+            Dim g = Ctl(Of DataGridView)(f, "DataGridView1")
+            '表示 by 大分類, 小分類 and 全明細.
+            Assert.Equal({"内装材"}, Cells(g, "OYANAME"))
+            Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup2").Checked = True)
+            Click(Ctl(Of Button)(f, "btnSTART"))
+            Assert.Equal({"ボード"}, Cells(g, "OYANAME"))
+            Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup3").Checked = True)
+            Click(Ctl(Of Button)(f, "btnSTART"))
+            Assert.Equal({"石膏ボード", "ケイカル板"}, Cells(g, "NAMAE"))
+            Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup1").Checked = True)
+
+            Dim reg = Ctl(Of Button)(f, "btnGAICHU")
+            Assert.Equal("外注名称を選択してください。", ClickBox(reg))
+            Pick(Ctl(Of ComboBox)(f, "cmbGAICHU"), "G901:")
+            Assert.Equal("金額を入力してください。", ClickBox(reg))
+            SetText(Ctl(Of TextBox)(f, "txtGAICHU"), "5000")
+            SetText(Ctl(Of TextBox)(f, "txtMITU_File"), "/tmp/mitu.pdf")
+            SetText(Ctl(Of TextBox)(f, "txtCHUMON_File"), "/tmp/chumon.pdf")
+            Dim ar = Ui.Start(Sub() reg.PerformClick())
+            Assert.StartsWith("分類データに外注名称と外注金額を登録します。", Ui.Answer(DialogResult.Yes))
+            Assert.Equal("登録しました", Ui.Answer())
+            Ui.Finish(ar)
+            Assert.Equal({"0:0:G901:左官工業::/tmp/mitu.pdf:/tmp/chumon.pdf", "401:-:G901:左官工業:5000::"}, Rows("SELECT GAICHU WHERE KENMEIID='KG01' ORDER BY ROOTNO", "ROOTNO", "BUNRUICD", "GAICHUCD", "GAICHU", "TANKA", "YOBI1", "YOBI2"))
+            'The 大分類 view shows the budget beside the category's estimate.
+            Assert.Equal({"左官工業:5,000"}, Ui.Run(Function() g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("GAICHU").Value.ToString & ":" & r.Cells("TANKA").Value.ToString).ToArray()))
+            '選択 loads a saved budget row back into the fields.
+            SetText(Ctl(Of TextBox)(f, "txtGAICHU"), "")
+            GridClick(Ctl(Of DataGridView)(f, "dgGAICHU"), "SEL", 0)
+            Assert.Equal("5,000", Ctl(Of TextBox)(f, "txtGAICHU").Text)
+            '別件名選択
+            Sql("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('KG02','1','別外注邸')")
+            ChooseProject(Ctl(Of Button)(f, "btnKenmei"), "KG02-1")
+            Assert.Equal("KG02", Ctl(Of TextBox)(f, "txtKenmeiID").Text)
+            Assert.Equal(0, Ui.Run(Function() Ctl(Of DataGridView)(f, "dgGAICHU").Rows.Count))
+        Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub EstimateEntryBigGridHandsEditsBackPreviewsDetailsAndChangesProject()
+        Dim mdi = ClientFormsTests.Start("KE02")
+        Try
+            Seed("KE02")
+            Lines("KE02")
+            SetVar("_dtJISHA", Sql("SELECT JISHAM WHERE IID='001'"))
+            Dim est = Estimate(mdi)
+            Dim mitu = Ctl(Of DataGridView)(est, "dgMITU")
+            '拡大グリッド表示: a name edited there comes back to the estimate's grid with 修正を反映.
+            Click(Ctl(Of Button)(est, "Button6"))
+            Dim dg = Opened(Of frmDG)()
+            Ui.Run(Sub() Ctl(Of DataGridView)(dg, "dgMITU").Rows(1).Cells("NAMAE").Value = "ケイカル板（耐火）")
+            Assert.Equal("データを更新しました。", ClickBox(Ctl(Of Button)(dg, "btnADD")))
+            Assert.Equal({"石膏ボード", "ケイカル板（耐火）"}, Cells(mitu, "NAMAE"))
+            Click(Ctl(Of Button)(dg, "btnClose"))
+            Done(dg)
+
+            '簡易プレビュー: the details page, from MITSUT.txt, as the preview renders it.
+            Dim ar = Ui.Start(Sub() Ctl(Of Button)(est, "Button2").PerformClick())
+            Dim p = Opened(Of frmPrtDialog)()
+            Ui.Run(Sub() Ctl(Of CheckBox)(p, "CHKSHOSAI").Checked = True)
+            Dim ar2 = Ui.Start(Sub() Ctl(Of Button)(p, "btnPreview").PerformClick())
+            Assert.Equal("見積り明細を印刷します。", Ui.Answer())
+            Dim pd = Ctl(Of PrintDialog)(p, "PrintDialog1")
+            Assert.True(Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot p))))
+            Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", ANY).GetValue(pd), Button).PerformClick())
+            Dim pv = Opened(Of PrintPreviewDialog)()
+            Dim pages = Ui.Run(Function()
+                                   Dim pc As New Drawing.Printing.PreviewPrintController
+                                   pv.Document.PrintController = pc
+                                   pv.Document.Print()
+                                   pv.Document.PrintController = Nothing
+                                   Return pc.GetPreviewPageInfo().Length
+                               End Function)
+            Assert.Equal(1, pages)
+            Ui.Run(Sub() pv.DialogResult = DialogResult.Cancel)
+            Ui.Finish(ar2)
+            Click(Ctl(Of Button)(p, "btnClose"))
+            Ui.Finish(ar)
+
+            '件名変更 switches to another project and its work items.
+            Sql("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('KE03','1','変更先邸')")
+            Seed("KE03")
+            ChooseProject(Ctl(Of Button)(est, "btnKenmei"), "KE03-1")
+            Assert.Equal({"KE03", "変更先邸"}, Ui.Run(Function() {Ctl(Of Label)(est, "lblKENMEIID").Text, Ctl(Of TextBox)(est, "txtKENMEI").Text}))
+            Assert.Empty(Cells(mitu, "NAMAE"))
         Finally
             ClientFormsTests.Finish(mdi)
         End Try
