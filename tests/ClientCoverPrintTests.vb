@@ -193,4 +193,49 @@ Public Class ClientCoverPrintTests
             C.Finish(mdi)
         End Try
     End Sub
+    'The PDF printer's files (cups-pdf writes them under the user's ~/PDF or its spool) written since t.
+    Private Shared Function PrintedSince(t As Date) As String()
+        Return {Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF"), "/var/spool/cups-pdf/ANONYMOUS"}.Where(Function(d) Directory.Exists(d)).
+            SelectMany(Function(d) Directory.GetFiles(d, "*.pdf")).Where(Function(f) File.GetLastWriteTimeUtc(f) >= t).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub PrintSendsTheDetailsToThePrinterWithTheTrialsSampleMark()
+        Dim mdi = C.Start("HR01")
+        Try
+            Dim f = Covers(mdi, "HR01")
+            Dim ar As IAsyncResult = Nothing
+            Dim p = PrintMenu(f, ar)
+            Check(p, "CHKSHOSAI", "rbLastKadd")
+            Dim t As Date = Date.UtcNow.AddSeconds(-1)
+            Dim run = Ui.Start(Sub() C.Ctl(Of Button)(p, "btnPreview").PerformClick())
+            Box(p)
+            Dim pd = C.Ctl(Of PrintDialog)(p, "PrintDialog1")
+            Assert.True(C.Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot p))))
+            Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", C.ANY).GetValue(pd), Button).PerformClick())
+            'The preview's 印刷 prints its document on the chosen printer.
+            Dim d = C.Opened(Of PrintPreviewDialog)()
+            Assert.Equal("PDF", Ui.Run(Function() d.Document.PrinterSettings.PrinterName))
+            Dim job = Ui.Start(Sub() d.Document.Print())
+            Ui.Finish(job)
+            Ui.Run(Sub() d.DialogResult = DialogResult.Cancel)
+            Ui.Finish(run)
+            C.Click(C.Ctl(Of Button)(p, "btnClose"))
+            Ui.Finish(ar)
+
+            'Mono's printing draws little of the small text in its cells; the details' title and the mark show.
+            Dim text As String = ""
+            Assert.True(C.Until(Function()
+                                    For Each pdf In PrintedSince(t)
+                                        Dim pt = Process.Start(New ProcessStartInfo("pdftotext", pdf & " -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                                        text = pt.StandardOutput.ReadToEnd()
+                                        pt.WaitForExit()
+                                        If text.Contains("明") AndAlso text.Contains("サンプルです") Then Return True
+                                    Next
+                                    Return False
+                                End Function), "no page of the details with the sample mark reached the printer")
+        Finally
+            C.Finish(mdi)
+        End Try
+    End Sub
 End Class
