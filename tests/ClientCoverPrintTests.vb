@@ -238,4 +238,44 @@ Public Class ClientCoverPrintTests
             C.Finish(mdi)
         End Try
     End Sub
+    'エクスポート: picks the format, names the file in the save dialog and returns the closing message.
+    Private Shared Function Export(p As frmPrtDialog, format As String, file As String) As String
+        Ui.Run(Sub() C.Ctl(Of RadioButton)(p, format).Checked = True)
+        Dim run = Ui.Start(Sub() C.Ctl(Of Button)(p, "Button1").PerformClick())
+        PickFile(C.Ctl(Of SaveFileDialog)(p, "SaveFileDialog1"), file)
+        Dim text As String = Box(p)
+        Ui.Finish(run)
+        Return text
+    End Function
+
+    <Fact>
+    Public Sub ExportWritesTheCoverWorkItemsAndDetailsToExcelAndCsv()
+        Dim mdi = C.Start("HX01")
+        Try
+            Dim f = Covers(mdi, "HX01")
+            C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), "甲商事")
+            C.SetText(C.Ctl(Of TextBox)(f, "txtNEBIKI"), "1000")
+            Dim ar As IAsyncResult = Nothing
+            Dim p = PrintMenu(f, ar)
+            Check(p, "chkHYOSHI", "chkKAGAMI", "CHKKOUJI", "CHKSHOSAI", "rbLastKadd")
+            Dim dir As String = Path.Combine(Path.GetTempPath(), "export_" & Guid.NewGuid().ToString("N"))
+            Directory.CreateDirectory(dir)
+            Assert.StartsWith("出力完了です ！", Export(p, "rbEXCEL", Path.Combine(dir, "HX01.xls")))
+            Assert.StartsWith("出力完了です ！", Export(p, "rbCSV", Path.Combine(dir, "HX01.csv")))
+            C.Click(C.Ctl(Of Button)(p, "btnClose"))
+            Ui.Finish(ar)
+            'The Excel stand-in's file: a block per sheet, the cells tab-separated.
+            Dim xls = File.ReadAllLines(Path.Combine(dir, "HX01.xls"))
+            Assert.Equal({"表紙", "表紙2", "工事項目内訳", "明細"}, xls.Where(Function(l) l <> "" AndAlso Not l.Contains(vbTab)).ToArray())
+            For Each cells In {"甲商事||殿", "金額| 19,000|(税別)", "'1．|内装工事|1|式|| 15,000", "|石膏ボード t12.5|10|m2|1,500|15,000|"}
+                Assert.Contains(cells.Replace("|", vbTab), String.Join(vbLf, xls))
+            Next
+            Dim csv = File.ReadAllLines(Path.Combine(dir, "HX01.csv"))
+            For Each l In {"工事名称,試験物件HX01", "金額,""19,000""(税別)", "2．,外構工事,,1,式,""5,000""", "石膏ボード,t12.5,""10"",""1,500"",""15,000"",", "総合計,""20,000"""}
+                Assert.Contains(l, csv)
+            Next
+        Finally
+            C.Finish(mdi)
+        End Try
+    End Sub
 End Class

@@ -310,6 +310,10 @@ Partial Module pubModule
                 rtn.Columns.Add("HOJOKINGAKU")
                 rtn.Columns.Add("MODE")
                 rtn.Columns.Add("DELMARK")
+                rtn.Columns.Add("VIEWNO")
+                ' The Excel export reads PRE and NEXT too; no row holds them, so they stay empty.
+                rtn.Columns.Add("PRE")
+                rtn.Columns.Add("NEXT")
 
                 Dim sdr() As DataRow
 
@@ -341,6 +345,7 @@ Partial Module pubModule
                     NEWROW("HOJOKINGAKU") = sdr(n)("TANKA").ToString
                     NEWROW("MODE") = sdr(n)("TMPNO").ToString
                     NEWROW("DELMARK") = sdr(n)("DELMARK").ToString
+                    NEWROW("VIEWNO") = sdr(n)("VIEWNO").ToString
 
                     rtn.Rows.Add(NEWROW)
                 Next
