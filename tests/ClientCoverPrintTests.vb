@@ -136,10 +136,14 @@ Public Class ClientCoverPrintTests
             Assert.Equal(2, hs.Rows.Count)
             Assert.Equal({"001", "甲商事", "1000", "20,000", img}, {hs.Rows(0)("ZID").ToString, hs.Rows(0)("NAMAE").ToString, hs.Rows(0)("TANKA").ToString, hs.Rows(0)("KINGAKU").ToString, hs.Rows(0)("YOBI1").ToString})
 
-            'SEL loads a cover; 登録 asks, then updates both rows in place.
+            'SEL loads a cover; 登録 asks (No leaves it), then updates both rows in place.
             Dim grid = C.Ctl(Of DataGridView)(f, "DataGridView1")
             GridClick(grid, "SEL", "001")
             Assert.Equal("甲商事", Ui.Run(Function() C.Ctl(Of TextBox)(f, "txtTSAKI").Text))
+            C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), "丙商事")
+            Assert.StartsWith("更新します。", C.ClickBox(C.Ctl(Of Button)(f, "btnADD"), DialogResult.No))
+            Assert.Equal("甲商事", C.Sql("SELECT HYOUSHIM WHERE KENMEIID='HS01' AND HYOUSHINO='001'").Rows(0)("TSAKI").ToString)
+            GridClick(grid, "SEL", "001")
             C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), "丙商事")
             ar = Ui.Start(Sub() C.Ctl(Of Button)(f, "btnADD").PerformClick())
             Ui.Answer(DialogResult.Yes)
@@ -275,6 +279,50 @@ Public Class ClientCoverPrintTests
                 Assert.Contains(l, csv)
             Next
         Finally
+            C.Finish(mdi)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub PreviewReportsAMissingLayoutFile()
+        Dim mdi = C.Start("HM01")
+        Dim layout As String = Path.Combine(Application.StartupPath, "MITSUT.txt")
+        Try
+            Dim f = Covers(mdi, "HM01")
+            Dim ar As IAsyncResult = Nothing
+            Dim p = PrintMenu(f, ar)
+            Check(p, "CHKSHOSAI", "rbLastKadd")
+            File.Move(layout, layout & ".off")
+            Dim run = Ui.Start(Sub() C.Ctl(Of Button)(p, "btnPreview").PerformClick())
+            Box(p)
+            Dim pd = C.Ctl(Of PrintDialog)(p, "PrintDialog1")
+            Assert.True(C.Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot p))))
+            Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", C.ANY).GetValue(pd), Button).PerformClick())
+            Dim d = C.Opened(Of PrintPreviewDialog)()
+            'The preview renders the page; the page reports the missing file and ends the document.
+            Dim job = Ui.Start(Sub()
+                                   d.Document.PrintController = New PreviewPrintController
+                                   d.Document.Print()
+                               End Sub)
+            Dim text As String = Nothing
+            Dim limit As Date = Now.AddSeconds(30)
+            Do Until job.IsCompleted OrElse Now > limit
+                Dim t As String = Ui.Run(Function()
+                                             Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.GetType().GetField("msgbox_text", C.ANY) IsNot Nothing)
+                                             If b Is Nothing Then Return Nothing
+                                             b.DialogResult = DialogResult.OK
+                                             Return CStr(b.GetType().GetField("msgbox_text", C.ANY).GetValue(b))
+                                         End Function)
+                If t IsNot Nothing Then text = t
+                Threading.Thread.Sleep(100)
+            Loop
+            Ui.Finish(job)
+            Assert.Equal("印刷用詳細情報ファイルが見つかりません。", text)
+            Ui.Run(Sub() d.DialogResult = DialogResult.Cancel)
+            Ui.Finish(run)
+            C.Click(C.Ctl(Of Button)(p, "btnClose"))
+            Ui.Finish(ar)
+        Finally
+            If File.Exists(layout & ".off") Then File.Move(layout & ".off", layout)
             C.Finish(mdi)
         End Try
     End Sub
