@@ -136,10 +136,14 @@ Public Class ClientCoverPrintTests
             Assert.Equal(2, hs.Rows.Count)
             Assert.Equal({"001", "甲商事", "1000", "20,000", img}, {hs.Rows(0)("ZID").ToString, hs.Rows(0)("NAMAE").ToString, hs.Rows(0)("TANKA").ToString, hs.Rows(0)("KINGAKU").ToString, hs.Rows(0)("YOBI1").ToString})
 
-            'SEL loads a cover; 登録 asks, then updates both rows in place.
+            'SEL loads a cover; 登録 asks (No leaves it), then updates both rows in place.
             Dim grid = C.Ctl(Of DataGridView)(f, "DataGridView1")
             GridClick(grid, "SEL", "001")
             Assert.Equal("甲商事", Ui.Run(Function() C.Ctl(Of TextBox)(f, "txtTSAKI").Text))
+            C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), "丙商事")
+            Assert.StartsWith("更新します。", C.ClickBox(C.Ctl(Of Button)(f, "btnADD"), DialogResult.No))
+            Assert.Equal("甲商事", C.Sql("SELECT HYOUSHIM WHERE KENMEIID='HS01' AND HYOUSHINO='001'").Rows(0)("TSAKI").ToString)
+            GridClick(grid, "SEL", "001")
             C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), "丙商事")
             ar = Ui.Start(Sub() C.Ctl(Of Button)(f, "btnADD").PerformClick())
             Ui.Answer(DialogResult.Yes)
@@ -190,6 +194,135 @@ Public Class ClientCoverPrintTests
             C.Click(C.Ctl(Of Button)(p, "btnClose"))
             Ui.Finish(ar)
         Finally
+            C.Finish(mdi)
+        End Try
+    End Sub
+    'The PDF printer's files (cups-pdf writes them under the user's ~/PDF or its spool) written since t.
+    Private Shared Function PrintedSince(t As Date) As String()
+        Return {Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF"), "/var/spool/cups-pdf/ANONYMOUS"}.Where(Function(d) Directory.Exists(d)).
+            SelectMany(Function(d) Directory.GetFiles(d, "*.pdf")).Where(Function(f) File.GetLastWriteTimeUtc(f) >= t).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub PrintSendsTheDetailsToThePrinterWithTheTrialsSampleMark()
+        Dim mdi = C.Start("HR01")
+        Try
+            Dim f = Covers(mdi, "HR01")
+            Dim ar As IAsyncResult = Nothing
+            Dim p = PrintMenu(f, ar)
+            Check(p, "CHKSHOSAI", "rbLastKadd")
+            Dim t As Date = Date.UtcNow.AddSeconds(-1)
+            Dim run = Ui.Start(Sub() C.Ctl(Of Button)(p, "btnPreview").PerformClick())
+            Box(p)
+            Dim pd = C.Ctl(Of PrintDialog)(p, "PrintDialog1")
+            Assert.True(C.Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot p))))
+            Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", C.ANY).GetValue(pd), Button).PerformClick())
+            'The preview's 印刷 prints its document on the chosen printer.
+            Dim d = C.Opened(Of PrintPreviewDialog)()
+            Assert.Equal("PDF", Ui.Run(Function() d.Document.PrinterSettings.PrinterName))
+            Dim job = Ui.Start(Sub() d.Document.Print())
+            Ui.Finish(job)
+            Ui.Run(Sub() d.DialogResult = DialogResult.Cancel)
+            Ui.Finish(run)
+            C.Click(C.Ctl(Of Button)(p, "btnClose"))
+            Ui.Finish(ar)
+
+            'Mono's printing draws little of the small text in its cells; the details' title and the mark show.
+            Dim text As String = ""
+            Assert.True(C.Until(Function()
+                                    For Each pdf In PrintedSince(t)
+                                        Dim pt = Process.Start(New ProcessStartInfo("pdftotext", pdf & " -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                                        text = pt.StandardOutput.ReadToEnd()
+                                        pt.WaitForExit()
+                                        If text.Contains("明") AndAlso text.Contains("サンプルです") Then Return True
+                                    Next
+                                    Return False
+                                End Function), "no page of the details with the sample mark reached the printer")
+        Finally
+            C.Finish(mdi)
+        End Try
+    End Sub
+    'エクスポート: picks the format, names the file in the save dialog and returns the closing message.
+    Private Shared Function Export(p As frmPrtDialog, format As String, file As String) As String
+        Ui.Run(Sub() C.Ctl(Of RadioButton)(p, format).Checked = True)
+        Dim run = Ui.Start(Sub() C.Ctl(Of Button)(p, "Button1").PerformClick())
+        PickFile(C.Ctl(Of SaveFileDialog)(p, "SaveFileDialog1"), file)
+        Dim text As String = Box(p)
+        Ui.Finish(run)
+        Return text
+    End Function
+
+    <Fact>
+    Public Sub ExportWritesTheCoverWorkItemsAndDetailsToExcelAndCsv()
+        Dim mdi = C.Start("HX01")
+        Try
+            Dim f = Covers(mdi, "HX01")
+            C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), "甲商事")
+            C.SetText(C.Ctl(Of TextBox)(f, "txtNEBIKI"), "1000")
+            Dim ar As IAsyncResult = Nothing
+            Dim p = PrintMenu(f, ar)
+            Check(p, "chkHYOSHI", "chkKAGAMI", "CHKKOUJI", "CHKSHOSAI", "rbLastKadd")
+            Dim dir As String = Path.Combine(Path.GetTempPath(), "export_" & Guid.NewGuid().ToString("N"))
+            Directory.CreateDirectory(dir)
+            Assert.StartsWith("出力完了です ！", Export(p, "rbEXCEL", Path.Combine(dir, "HX01.xls")))
+            Assert.StartsWith("出力完了です ！", Export(p, "rbCSV", Path.Combine(dir, "HX01.csv")))
+            C.Click(C.Ctl(Of Button)(p, "btnClose"))
+            Ui.Finish(ar)
+            'The Excel stand-in's file: a block per sheet, the cells tab-separated.
+            Dim xls = File.ReadAllLines(Path.Combine(dir, "HX01.xls"))
+            Assert.Equal({"表紙", "表紙2", "工事項目内訳", "明細"}, xls.Where(Function(l) l <> "" AndAlso Not l.Contains(vbTab)).ToArray())
+            For Each cells In {"甲商事||殿", "金額| 19,000|(税別)", "'1．|内装工事|1|式|| 15,000", "|石膏ボード t12.5|10|m2|1,500|15,000|"}
+                Assert.Contains(cells.Replace("|", vbTab), String.Join(vbLf, xls))
+            Next
+            Dim csv = File.ReadAllLines(Path.Combine(dir, "HX01.csv"))
+            For Each l In {"工事名称,試験物件HX01", "金額,""19,000""(税別)", "2．,外構工事,,1,式,""5,000""", "石膏ボード,t12.5,""10"",""1,500"",""15,000"",", "総合計,""20,000"""}
+                Assert.Contains(l, csv)
+            Next
+        Finally
+            C.Finish(mdi)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub PreviewReportsAMissingLayoutFile()
+        Dim mdi = C.Start("HM01")
+        Dim layout As String = Path.Combine(Application.StartupPath, "MITSUT.txt")
+        Try
+            Dim f = Covers(mdi, "HM01")
+            Dim ar As IAsyncResult = Nothing
+            Dim p = PrintMenu(f, ar)
+            Check(p, "CHKSHOSAI", "rbLastKadd")
+            File.Move(layout, layout & ".off")
+            Dim run = Ui.Start(Sub() C.Ctl(Of Button)(p, "btnPreview").PerformClick())
+            Box(p)
+            Dim pd = C.Ctl(Of PrintDialog)(p, "PrintDialog1")
+            Assert.True(C.Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot p))))
+            Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", C.ANY).GetValue(pd), Button).PerformClick())
+            Dim d = C.Opened(Of PrintPreviewDialog)()
+            'The preview renders the page; the page reports the missing file and ends the document.
+            Dim job = Ui.Start(Sub()
+                                   d.Document.PrintController = New PreviewPrintController
+                                   d.Document.Print()
+                               End Sub)
+            Dim text As String = Nothing
+            Dim limit As Date = Now.AddSeconds(30)
+            Do Until job.IsCompleted OrElse Now > limit
+                Dim t As String = Ui.Run(Function()
+                                             Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.GetType().GetField("msgbox_text", C.ANY) IsNot Nothing)
+                                             If b Is Nothing Then Return Nothing
+                                             b.DialogResult = DialogResult.OK
+                                             Return CStr(b.GetType().GetField("msgbox_text", C.ANY).GetValue(b))
+                                         End Function)
+                If t IsNot Nothing Then text = t
+                Threading.Thread.Sleep(100)
+            Loop
+            Ui.Finish(job)
+            Assert.Equal("印刷用詳細情報ファイルが見つかりません。", text)
+            Ui.Run(Sub() d.DialogResult = DialogResult.Cancel)
+            Ui.Finish(run)
+            C.Click(C.Ctl(Of Button)(p, "btnClose"))
+            Ui.Finish(ar)
+        Finally
+            If File.Exists(layout & ".off") Then File.Move(layout & ".off", layout)
             C.Finish(mdi)
         End Try
     End Sub
