@@ -303,4 +303,31 @@ Public Class ClientDailyCostTests
             ClientFormsTests.Finish(mdi)
         End Try
     End Sub
+    <Fact>
+    Public Sub GenkaPreviewsFromItsLayoutAndWritesExcel()
+        Dim mdi = ClientFormsTests.Start("KC03", True)
+        Try
+            CostProject("KC03")
+            Menu(mdi, "ToolStripButton4")
+            Dim f = Opened(Of frmGENKA_JIKKO)()
+            '印刷: the printer dialog, then the preview of every line from GSHUKEI.txt beside the exe. The
+            'printer is the one saved by an earlier print (PRINTER/SHOSAI): Mono takes no empty name.
+            SetVar("PrinterName_SHOSAI", "PDF")
+            Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "Button1").PerformClick())
+            Dim pd = Ctl(Of PrintDialog)(f, "PrintDialog1")
+            Assert.True(Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible))))
+            Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", ANY).GetValue(pd), Button).PerformClick())
+            Dim d = Opened(Of PrintPreviewDialog)()
+            Dim pc As New PreviewPrintController
+            Ui.Run(Sub() d.Document.PrintController = pc)
+            Ui.Finish(Ui.Start(Sub() d.Document.Print()))
+            Assert.Equal(1, pc.GetPreviewPageInfo().Length)
+            Assert.Equal(2, Field(Of Integer)(f, "_intK"))
+            Ui.Run(Sub() d.DialogResult = DialogResult.Cancel)
+            Ui.Finish(ar)
+        Finally
+            Ui.Run(Sub() Application.OpenForms.OfType(Of frmGENKA_JIKKO)().ToList().ForEach(Sub(x) x.Close()))
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
 End Class
