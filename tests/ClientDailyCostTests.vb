@@ -325,6 +325,24 @@ Public Class ClientDailyCostTests
             Assert.Equal(2, Field(Of Integer)(f, "_intK"))
             Ui.Run(Sub() d.DialogResult = DialogResult.Cancel)
             Ui.Finish(ar)
+
+            'EXCEL: the file chosen in the save dialog, written through Excel (its stand-in writes the cells as text).
+            Dim xls As String = Path.Combine(Path.GetTempPath(), "genka_KC03.xls")
+            If File.Exists(xls) Then File.Delete(xls)
+            ar = Ui.Start(Sub() Ctl(Of Button)(f, "Button2").PerformClick())
+            Dim sd = Ctl(Of SaveFileDialog)(f, "SaveFileDialog1")
+            Assert.True(Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible))))
+            Ui.Run(Sub()
+                       CType(GetType(FileDialog).GetField("fileNameComboBox", ANY).GetValue(sd), ComboBox).Text = xls
+                       CType(GetType(FileDialog).GetField("openSaveButton", ANY).GetValue(sd), Button).PerformClick()
+                   End Sub)
+            Assert.StartsWith("出力完了です ！", Ui.Answer())
+            Ui.Finish(ar)
+            Dim lines = File.ReadAllLines(xls).Select(Function(l) String.Join("|", l.Split(ControlChars.Tab).Where(Function(c) c <> ""))).ToArray()
+            Assert.Contains("件 名　試験物件KC03", lines)
+            Assert.Contains("1|内装材|8,000|5,000|10,800", lines)
+            Assert.Contains("2|労務費|0|0|20,000", lines)
+            Assert.Contains("山田工務店|有|無", lines)
         Finally
             Ui.Run(Sub() Application.OpenForms.OfType(Of frmGENKA_JIKKO)().ToList().ForEach(Sub(x) x.Close()))
             ClientFormsTests.Finish(mdi)
