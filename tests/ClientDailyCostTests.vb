@@ -125,12 +125,12 @@ Public Class ClientDailyCostTests
             ClientFormsTests.Finish(mdi)
         End Try
     End Sub
-    'A project with one estimate line (石膏ボード under 内装材/ボード類), its daily reports in this month's
+    'A project with one estimate line (石膏ボード under 仕上材/ボード類), its daily reports in this month's
     'and last month's NIPPO tables, and a subcontract (GAICHU) line, as the forms would have stored them.
     Private Shared Sub CostProject(id As String)
         Dim err As String = ""
         If Sql("SELECT BUNRUI WHERE ROOTNO='301'").Rows.Count = 0 Then
-            Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE) VALUES ('301','','','内装材','')")
+            Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE) VALUES ('301','','','仕上材','')")
             Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE) VALUES ('','301','001','','ボード類')")
         End If
         SetVar("_dtBUNRUI", Sql("SELECT BUNRUI WHERE AUTONO>0"))
@@ -170,7 +170,7 @@ Public Class ClientDailyCostTests
             Dim cols = {"NAMAE", "GENKA", "MITUMORI", "NIPPO", "GAICHUKINGAKU", "SA"}
             '見積原価, 提出金額, 完成工事原価 (this month's reports), 外注金額 and 差額, by 大分類, 小分類, then 全明細.
             Dim expect = {"|8,000|12,000|10,800|5,000|1,200", "|0|0|20,000|0|▲20,000"}
-            Assert.Equal({"内装材" & expect(0), "労務費" & expect(1)}, Rows(g, cols))
+            Assert.Equal({"仕上材" & expect(0), "労務費" & expect(1)}, Rows(g, cols))
             Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup2").Checked = True)
             Click(Ctl(Of Button)(f, "btnSTART"))
             Assert.Equal({"ボード類" & expect(0), "労務費" & expect(1)}, Rows(g, cols))
@@ -340,7 +340,7 @@ Public Class ClientDailyCostTests
             Ui.Finish(ar)
             Dim lines = File.ReadAllLines(xls).Select(Function(l) String.Join("|", l.Split(ControlChars.Tab).Where(Function(c) c <> ""))).ToArray()
             Assert.Contains("件 名　試験物件KC03", lines)
-            Assert.Contains("1|内装材|8,000|5,000|10,800", lines)
+            Assert.Contains("1|仕上材|8,000|5,000|10,800", lines)
             Assert.Contains("2|労務費|0|0|20,000", lines)
             Assert.Contains("山田工務店|有|無", lines)
         Finally
