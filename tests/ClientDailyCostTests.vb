@@ -30,6 +30,8 @@ Public Class ClientDailyCostTests
             Dim f = Child(Of frmNIPPO)(mdi)
             Dim d1 As New Date(Now.Year, Now.Month, 1)
             Dim q As String = "SELECT NIPPO_" & d1.ToString("yyMM") & " WHERE KENMEIID='KN02' ORDER BY YMD"
+            Ui.Run(Sub() Ctl(Of ComboBox)(f, "cmbShain").SelectedItem = "T01:日報太郎")
+            Assert.Equal("作業時間を入力してください。", ClickBox(Ctl(Of Button)(f, "btnADD")))
             For Each d In {d1, d1.AddDays(1)}
                 Ui.Run(Sub()
                            Ctl(Of DateTimePicker)(f, "dtimeSAGYO").Value = d
