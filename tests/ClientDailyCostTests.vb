@@ -30,6 +30,8 @@ Public Class ClientDailyCostTests
             Dim f = Child(Of frmNIPPO)(mdi)
             Dim d1 As New Date(Now.Year, Now.Month, 1)
             Dim q As String = "SELECT NIPPO_" & d1.ToString("yyMM") & " WHERE KENMEIID='KN02' ORDER BY YMD"
+            Ui.Run(Sub() Ctl(Of ComboBox)(f, "cmbShain").SelectedItem = "T01:日報太郎")
+            Assert.Equal("作業時間を入力してください。", ClickBox(Ctl(Of Button)(f, "btnADD")))
             For Each d In {d1, d1.AddDays(1)}
                 Ui.Run(Sub()
                            Ctl(Of DateTimePicker)(f, "dtimeSAGYO").Value = d
@@ -125,12 +127,12 @@ Public Class ClientDailyCostTests
             ClientFormsTests.Finish(mdi)
         End Try
     End Sub
-    'A project with one estimate line (石膏ボード under 内装材/ボード類), its daily reports in this month's
+    'A project with one estimate line (石膏ボード under 仕上材/ボード類), its daily reports in this month's
     'and last month's NIPPO tables, and a subcontract (GAICHU) line, as the forms would have stored them.
     Private Shared Sub CostProject(id As String)
         Dim err As String = ""
         If Sql("SELECT BUNRUI WHERE ROOTNO='301'").Rows.Count = 0 Then
-            Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE) VALUES ('301','','','内装材','')")
+            Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE) VALUES ('301','','','仕上材','')")
             Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE) VALUES ('','301','001','','ボード類')")
         End If
         SetVar("_dtBUNRUI", Sql("SELECT BUNRUI WHERE AUTONO>0"))
@@ -170,7 +172,7 @@ Public Class ClientDailyCostTests
             Dim cols = {"NAMAE", "GENKA", "MITUMORI", "NIPPO", "GAICHUKINGAKU", "SA"}
             '見積原価, 提出金額, 完成工事原価 (this month's reports), 外注金額 and 差額, by 大分類, 小分類, then 全明細.
             Dim expect = {"|8,000|12,000|10,800|5,000|1,200", "|0|0|20,000|0|▲20,000"}
-            Assert.Equal({"内装材" & expect(0), "労務費" & expect(1)}, Rows(g, cols))
+            Assert.Equal({"仕上材" & expect(0), "労務費" & expect(1)}, Rows(g, cols))
             Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup2").Checked = True)
             Click(Ctl(Of Button)(f, "btnSTART"))
             Assert.Equal({"ボード類" & expect(0), "労務費" & expect(1)}, Rows(g, cols))
@@ -298,6 +300,51 @@ Public Class ClientDailyCostTests
             Assert.Equal({"8000|8000|作業時間|25000|22000|-3000|応援1名", "301|001|石膏ボード||||搬入済"}, Col(q, "ROOTNO", "BUNRUICD", "NAMAE", "JIKKO1", "JIKKO2", "ZOGEN", "KIJI"))
             Click(Ctl(Of Button)(f, "btnSTART"))
             Assert.Equal({"石膏ボード|||搬入済", "作業時間|25,000|22,000|応援1名"}, Rows(g, "NAMAE", "JIKKO1", "JIKKO2", "BIKOU"))
+        Finally
+            Ui.Run(Sub() Application.OpenForms.OfType(Of frmGENKA_JIKKO)().ToList().ForEach(Sub(x) x.Close()))
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub GenkaPreviewsFromItsLayoutAndWritesExcel()
+        Dim mdi = ClientFormsTests.Start("KC03", True)
+        Try
+            CostProject("KC03")
+            Menu(mdi, "ToolStripButton4")
+            Dim f = Opened(Of frmGENKA_JIKKO)()
+            '印刷: the printer dialog, then the preview of every line from GSHUKEI.txt beside the exe. The
+            'printer is the one saved by an earlier print (PRINTER/SHOSAI): Mono takes no empty name.
+            SetVar("PrinterName_SHOSAI", "PDF")
+            Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "Button1").PerformClick())
+            Dim pd = Ctl(Of PrintDialog)(f, "PrintDialog1")
+            Assert.True(Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible))))
+            Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", ANY).GetValue(pd), Button).PerformClick())
+            Dim d = Opened(Of PrintPreviewDialog)()
+            Dim pc As New PreviewPrintController
+            Ui.Run(Sub() d.Document.PrintController = pc)
+            Ui.Finish(Ui.Start(Sub() d.Document.Print()))
+            Assert.Equal(1, pc.GetPreviewPageInfo().Length)
+            Assert.Equal(2, Field(Of Integer)(f, "_intK"))
+            Ui.Run(Sub() d.DialogResult = DialogResult.Cancel)
+            Ui.Finish(ar)
+
+            'EXCEL: the file chosen in the save dialog, written through Excel (its stand-in writes the cells as text).
+            Dim xls As String = Path.Combine(Path.GetTempPath(), "genka_KC03.xls")
+            If File.Exists(xls) Then File.Delete(xls)
+            ar = Ui.Start(Sub() Ctl(Of Button)(f, "Button2").PerformClick())
+            Dim sd = Ctl(Of SaveFileDialog)(f, "SaveFileDialog1")
+            Assert.True(Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible))))
+            Ui.Run(Sub()
+                       CType(GetType(FileDialog).GetField("fileNameComboBox", ANY).GetValue(sd), ComboBox).Text = xls
+                       CType(GetType(FileDialog).GetField("openSaveButton", ANY).GetValue(sd), Button).PerformClick()
+                   End Sub)
+            Assert.StartsWith("出力完了です ！", Ui.Answer())
+            Ui.Finish(ar)
+            Dim lines = File.ReadAllLines(xls).Select(Function(l) String.Join("|", l.Split(ControlChars.Tab).Where(Function(c) c <> ""))).ToArray()
+            Assert.Contains("件 名　試験物件KC03", lines)
+            Assert.Contains("1|仕上材|8,000|5,000|10,800", lines)
+            Assert.Contains("2|労務費|0|0|20,000", lines)
+            Assert.Contains("山田工務店|有|無", lines)
         Finally
             Ui.Run(Sub() Application.OpenForms.OfType(Of frmGENKA_JIKKO)().ToList().ForEach(Sub(x) x.Close()))
             ClientFormsTests.Finish(mdi)
