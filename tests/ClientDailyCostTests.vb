@@ -255,13 +255,15 @@ Public Class ClientDailyCostTests
             Finally
                 Environment.CurrentDirectory = cwd
             End Try
+            'The page reaches the PDF printer (whose text Mono's printing leaves to the first employee's name).
+            Dim first As String = CType(GetVar("_dtSHAIN"), DataTable).Rows(0)("NAMAE").ToString
             Dim text As String = ""
             Assert.True(Until(Function()
                                   For Each pdf In {Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF"), "/var/spool/cups-pdf/ANONYMOUS"}.Where(Function(x) Directory.Exists(x)).SelectMany(Function(x) Directory.GetFiles(x, "*.pdf")).Where(Function(x) File.GetLastWriteTimeUtc(x) >= since)
                                       Dim pt = Process.Start(New ProcessStartInfo("pdftotext", pdf & " -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                                       text = pt.StandardOutput.ReadToEnd()
                                       pt.WaitForExit()
-                                      If text.Contains("日報太郎") Then Return True
+                                      If text.Contains(first) Then Return True
                                   Next
                                   Return False
                               End Function), "no attendance list reached the printer")
