@@ -67,11 +67,11 @@ Public Class ClientDailyCostTests
 
     <Fact>
     Public Sub GaichuNippoRegistersOverwritesDeletesAndChangesProject()
-        Dim mdi = ClientFormsTests.Start("KG01")
+        Dim mdi = ClientFormsTests.Start("KGN1")
         Try
-            If Sql("SELECT KENMEIM WHERE IID='KG01'").Rows.Count = 0 Then
-                Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KG01','1','外注邸','ｶﾞｲ')")
-                Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KG02','1','別邸','ﾍﾞ')")
+            If Sql("SELECT KENMEIM WHERE IID='KGN1'").Rows.Count = 0 Then
+                Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KGN1','1','外注邸','ｶﾞｲ')")
+                Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KGN2','1','別邸','ﾍﾞ')")
                 Sql("INSERT TSAKIM (IID,NAMAE,GAICHU) VALUES ('G01','山田工務店','1')")
             End If
             SetVar("_dtTSAKIM", Sql("SELECT TSAKIM WHERE AUTONO>0"))
@@ -89,7 +89,7 @@ Public Class ClientDailyCostTests
                 SetText(Ctl(Of TextBox)(f, "txtKINGAKU"), w.Split(":"c)(1))
                 Assert.Equal("データ登録完了です。", ClickBox(add))
             Next
-            Dim q As String = "SELECT GNIPPO WHERE KENMEIID='KG01' ORDER BY AUTONO"
+            Dim q As String = "SELECT GNIPPO WHERE KENMEIID='KGN1' ORDER BY AUTONO"
             Assert.Equal({"足場組立", "足場解体"}, Col(q, "NAMAE"))
             Dim r = Sql(q).Rows(0)
             Assert.Equal({"G01", "山田工務店", "3", "外注邸", "000"}, {r("GCD").ToString, r("GNAME").ToString, r("TIME").ToString, r("KENMEI").ToString, r("TANTO").ToString})
@@ -114,7 +114,7 @@ Public Class ClientDailyCostTests
             '件名変更: the next row goes to the chosen project.
             ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnKenmei").PerformClick())
             Dim s = Opened(Of frmSelectKenmei)()
-            Ui.Run(Sub() Ctl(Of ListBox)(s, "ListBox1").SelectedItem = "KG02-1:別邸")
+            Ui.Run(Sub() Ctl(Of ListBox)(s, "ListBox1").SelectedItem = "KGN2-1:別邸")
             Click(Ctl(Of Button)(s, "btnNext"))
             Ui.Finish(ar)
             Ui.Run(Sub() s.Dispose())
@@ -122,7 +122,7 @@ Public Class ClientDailyCostTests
             SetText(Ctl(Of TextBox)(f, "txtNAME"), "養生")
             SetText(Ctl(Of TextBox)(f, "txtKINGAKU"), "8000")
             Assert.Equal("データ登録完了です。", ClickBox(add))
-            Assert.Equal({"別邸"}, Col("SELECT GNIPPO WHERE KENMEIID='KG02'", "KENMEI"))
+            Assert.Equal({"別邸"}, Col("SELECT GNIPPO WHERE KENMEIID='KGN2'", "KENMEI"))
         Finally
             ClientFormsTests.Finish(mdi)
         End Try
