@@ -314,9 +314,10 @@ Public Class ClientDailyCostTests
             CostProject("KC03")
             Menu(mdi, "ToolStripButton4")
             Dim f = Opened(Of frmGENKA_JIKKO)()
-            '印刷: the printer dialog, then the preview of every line from GSHUKEI.txt beside the exe. The
-            'printer is the one saved by an earlier print (PRINTER/SHOSAI): Mono takes no empty name.
-            SetVar("PrinterName_SHOSAI", "PDF")
+            '印刷: the printer dialog, then the preview of every line from GSHUKEI.txt beside the exe, with
+            'no printer saved by an earlier print.
+            SetVar("PrinterName_SHOSAI", "")
+            SetVar("PrinterName_HYOUSHI", "")
             Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "Button1").PerformClick())
             Dim pd = Ctl(Of PrintDialog)(f, "PrintDialog1")
             Assert.True(Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible))))

@@ -440,12 +440,12 @@ Partial Public Class frmGENKA_JIKKO
             PrinterName_SHOSAI = PrinterName_HYOUSHI
         End If
 
-        PrintDocument1.PrinterSettings.PrinterName = PrinterName_SHOSAI
         PrintDocument1.DefaultPageSettings.Margins.Bottom = 0
         PrintDocument1.DefaultPageSettings.Margins.Left = 0
         PrintDocument1.DefaultPageSettings.Margins.Right = 0
         PrintDocument1.DefaultPageSettings.Margins.Top = 0
         PrintDocument1.DefaultPageSettings.Landscape = False
+        PrintDocument1.PrinterSettings.PrinterName = PrinterName_SHOSAI
         PrintDocument1.PrinterSettings.DefaultPageSettings.Landscape = False
 
         PrintDialog1.PrinterSettings = PrintDocument1.PrinterSettings
