@@ -157,7 +157,7 @@ Public Class PTSClassTests
             Assert.Equal("127.0.0.1", fresh.GetPARAM("SERVER", "IP", ""))
             Assert.True(CBool(fresh.GetPARAM("PRT", "CHK12", "")))
             Assert.Equal(-1, CInt(fresh.GetPARAM("PRT", "KK1", "")))
-            Assert.Equal("", fresh.GetPARAM("PRT", "CHK30", ""))
+            Assert.Equal("", fresh.GetPARAM("PRT", "UNSET", ""))
         Finally
             If before Is Nothing Then IO.File.Delete(file) Else IO.File.WriteAllBytes(file, before)
         End Try
