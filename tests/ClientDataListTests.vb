@@ -57,23 +57,6 @@ Public Class ClientDataListTests
         Ui.Finish(ar)
     End Sub
 
-    'Answers the newest box above the modal form parent (Ui.Answer could meet the parent itself while
-    'the work waits on the server) and returns its text.
-    Private Shared Function Box(parent As Form, result As DialogResult) As String
-        Dim text As String = Nothing
-        Assert.True(Until(Function()
-                              text = Ui.Run(Function()
-                                                Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot parent)
-                                                If b Is Nothing Then Return Nothing
-                                                Dim fld = b.GetType().GetField("msgbox_text", ANY)
-                                                b.DialogResult = result
-                                                Return If(fld IsNot Nothing, CStr(fld.GetValue(b)), b.Text)
-                                            End Function)
-                              Return text IsNot Nothing
-                          End Function), "no box opened")
-        Return text
-    End Function
-
     Private Shared Function Folder(name As String) As String
         Dim dir As String = Path.Combine(Application.StartupPath, name)
         If Directory.Exists(dir) Then Directory.Delete(dir, True)

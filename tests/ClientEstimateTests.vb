@@ -37,23 +37,6 @@ Public Class ClientEstimateTests
         Return Child(Of frmMITUMORI2)(mdi)
     End Function
 
-    'Disposes a closed dialog that its caller leaves undisposed (Mono's finalizer of a dialog whose
-    'owner is disposed ends the run).
-    Private Shared Sub Done(f As Form)
-        Ui.Run(Sub() f.Dispose())
-    End Sub
-
-    'Brings the tab that holds control c to the front, so that it can be clicked.
-    Private Shared Sub ShowTab(c As Control)
-        Ui.Run(Sub()
-                   Dim p As Control = c.Parent
-                   Do Until p Is Nothing OrElse TypeOf p Is TabPage
-                       p = p.Parent
-                   Loop
-                   If p IsNot Nothing Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
-               End Sub)
-    End Sub
-
     'Clicks a grid's button cell in row r.
     Private Shared Sub GridClick(g As DataGridView, button As String, r As Integer)
         Ui.Run(Sub() g.GetType().GetMethod("OnCellContentClick", ANY).Invoke(g, New Object() {New DataGridViewCellEventArgs(g.Columns(button).Index, r)}))

@@ -73,6 +73,40 @@ Public Class ClientFormsTests
                End Sub)
     End Sub
 
+    'Disposes a closed dialog that its caller leaves undisposed (Mono's finalizer of a dialog whose
+    'owner is disposed ends the run).
+    Friend Shared Sub Done(f As Form)
+        Ui.Run(Sub() f.Dispose())
+    End Sub
+
+    'Brings the tab that holds control c to the front, so that it can be clicked.
+    Friend Shared Sub ShowTab(c As Control)
+        Ui.Run(Sub()
+                   Dim p As Control = c.Parent
+                   Do Until p Is Nothing OrElse TypeOf p Is TabPage
+                       p = p.Parent
+                   Loop
+                   If p IsNot Nothing Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+               End Sub)
+    End Sub
+
+    'Answers the newest message box above the modal form parent (Ui.Answer could meet the parent
+    'itself while the box's work waits on the server) and returns its text.
+    Friend Shared Function Box(parent As Form, Optional result As DialogResult = DialogResult.OK) As String
+        Dim text As String = Nothing
+        Assert.True(Until(Function()
+                              text = Ui.Run(Function()
+                                                Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot parent)
+                                                If b Is Nothing Then Return Nothing
+                                                Dim fld = b.GetType().GetField("msgbox_text", ANY)
+                                                b.DialogResult = result
+                                                Return If(fld IsNot Nothing, CStr(fld.GetValue(b)), b.Text)
+                                            End Function)
+                              Return text IsNot Nothing
+                          End Function), "no message box opened")
+        Return text
+    End Function
+
     Friend Shared Sub Click(b As Button)
         Ui.Run(Sub() b.PerformClick())
     End Sub

@@ -24,23 +24,6 @@ Public Class ClientMastersTests
         Return text
     End Function
 
-    'Answers the newest message box above the modal form parent (Ui.Answer could meet the parent
-    'itself while the box's work waits on the server) and returns its text.
-    Private Shared Function Box(parent As Form, Optional result As DialogResult = DialogResult.OK) As String
-        Dim text As String = Nothing
-        Assert.True(Until(Function()
-                              text = Ui.Run(Function()
-                                                Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot parent)
-                                                If b Is Nothing OrElse b Is parent Then Return Nothing
-                                                Dim fld = b.GetType().GetField("msgbox_text", ANY)
-                                                b.DialogResult = result
-                                                Return If(fld IsNot Nothing, CStr(fld.GetValue(b)), b.Text)
-                                            End Function)
-                              Return text IsNot Nothing
-                          End Function), "no message box opened")
-        Return text
-    End Function
-
     Private Shared Function ClickAbove(parent As Form, b As Button, Optional result As DialogResult = DialogResult.OK) As String
         Dim ar = Ui.Start(Sub() b.PerformClick())
         Dim text As String = Box(parent, result)
@@ -323,23 +306,6 @@ Public Class ClientMastersTests
         Done(k)
         Return Child(Of frmMITUMORI2)(mdi)
     End Function
-
-    'Disposes a closed dialog that its caller leaves undisposed: under Mono the finalizer of a
-    'dialog whose owner is already disposed ends the test run.
-    Private Shared Sub Done(f As Form)
-        Ui.Run(Sub() f.Dispose())
-    End Sub
-
-    'Brings the tab that holds control c to the front.
-    Private Shared Sub ShowTab(c As Control)
-        Ui.Run(Sub()
-                   Dim p As Control = c.Parent
-                   Do Until p Is Nothing OrElse TypeOf p Is TabPage
-                       p = p.Parent
-                   Loop
-                   If p IsNot Nothing Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
-               End Sub)
-    End Sub
 
     <Fact>
     Public Sub TankaListsAddsDeletesAndAppliesAPriceToTheEstimate()
