@@ -57,21 +57,44 @@ Public Class ClientCoverPrintTests
         Assert.Equal("登録終了です。", C.ClickBox(C.Ctl(Of Button)(f, "btnADD")))
     End Sub
 
-    'Answers the newest box above the modal form parent and returns its text.
-    Private Shared Function Box(parent As Form, Optional result As DialogResult = DialogResult.OK) As String
+    'Answers the open message box (not the dialogs under it) and returns its text.
+    Private Shared Function Box() As String
         Dim text As String = Nothing
         Assert.True(C.Until(Function()
                                 text = Ui.Run(Function()
-                                                  Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot parent)
+                                                  Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.DialogResult = DialogResult.None AndAlso x.GetType().GetField("msgbox_text", C.ANY) IsNot Nothing)
                                                   If b Is Nothing Then Return Nothing
-                                                  Dim fld = b.GetType().GetField("msgbox_text", C.ANY)
-                                                  b.DialogResult = result
-                                                  Return If(fld IsNot Nothing, CStr(fld.GetValue(b)), b.Text)
+                                                  b.DialogResult = DialogResult.OK
+                                                  Return CStr(b.GetType().GetField("msgbox_text", C.ANY).GetValue(b))
                                               End Function)
                                 Return text IsNot Nothing
-                            End Function), "no box opened")
+                            End Function), "no message box opened")
         Return text
     End Function
+
+    'Presses OK in the print menu's printer dialog once it shows (the default printer), and returns
+    'the preview that follows.
+    Private Shared Function PrinterOK(p As frmPrtDialog) As PrintPreviewDialog
+        Dim pd = C.Ctl(Of PrintDialog)(p, "PrintDialog1")
+        Dim form As Func(Of Form) = Function() CType(GetType(PrintDialog).GetField("form", C.ANY).GetValue(pd), Form)
+        Assert.True(C.Until(Function() Ui.Run(Function() form() IsNot Nothing AndAlso form().Visible)))
+        Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", C.ANY).GetValue(pd), Button).PerformClick())
+        Dim d As PrintPreviewDialog = Nothing
+        Assert.True(C.Until(Function()
+                                d = Ui.Run(Function() Application.OpenForms.OfType(Of PrintPreviewDialog)().FirstOrDefault(Function(x) x.Visible))
+                                Return d IsNot Nothing
+                            End Function), "no preview opened")
+        Return d
+    End Function
+
+    'Closes the preview (the print menu shows its one preview dialog again for the next document).
+    Private Shared Sub CloseView(d As PrintPreviewDialog)
+        Ui.Run(Sub()
+                   d.DialogResult = DialogResult.None
+                   d.DialogResult = DialogResult.Cancel
+               End Sub)
+        Assert.True(C.Until(Function() Ui.Run(Function() Not d.Visible)))
+    End Sub
 
     'Opens the 印刷メニュー from the cover form (a modal dialog that the cover form disposes).
     Private Shared Function PrintMenu(f As frmHyoushi2, ByRef ar As IAsyncResult) As frmPrtDialog
@@ -79,15 +102,12 @@ Public Class ClientCoverPrintTests
         Return C.Opened(Of frmPrtDialog)()
     End Function
 
-    'Goes through one document of 印刷プレビュー: its notice, the printer dialog (OK on the default printer), then the preview, whose
+    'Goes through one document of 印刷プレビュー: its notice, the printer dialog, then the preview, whose
     'document is rendered page by page (as the preview does) before the preview is closed. Returns the
     'notice and the pages rendered.
     Private Shared Function Preview(p As frmPrtDialog) As String
-        Dim notice As String = Box(p)
-        Dim pd = C.Ctl(Of PrintDialog)(p, "PrintDialog1")
-        Assert.True(C.Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot p))))
-        Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", C.ANY).GetValue(pd), Button).PerformClick())
-        Dim d = C.Opened(Of PrintPreviewDialog)()
+        Dim notice As String = Box()
+        Dim d = PrinterOK(p)
         Dim pages As Integer
         Dim ar = Ui.Start(Sub()
                               Dim pc As New PreviewPrintController
@@ -97,7 +117,7 @@ Public Class ClientCoverPrintTests
                               pages = pc.GetPreviewPageInfo().Length
                           End Sub)
         Ui.Finish(ar)
-        Ui.Run(Sub() d.DialogResult = DialogResult.Cancel)
+        CloseView(d)
         Return notice & pages
     End Function
 
@@ -200,7 +220,7 @@ Public Class ClientCoverPrintTests
     'The PDF printer's files (cups-pdf writes them under the user's ~/PDF or its spool) written since t.
     Private Shared Function PrintedSince(t As Date) As String()
         Return {Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF"), "/var/spool/cups-pdf/ANONYMOUS"}.Where(Function(d) Directory.Exists(d)).
-            SelectMany(Function(d) Directory.GetFiles(d, "*.pdf")).Where(Function(f) File.GetLastWriteTimeUtc(f) >= t).ToArray()
+            SelectMany(Function(d) Directory.GetFiles(d, "*.pdf")).Where(Function(f) File.GetLastWriteTimeUtc(f) >= t AndAlso New FileInfo(f).Length > 0).ToArray()
     End Function
 
     <Fact>
@@ -213,16 +233,13 @@ Public Class ClientCoverPrintTests
             Check(p, "CHKSHOSAI", "rbLastKadd")
             Dim t As Date = Date.UtcNow.AddSeconds(-1)
             Dim run = Ui.Start(Sub() C.Ctl(Of Button)(p, "btnPreview").PerformClick())
-            Box(p)
-            Dim pd = C.Ctl(Of PrintDialog)(p, "PrintDialog1")
-            Assert.True(C.Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot p))))
-            Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", C.ANY).GetValue(pd), Button).PerformClick())
+            Box()
             'The preview's 印刷 prints its document on the chosen printer.
-            Dim d = C.Opened(Of PrintPreviewDialog)()
+            Dim d = PrinterOK(p)
             Assert.Equal("PDF", Ui.Run(Function() d.Document.PrinterSettings.PrinterName))
             Dim job = Ui.Start(Sub() d.Document.Print())
             Ui.Finish(job)
-            Ui.Run(Sub() d.DialogResult = DialogResult.Cancel)
+            CloseView(d)
             Ui.Finish(run)
             C.Click(C.Ctl(Of Button)(p, "btnClose"))
             Ui.Finish(ar)
@@ -247,7 +264,7 @@ Public Class ClientCoverPrintTests
         Ui.Run(Sub() C.Ctl(Of RadioButton)(p, format).Checked = True)
         Dim run = Ui.Start(Sub() C.Ctl(Of Button)(p, "Button1").PerformClick())
         PickFile(C.Ctl(Of SaveFileDialog)(p, "SaveFileDialog1"), file)
-        Dim text As String = Box(p)
+        Dim text As String = Box()
         Ui.Finish(run)
         Return text
     End Function
@@ -293,11 +310,8 @@ Public Class ClientCoverPrintTests
             Check(p, "CHKSHOSAI", "rbLastKadd")
             File.Move(layout, layout & ".off")
             Dim run = Ui.Start(Sub() C.Ctl(Of Button)(p, "btnPreview").PerformClick())
-            Box(p)
-            Dim pd = C.Ctl(Of PrintDialog)(p, "PrintDialog1")
-            Assert.True(C.Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot p))))
-            Ui.Run(Sub() CType(GetType(PrintDialog).GetField("accept_button", C.ANY).GetValue(pd), Button).PerformClick())
-            Dim d = C.Opened(Of PrintPreviewDialog)()
+            Box()
+            Dim d = PrinterOK(p)
             'The preview renders the page; the page reports the missing file and ends the document.
             Dim job = Ui.Start(Sub()
                                    d.Document.PrintController = New PreviewPrintController
@@ -317,7 +331,7 @@ Public Class ClientCoverPrintTests
             Loop
             Ui.Finish(job)
             Assert.Equal("印刷用詳細情報ファイルが見つかりません。", text)
-            Ui.Run(Sub() d.DialogResult = DialogResult.Cancel)
+            CloseView(d)
             Ui.Finish(run)
             C.Click(C.Ctl(Of Button)(p, "btnClose"))
             Ui.Finish(ar)
