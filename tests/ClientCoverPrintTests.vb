@@ -26,12 +26,23 @@ Public Class ClientCoverPrintTests
         Next
     End Sub
 
+    Private Shared ReadOnly Settei As String = Path.Combine(Application.StartupPath, "Settei.xml")
+    Private Shared _settei As Byte()
+
     'Opens 表紙データ for the project id from the menu, as its user does.
     Private Shared Function Covers(mdi As MDIMain, id As String) As frmHyoushi2
+        _settei = File.ReadAllBytes(Settei)
         Seed(id)
         C.Menu(mdi, "ttHYOUSHI")
         Return C.Child(Of frmHyoushi2)(mdi)
     End Function
+
+    'Closes the client and takes back the print settings (PRT, PRINTER) that the print menu saved.
+    Private Shared Sub Finish(mdi As MDIMain)
+        C.Finish(mdi)
+        If _settei IsNot Nothing Then File.WriteAllBytes(Settei, _settei)
+        _settei = Nothing
+    End Sub
 
     Private Shared Sub GridClick(g As DataGridView, button As String, hno As String)
         Ui.Run(Sub()
@@ -187,7 +198,7 @@ Public Class ClientCoverPrintTests
             Ui.Finish(ar)
             Assert.Equal({"", "", "0"}, Ui.Run(Function() {C.Ctl(Of TextBox)(f, "txtTSAKI").Text, C.Ctl(Of TextBox)(f, "txtNEBIKI").Text, kingaku.Text}))
         Finally
-            C.Finish(mdi)
+            Finish(mdi)
         End Try
     End Sub
     <Fact>
@@ -214,7 +225,7 @@ Public Class ClientCoverPrintTests
             C.Click(C.Ctl(Of Button)(p, "btnClose"))
             Ui.Finish(ar)
         Finally
-            C.Finish(mdi)
+            Finish(mdi)
         End Try
     End Sub
     'The PDF printer's files (cups-pdf writes them under the user's ~/PDF or its spool) written since t.
@@ -256,7 +267,7 @@ Public Class ClientCoverPrintTests
                                     Return False
                                 End Function), "no page of the details with the sample mark reached the printer")
         Finally
-            C.Finish(mdi)
+            Finish(mdi)
         End Try
     End Sub
     'エクスポート: picks the format, names the file in the save dialog and returns the closing message.
@@ -296,7 +307,7 @@ Public Class ClientCoverPrintTests
                 Assert.Contains(l, csv)
             Next
         Finally
-            C.Finish(mdi)
+            Finish(mdi)
         End Try
     End Sub
     <Fact>
@@ -337,7 +348,7 @@ Public Class ClientCoverPrintTests
             Ui.Finish(ar)
         Finally
             If File.Exists(layout & ".off") Then File.Move(layout & ".off", layout)
-            C.Finish(mdi)
+            Finish(mdi)
         End Try
     End Sub
 End Class
