@@ -58,8 +58,7 @@ Partial Module pubModule
     ''' Printer names are read once at module initialization. Later parameter changes need a
     ''' restart.
     ''' </summary>
-    ' With no printer saved yet, the cover (and each print that falls back to it) starts on the default printer.
-    Public PrinterName_HYOUSHI As String = If(PTS.GetPARAM("PRINTER", "HYOUSHI", "") = "", New System.Drawing.Printing.PrinterSettings().PrinterName, PTS.GetPARAM("PRINTER", "HYOUSHI", ""))
+    Public PrinterName_HYOUSHI As String = PTS.GetPARAM("PRINTER", "HYOUSHI", "")
     Public PrinterName_KOUMOKU As String = PTS.GetPARAM("PRINTER", "KOUMOKU", "")
     Public PrinterName_SHOSAI As String = PTS.GetPARAM("PRINTER", "SHOSAI", "")
     Public PrinterName_SHUKKIN As String = PTS.GetPARAM("PRINTER", "SHUKKIN", "")
