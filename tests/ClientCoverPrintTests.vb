@@ -52,15 +52,6 @@ Public Class ClientCoverPrintTests
                End Sub)
     End Sub
 
-    'Types a file name into an open file dialog and presses its Open/Save button, as its user does.
-    Friend Shared Sub PickFile(d As FileDialog, name As String)
-        Assert.True(C.Until(Function() Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible))))
-        Ui.Run(Sub()
-                   CType(GetType(FileDialog).GetField("fileNameComboBox", C.ANY).GetValue(d), ComboBox).Text = name
-                   CType(GetType(FileDialog).GetField("openSaveButton", C.ANY).GetValue(d), Button).PerformClick()
-               End Sub)
-    End Sub
-
     Private Shared Sub Register(f As frmHyoushi2, hno As String, tsaki As String)
         C.SetText(C.Ctl(Of TextBox)(f, "txtHNO"), hno)
         C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), tsaki)
@@ -155,7 +146,7 @@ Public Class ClientCoverPrintTests
             Dim img As String = Path.Combine(Path.GetTempPath(), "logo_hs01.png")
             File.WriteAllBytes(img, {0})
             Dim ar = Ui.Start(Sub() C.Ctl(Of Button)(f, "btnImage").PerformClick())
-            PickFile(C.Ctl(Of OpenFileDialog)(f, "OpenFileDialog1"), img)
+            C.PickFile(C.Ctl(Of OpenFileDialog)(f, "OpenFileDialog1"), img)
             Ui.Finish(ar)
             Assert.Equal(img, Ui.Run(Function() C.Ctl(Of TextBox)(f, "txtImgPath1").Text))
             Register(f, "001", "甲商事")
@@ -274,7 +265,7 @@ Public Class ClientCoverPrintTests
     Private Shared Function Export(p As frmPrtDialog, format As String, file As String) As String
         Ui.Run(Sub() C.Ctl(Of RadioButton)(p, format).Checked = True)
         Dim run = Ui.Start(Sub() C.Ctl(Of Button)(p, "Button1").PerformClick())
-        PickFile(C.Ctl(Of SaveFileDialog)(p, "SaveFileDialog1"), file)
+        C.PickFile(C.Ctl(Of SaveFileDialog)(p, "SaveFileDialog1"), file)
         Dim text As String = Box()
         Ui.Finish(run)
         Return text

@@ -27,16 +27,6 @@ Public Class ClientEstimateTests
         Assert.Equal("OK", err)
     End Sub
 
-    'Opens 見積り登録 from the menu, through the work-item chooser.
-    Private Shared Function Estimate(mdi As MDIMain) As frmMITUMORI2
-        Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "ttMITUMORI").PerformClick())
-        Dim k = Opened(Of frmKoujiKoumoku)()
-        Click(Ctl(Of Button)(k, "btnNext"))
-        Ui.Finish(ar)
-        Done(k)
-        Return Child(Of frmMITUMORI2)(mdi)
-    End Function
-
     'Clicks a grid's button cell in row r.
     Private Shared Sub GridClick(g As DataGridView, button As String, r As Integer)
         Ui.Run(Sub() g.GetType().GetMethod("OnCellContentClick", ANY).Invoke(g, New Object() {New DataGridViewCellEventArgs(g.Columns(button).Index, r)}))

@@ -107,6 +107,16 @@ Public Class ClientFormsTests
         Return text
     End Function
 
+    'Opens 見積り登録 from the menu, through the work-item chooser.
+    Friend Shared Function Estimate(mdi As MDIMain) As frmMITUMORI2
+        Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "ttMITUMORI").PerformClick())
+        Dim k = Opened(Of frmKoujiKoumoku)()
+        Click(Ctl(Of Button)(k, "btnNext"))
+        Ui.Finish(ar)
+        Done(k)
+        Return Child(Of frmMITUMORI2)(mdi)
+    End Function
+
     Friend Shared Sub Click(b As Button)
         Ui.Run(Sub() b.PerformClick())
     End Sub

@@ -299,12 +299,7 @@ Public Class ClientMastersTests
         If err.Contains("ERR051") Then Sql("CREATE MITU_" & id & "-1 KID,ROOTNO,BUNRUICD,ZID,NAMAE,KIKAKU,SURYO,TANI,TANKA,KINGAKU,VIEWTANKA,VIEWKINGAKU,VIEWNO,BIKOU,HOJOMODE,TMPNO,RITSU,GENKA,GENKAR,URINE,URINER,SSURYO,SURYOR,PLUSTANKA,SHAIN,DELMARK,YOBI1,YOBI2,CHG,INDATE,UDATE,RO,BU,HO,H1,H2,H3,ROWNO")
         Sql("INSERT MITU_" & id & "-1 (KID,ZID,NAMAE,HOJOMODE) VALUES ('KK','01','内装工事','KK')", err)
         Assert.Equal("OK", err)
-        Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "ttMITUMORI").PerformClick())
-        Dim k = Opened(Of frmKoujiKoumoku)()
-        Click(Ctl(Of Button)(k, "btnNext"))
-        Ui.Finish(ar)
-        Done(k)
-        Return Child(Of frmMITUMORI2)(mdi)
+        Return ClientFormsTests.Estimate(mdi)
     End Function
 
     <Fact>
