@@ -44,14 +44,6 @@ Public Class ClientCoverPrintTests
         _settei = Nothing
     End Sub
 
-    Private Shared Sub GridClick(g As DataGridView, button As String, hno As String)
-        Ui.Run(Sub()
-                   Dim r = g.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells("HYOUSHINO").Value) = hno)
-                   Dim a As New DataGridViewCellEventArgs(g.Columns(button).Index, r.Index)
-                   g.GetType().GetMethod("OnCellContentClick", C.ANY).Invoke(g, New Object() {a})
-               End Sub)
-    End Sub
-
     Private Shared Sub Register(f As frmHyoushi2, hno As String, tsaki As String)
         C.SetText(C.Ctl(Of TextBox)(f, "txtHNO"), hno)
         C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), tsaki)
@@ -160,12 +152,12 @@ Public Class ClientCoverPrintTests
 
             'SEL loads a cover; 登録 asks (No leaves it), then updates both rows in place.
             Dim grid = C.Ctl(Of DataGridView)(f, "DataGridView1")
-            GridClick(grid, "SEL", "001")
+            C.GridClick(grid, "SEL", "HYOUSHINO", "001")
             Assert.Equal("甲商事", Ui.Run(Function() C.Ctl(Of TextBox)(f, "txtTSAKI").Text))
             C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), "丙商事")
             Assert.StartsWith("更新します。", C.ClickBox(C.Ctl(Of Button)(f, "btnADD"), DialogResult.No))
             Assert.Equal("甲商事", C.Sql("SELECT HYOUSHIM WHERE KENMEIID='HS01' AND HYOUSHINO='001'").Rows(0)("TSAKI").ToString)
-            GridClick(grid, "SEL", "001")
+            C.GridClick(grid, "SEL", "HYOUSHINO", "001")
             C.SetText(C.Ctl(Of TextBox)(f, "txtTSAKI"), "丙商事")
             ar = Ui.Start(Sub() C.Ctl(Of Button)(f, "btnADD").PerformClick())
             Ui.Answer(DialogResult.Yes)
@@ -175,7 +167,7 @@ Public Class ClientCoverPrintTests
             Assert.Equal({"丙商事", "乙商事"}, C.Sql("SELECT MITU_HS01-1 WHERE KID='HS' ORDER BY ZID").Rows.Cast(Of DataRow).Select(Function(r) r("NAMAE").ToString).ToArray())
 
             'DEL asks, then marks the cover deleted in both tables.
-            ar = Ui.Start(Sub() GridClick(grid, "DEL", "002"))
+            ar = Ui.Start(Sub() C.GridClick(grid, "DEL", "HYOUSHINO", "002"))
             Ui.Answer(DialogResult.Yes)
             Assert.Equal("削除しました。", Ui.Answer())
             Ui.Finish(ar)

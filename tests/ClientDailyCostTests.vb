@@ -8,16 +8,6 @@ Imports aldeDex
 Imports Tests.ClientFormsTests
 
 Public Class ClientDailyCostTests
-
-    'Clicks a grid's button cell (SEL, DEL) in the row whose column key holds value, as the user does.
-    Private Shared Function GridClick(g As DataGridView, button As String, key As String, value As String) As IAsyncResult
-        Return Ui.Start(Sub()
-                            Dim r = g.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells(key).Value) = value)
-                            Dim a As New DataGridViewCellEventArgs(g.Columns(button).Index, r.Index)
-                            g.GetType().GetMethod("OnCellContentClick", ANY).Invoke(g, New Object() {a})
-                        End Sub)
-    End Function
-
     Private Shared Function Col(q As String, ParamArray names() As String) As String()
         Return Sql(q).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", names.Select(Function(n) r(n).ToString))).ToArray()
     End Function
@@ -46,7 +36,7 @@ Public Class ClientDailyCostTests
 
             'SEL loads the second day's row; 登録 overwrites it after asking.
             Dim grid = Ctl(Of DataGridView)(f, "DataGridView1")
-            Ui.Finish(GridClick(grid, "SEL", "YMD", d1.AddDays(1).ToString("yyyyMMdd")))
+            GridClick(grid, "SEL", "YMD", d1.AddDays(1).ToString("yyyyMMdd"))
             Assert.True(Ui.Run(Function() Ctl(Of CheckBox)(f, "chkUPDATE").Checked))
             Ui.Run(Sub() Ctl(Of ComboBox)(f, "cmbSAGYOE").SelectedItem = "17:00")
             Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnADD").PerformClick())
@@ -56,7 +46,7 @@ Public Class ClientDailyCostTests
             Assert.Equal({"4", "9"}, Col(q, "SAGYOT"))
 
             'DEL deletes the first day's row after asking.
-            ar = GridClick(grid, "DEL", "YMD", d1.ToString("yyyyMMdd"))
+            ar = Ui.Start(Sub() GridClick(grid, "DEL", "YMD", d1.ToString("yyyyMMdd")))
             Ui.Answer(DialogResult.Yes)
             Ui.Finish(ar)
             Assert.Equal({d1.AddDays(1).ToString("yyyyMMdd")}, Col(q, "YMD"))
@@ -96,7 +86,7 @@ Public Class ClientDailyCostTests
 
             '上書き登録 of the selected row.
             Dim grid = Ctl(Of DataGridView)(f, "DataGridView1")
-            Ui.Finish(GridClick(grid, "SEL", "NAMAE", "足場組立"))
+            GridClick(grid, "SEL", "NAMAE", "足場組立")
             Assert.Equal("50000", Ui.Run(Function() Ctl(Of TextBox)(f, "txtKINGAKU").Text))
             SetText(Ctl(Of TextBox)(f, "txtKINGAKU"), "55000")
             Dim ar = Ui.Start(Sub() add.PerformClick())
@@ -106,7 +96,7 @@ Public Class ClientDailyCostTests
             Assert.Equal({"55000", "30000"}, Col(q, "KINGAKU"))
 
             'DEL deletes the row.
-            ar = GridClick(grid, "DEL", "NAMAE", "足場解体")
+            ar = Ui.Start(Sub() GridClick(grid, "DEL", "NAMAE", "足場解体"))
             Ui.Answer(DialogResult.Yes)
             Ui.Finish(ar)
             Assert.Equal({"足場組立"}, Col(q, "NAMAE"))

@@ -117,6 +117,15 @@ Public Class ClientFormsTests
         Return Child(Of frmMITUMORI2)(mdi)
     End Function
 
+    'Clicks a grid's button cell (SEL, DEL) in the row whose column key holds value, as the user does.
+    Friend Shared Sub GridClick(g As DataGridView, button As String, key As String, value As String)
+        Ui.Run(Sub()
+                   Dim r = g.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells(key).Value) = value)
+                   Dim a As New DataGridViewCellEventArgs(g.Columns(button).Index, r.Index)
+                   g.GetType().GetMethod("OnCellContentClick", ANY).Invoke(g, New Object() {a})
+               End Sub)
+    End Sub
+
     Friend Shared Sub Click(b As Button)
         Ui.Run(Sub() b.PerformClick())
     End Sub

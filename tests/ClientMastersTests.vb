@@ -8,15 +8,6 @@ Imports aldeDex
 Imports Tests.ClientFormsTests
 
 Public Class ClientMastersTests
-    'Clicks a grid's button cell (SEL, DEL) in the row whose column key holds value, as the user does.
-    Private Shared Sub GridClick(g As DataGridView, button As String, key As String, value As String)
-        Ui.Run(Sub()
-                   Dim r = g.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells(key).Value) = value)
-                   Dim a As New DataGridViewCellEventArgs(g.Columns(button).Index, r.Index)
-                   g.GetType().GetMethod("OnCellContentClick", ANY).Invoke(g, New Object() {a})
-               End Sub)
-    End Sub
-
     Private Shared Function GridBox(g As DataGridView, button As String, key As String, value As String, Optional result As DialogResult = DialogResult.OK) As String
         Dim ar = Ui.Start(Sub() GridClick(g, button, key, value))
         Dim text As String = Ui.Answer(result)
