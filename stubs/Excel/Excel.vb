@@ -264,7 +264,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub Save()
             If FullName = "" Then Throw New InvalidOperationException("The workbook has no file name: use SaveAs.")
             Dim sb As New StringBuilder
-            For Each ws As Worksheet In _sheets
+            For Each ws As Worksheet In _sheets._list
                 If sb.Length > 0 Then sb.AppendLine()
                 sb.AppendLine(ws.Name)
                 ws.WriteText(sb)
@@ -288,10 +288,8 @@ Namespace Microsoft.Office.Interop.Excel
 
     ''' <summary>The sheets of a workbook, in tab order.</summary>
     Public Class Sheets
-        Implements IEnumerable
-
         Private ReadOnly _book As Workbook
-        Private ReadOnly _list As New List(Of Worksheet)
+        Friend ReadOnly _list As New List(Of Worksheet)
         Private _made As Integer
 
         Friend Sub New(ByVal book As Workbook)
@@ -342,10 +340,6 @@ Namespace Microsoft.Office.Interop.Excel
             _list.RemoveAt(i)
             If _book._active Is ws Then _book._active = _list(Math.Min(i, _list.Count - 1))
         End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _list.ToArray().GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>The sheet members; Worksheet is the class the code creates and casts to.</summary>
