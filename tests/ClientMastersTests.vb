@@ -545,9 +545,12 @@ Public Class ClientMastersTests
             SetText(Ctl(Of TextBox)(f, "txtTUIKASURYO"), "2")
             Click(add)
             Assert.Equal("1", Ctl(Of Label)(f, "lblUD").Text)
+            SetText(Ctl(Of TextBox)(f, "txtTourokuNAME"), "足場費")
+            Click(add)
             Assert.Equal("補助用追加修正データの登録完了です!", ClickAbove(f, Ctl(Of Button)(f, "btnHOJOADD")))
             Dim h = Sql("SELECT HOJOTBL WHERE OYAID='Z0301'")
-            Assert.Equal(1, h.Rows.Count)
+            Assert.Equal(2, h.Rows.Count)
+            Assert.Equal("足場費", h.Rows(1)("TNAME").ToString)
             Assert.Equal({"3", "運搬費", "300", "2"}, {h.Rows(0)("HANI").ToString, h.Rows(0)("TNAME").ToString, h.Rows(0)("TANKA").ToString, h.Rows(0)("SURYO").ToString})
 
             'An unsaved addition: closing asks, and No keeps the form open.
@@ -559,7 +562,7 @@ Public Class ClientMastersTests
             'DEL marks a saved row; the next 登録する deletes it and saves the new one.
             Ask(f, Sub() GridClick(Ctl(Of DataGridView)(f, "dgTUIKA"), "DEL", "TNAME", "運搬費"), DialogResult.Yes)
             Assert.Equal("補助用追加修正データの登録完了です!", ClickAbove(f, Ctl(Of Button)(f, "btnHOJOADD")))
-            Assert.Equal({"養生費"}, Column("SELECT HOJOTBL WHERE OYAID='Z0301'", "TNAME"))
+            Assert.Equal({"足場費", "養生費"}, Column("SELECT HOJOTBL WHERE OYAID='Z0301'", "TNAME"))
             Click(close)
             Ui.Finish(ar)
         Finally

@@ -59,7 +59,6 @@ Partial Public Class frmGENKA_JIKKO
             SQLtxt = SQLtxt & " WHERE KENMEIID='" & txtKenmeiID.Text & "' AND KENMEIEDA='" & txtKENMEIEDA.Text & "'"
             SQLtxt = SQLtxt & " ORDER BY YMD"
             dtWork = QueryDTData(SQLtxt, N2)
-            dtWork.PrimaryKey = Nothing 'AUTONO repeats across the months: every month's rows are kept
             If _dtNIPPO.Rows.Count > 0 Then
                 _dtNIPPO.Merge(dtWork)
             Else

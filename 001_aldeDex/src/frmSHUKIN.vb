@@ -115,7 +115,6 @@ Public Class frmSHUKIN
             Dim YM As String = "NIPPO_" & TDATE.ToString("yyMM")
             SQL = "SELECT " & YM & " WHERE AUTONO>0 ORDER BY YMD"
             dtTMP = QueryDTData(SQL, ERRNO)
-            dtTMP.PrimaryKey = Nothing 'AUTONO repeats across the months: every month's rows are kept
             ' Until a month returns rows, each result replaces the table outright, so the schema
             ' comes from the first month with data. Later months are merged into it.
             If _dtNIPPO.Rows.Count > 0 Then

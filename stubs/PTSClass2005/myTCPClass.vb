@@ -2,7 +2,7 @@
 ' myTCPClass: DataTables over TCP, the client side (Connect, SendDT, dtReceive) and the listening
 ' side (ListenStart, ListenGet, ListenStop). Both ends run this same class, so the frame is its own:
 ' "PTSD", the payload length (Int32, little-endian), then the table as XML with its schema (UTF-8),
-' which keeps the table name, the column types and the rows.
+' which keeps the table name, the column types and the rows; the receiver gets no key or constraint.
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading
@@ -205,6 +205,7 @@ Namespace PTSClass2005
             Try
                 Dim dt As New DataTable
                 dt.ReadXml(New MemoryStream(data, 8, size, False))
+                dt.Constraints.Clear()
                 Return dt
             Catch ex As Exception
                 Log("dtReceive: unreadable table, " & ex.Message)
