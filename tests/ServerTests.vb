@@ -63,8 +63,8 @@ Public Class ServerTests
         Return dt
     End Function
 
-    Private Shared Function Until(what As Func(Of Boolean)) As Boolean
-        For i As Integer = 1 To 100
+    Private Shared Function Until(what As Func(Of Boolean), Optional seconds As Integer = 10) As Boolean
+        For i As Integer = 1 To seconds * 10
             If what() Then Return True
             Thread.Sleep(100)
         Next
@@ -285,13 +285,9 @@ Public Class ServerTests
         Dim f As Form1 = ServerHost.InProcess()
         Dim c As New Client
         c.Query("HELLO")
-        'In the tray, as Form1_ClientSizeChanged leaves it on minimising (under Mono, WindowState never
-        'reports Minimized, so the test puts the window there itself).
-        Ui.Run(Sub()
-                   f.ShowInTaskbar = False
-                   f.Visible = False
-                   f.NotifyIcon1.Visible = True
-               End Sub)
+        'Timer1 puts the window in the tray 10 seconds after the start.
+        Assert.True(Until(Function() Not Ui.Run(Function() f.Visible), 20))
+        Assert.True(Ui.Run(Function() f.NotifyIcon1.Visible))
         Ui.Run(Sub() f.ToolStripMenuItem1.PerformClick())
         Assert.True(Ui.Run(Function() f.Visible AndAlso f.ShowInTaskbar AndAlso f.WindowState = FormWindowState.Normal))
         Assert.False(Ui.Run(Function() f.NotifyIcon1.Visible))

@@ -880,6 +880,7 @@ Success:
                 '　10秒経ったらトレイへ
                 Me.WindowState = FormWindowState.Minimized
                 Me.Visible = False
+                Me.NotifyIcon1.Visible = True
                 isInit = True
                 isInit2 = True
                 timerCnt = 0
@@ -2076,7 +2077,7 @@ FinishMes:
         Me.Close()
     End Sub
 
-    Private Sub Form1_ClientSizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ClientSizeChanged
+    Private Sub Form1_ClientSizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ClientSizeChanged, Me.Resize
         If isClose = True Then Exit Sub
         If Me.WindowState = FormWindowState.Minimized Then
             Me.ShowInTaskbar = False
