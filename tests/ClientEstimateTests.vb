@@ -14,7 +14,6 @@ Public Class ClientEstimateTests
             Sql("INSERT BUNRUI (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE,YOBI1) VALUES ('','401','001','','ボード','')")
             Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,KIKAKU,TANI,TANKA) VALUES ('401','仕上材','001','4010010001','0001','石膏ボード','t12.5','枚','600')")
             Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,KIKAKU,TANI,TANKA) VALUES ('401','仕上材','001','4010010002','0002','ケイカル板','t6','枚','900')", err)
-            Sql("INSERT WORDMASTER (GROUP,IID,NAMAE) VALUES ('T','01','枚')")
             Sql("INSERT ZMASTER (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,TANKA) VALUES ('900','労務費','01','00040','0040','内装工','16000')", err)
             Assert.Equal("OK", err)
         End If
@@ -174,12 +173,14 @@ Public Class ClientEstimateTests
                        g.Rows(1).Cells("URINER").Value = "1.2"
                    End Sub)
             Assert.StartsWith("データの修正・追加がありますがサーバーに登録していません。", ClickBox(Ctl(Of Button)(f, "btnClose"), DialogResult.No))
-            '諸経費・管理費: an overhead (9900) of 10% over the work (frmADD_Keihi); 再計算 prices it.
+            '諸経費・管理費: an overhead (9900) of 10% over the work and one (9010) of 5% on each work item (frmADD_Keihi); 再計算 prices them.
             Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnBUNRUIADD").PerformClick())
             Dim kh = Opened(Of frmADD_Keihi)()
             Ui.Run(Sub()
                        Dim r = CType(Ctl(Of DataGridView)(kh, "DataGridView1").DataSource, DataTable).Select("BUNRUICD='9900'")(0)
                        r("CHK") = "1" : r("RITSU") = "10"
+                       r = CType(Ctl(Of DataGridView)(kh, "DataGridView1").DataSource, DataTable).Select("BUNRUICD='9010'")(0)
+                       r("CHK") = "1" : r("RITSU") = "5"
                    End Sub)
             Click(Ctl(Of Button)(kh, "btnADD"))
             Ui.Finish(ar)
@@ -190,15 +191,15 @@ Public Class ClientEstimateTests
             Assert.Equal("最適化終了です。", Ui.Answer())
             Ui.Finish(ar)
             Dim t = "SELECT MITU_KA01-1 WHERE HOJOMODE='M' AND (DELMARK IS NULL OR DELMARK='') ORDER BY AUTONO"
-            Assert.Equal({"石膏ボード:0.8:1", "ケイカル板:1:1.2", "一般管理費:0.1:0.1"}, Rows(t, "NAMAE", "GENKAR", "URINER"))
+            Assert.Equal({"石膏ボード:0.8:1", "ケイカル板:1:1.2", "交通運搬費:0.05:0.05", "共通仮設費:0.1:0.1"}, Rows(t, "NAMAE", "GENKAR", "URINER"))
             'The overhead is saved as a line and as a work item.
-            Assert.Equal({"9900:9900:一般管理費:0.1:870", "KK::一般管理費::0.1"}, Rows("SELECT MITU_KA01-1 WHERE ZID='9900'", "KID", "BUNRUICD", "NAMAE", "URINER", "TANKA"))
+            Assert.Equal({"9900:9900:共通仮設費:0.1:870", "KK::共通仮設費::0.1"}, Rows("SELECT MITU_KA01-1 WHERE ZID='9900'", "KID", "BUNRUICD", "NAMAE", "URINER", "TANKA"))
             'The grid's 削除 marks a saved line deleted.
             ar = Ui.Start(Sub() GridClick(g, "DEL", 0))
             Ui.Answer(DialogResult.Yes)
             Assert.Equal("削除しました。", Ui.Answer())
             Ui.Finish(ar)
-            Assert.Equal({"ケイカル板", "一般管理費"}, Rows(t, "NAMAE"))
+            Assert.Equal({"ケイカル板", "交通運搬費", "共通仮設費"}, Rows(t, "NAMAE"))
             '件名選択 reads the chosen project's work items from KOUJIK.
             Sql("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('KA02','1','別予算邸')")
             Sql("INSERT KOUJIK (KENMEIID,EDA,MODE,IID,OYAID,NAMAE) VALUES ('KA02','1','S','05','','外構工事')")
@@ -215,6 +216,7 @@ Public Class ClientEstimateTests
         Try
             Seed("KG01")
             Lines("KG01")
+            Sql("INSERT MITU_KG01-1 (KID,ROOTNO,BUNRUICD,ZID,NAMAE,SURYO,TANKA,KINGAKU,ROWNO,VIEWNO,TANI,HOJOMODE) VALUES ('01','401','001','4010010001','石膏ボード','2','600','1200','3','1','枚','M')")
             Sql("INSERT TSAKIM (IID,NAMAE,GAICHU) VALUES ('G901','左官工業','1')")
             SetVar("_dtTSAKIM", Sql("SELECT TSAKIM WHERE AUTONO>0 ORDER BY IID"))
             Menu(mdi, "tsmGAICHU_MITU")
@@ -228,6 +230,7 @@ Public Class ClientEstimateTests
             Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup3").Checked = True)
             Click(Ctl(Of Button)(f, "btnSTART"))
             Assert.Equal({"石膏ボード", "ケイカル板"}, Cells(g, "NAMAE"))
+            Assert.Equal({"7,200", "2,700"}, Cells(g, "MITUMORI"))
             Ui.Run(Sub() Ctl(Of RadioButton)(f, "rbGroup1").Checked = True)
 
             Dim reg = Ctl(Of Button)(f, "btnGAICHU")

@@ -340,17 +340,19 @@ Public Class ClientFormsTests
             Dim rows = Ui.Run(Function() CType(Ctl(Of DataGridView)(f, "DataGridView1").DataSource, DataTable))
             Ui.Run(Sub()
                        Dim r = rows.Select("BUNRUICD='9900'")(0)
-                       r("CHK") = "1" : r("NAMAE") = "" : r("RITSU") = "10"
+                       r("CHK") = "1" : r("RITSU") = "10"
+                       r = rows.Select("BUNRUICD='9020'")(0)
+                       r("CHK") = "1" : r("NAMAE") = "" : r("RITSU") = "3"
                    End Sub)
             Assert.StartsWith("名称を入力してください。", ClickBox(Ctl(Of Button)(f, "btnADD")))
-            Ui.Run(Sub() rows.Select("BUNRUICD='9900'")(0)("NAMAE") = "一般管理費")
+            Ui.Run(Sub() rows.Select("BUNRUICD='9020'")(0)("CHK") = "0")
             Click(Ctl(Of Button)(f, "btnADD"))
             Ui.Finish(ar)
 
             Dim main = Field(Of DataTable)(k, "_dtMAIN")
             Dim line = Ui.Run(Function() main.Select("BUNRUICD='9900'"))
             Assert.Single(line)
-            Assert.Equal({"一般管理費", "0.1", "0.1", "", "1"}, {line(0)("NAMAE").ToString, line(0)("GENKAR").ToString, line(0)("URINER").ToString, line(0)("DELMARK").ToString, line(0)("CHG").ToString})
+            Assert.Equal({"共通仮設費", "0.1", "0.1", "", "1"}, {line(0)("NAMAE").ToString, line(0)("GENKAR").ToString, line(0)("URINER").ToString, line(0)("DELMARK").ToString, line(0)("CHG").ToString})
             Dim kk = Field(Of DataTable)(k, "_dtKOUJIKOUMOKU")
             Assert.Equal("S", Ui.Run(Function() kk.Select("IID='9900'")(0)("MODE").ToString))
         Finally

@@ -12,7 +12,7 @@ Imports PTSClass2005
 Public Class frmADD_Keihi
 
     Private Shared ReadOnly KEIHI_CD() As String = {"9000", "9010", "9020", "9030", "9900", "9910", "9920", "9930"}
-    Private Shared ReadOnly KEIHI_NAME() As String = {"共通仮設費", "現場管理費", "諸経費", "その他経費", "一般管理費", "法定福利費", "諸経費", "その他経費"}
+    Private Shared ReadOnly KEIHI_NAME() As String = {"消耗品雑材料", "交通運搬費", "現場雑費", "一般管理費", "共通仮設費", "現場経費", "一般管理費", "諸経費"}
 
     Private _dtMain As DataTable
     Private _KOUJIHI As String = ""
