@@ -279,6 +279,15 @@ Public Class ClientCoverPrintTests
             Assert.StartsWith("出力完了です ！", Export(p, "rbCSV", Path.Combine(dir, "HX01.csv")))
             C.Click(C.Ctl(Of Button)(p, "btnClose"))
             Ui.Finish(ar)
+            'A cover with no discount (the form's default) exports as with 0.
+            C.SetText(C.Ctl(Of TextBox)(f, "txtNEBIKI"), "")
+            Dim ar2 As IAsyncResult = Nothing
+            p = PrintMenu(f, ar2)
+            Check(p, "chkHYOSHI", "CHKKOUJI")
+            Assert.StartsWith("出力完了です ！", Export(p, "rbCSV", Path.Combine(dir, "HX01b.csv")))
+            C.Click(C.Ctl(Of Button)(p, "btnClose"))
+            Ui.Finish(ar2)
+            Assert.Contains("金額,""20,000""(税別)", File.ReadAllLines(Path.Combine(dir, "HX01b.csv")))
             'The Excel stand-in's file: a block per sheet, the cells tab-separated.
             Dim xls = File.ReadAllLines(Path.Combine(dir, "HX01.xls"))
             Assert.Equal({"表紙", "表紙2", "工事項目内訳", "明細"}, xls.Where(Function(l) l <> "" AndAlso Not l.Contains(vbTab)).ToArray())

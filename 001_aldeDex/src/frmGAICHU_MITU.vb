@@ -355,14 +355,14 @@ Public Class frmGAICHU_MITU
                             mSHONAME = mdr(0)("NAMAE").ToString
                         End If
                         Dim mKONAME As String = dtGROUP.Rows(ix)("NAMAE").ToString
-                        If IsNumeric(dtGROUP.Rows(ix)("URINE").ToString) Then
-                            tUriage = dtGROUP.Rows(ix)("URINE").ToString
+                        If IsNumeric(dtGROUP.Rows(ix)("URINEKINGAKU").ToString) Then
+                            tUriage = dtGROUP.Rows(ix)("URINEKINGAKU").ToString
                         Else
                             tUriage = 0
                         End If
 
-                        If IsNumeric(dtGROUP.Rows(ix)("GENKA").ToString) Then
-                            tGenka = dtGROUP.Rows(ix)("GENKA").ToString
+                        If IsNumeric(dtGROUP.Rows(ix)("GENKAKINGAKU").ToString) Then
+                            tGenka = dtGROUP.Rows(ix)("GENKAKINGAKU").ToString
                         Else
                             tGenka = 0
                         End If
