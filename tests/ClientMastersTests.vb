@@ -426,6 +426,8 @@ Public Class ClientMastersTests
             If err.Contains("ERR051") Then Sql("CREATE HYOUSHIM KENMEIID,KENMEIEDA,HYOUSHINO,MDATE,TSAKICD,TSAKI,TSAKITANTO,MTANTO,KINGAKU,DELMARK")
             Sql("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,TSAKI,KINGAKU) VALUES ('" & src & "','1','1','青木工務店','1000')", err)
             Assert.Equal("OK", err)
+            Sql("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,TSAKI,KINGAKU) VALUES ('" & src & "','1','2','北建設','2000')", err)
+            Assert.Equal("OK", err)
 
             Dim grid = Ctl(Of DataGridView)(f, "DataGridView1")
             GridClick(grid, "SEL", "IID", src)
@@ -437,7 +439,7 @@ Public Class ClientMastersTests
             Dim b = Sql("SELECT KENMEIM WHERE IID='" & src & "' AND EDA='2'")
             Assert.Equal("copy元邸", b.Rows(0)("NAMAE").ToString)
             Assert.Equal({"内装工事"}, Column("SELECT MITU_" & src & "-2 WHERE AUTONO>0", "NAMAE"))
-            Assert.Equal({"青木工務店"}, Column("SELECT HYOUSHIM WHERE KENMEIID='" & src & "' AND KENMEIEDA='2'", "TSAKI"))
+            Assert.Equal({"青木工務店", "北建設"}, Column("SELECT HYOUSHIM WHERE KENMEIID='" & src & "' AND KENMEIEDA='2' ORDER BY HYOUSHINO", "TSAKI"))
 
             'No, then Yes: a new ID.
             GridClick(grid, "SEL", "IID", src)
@@ -451,7 +453,7 @@ Public Class ClientMastersTests
             Dim newID As String = "K" & Now.ToString("yyMM") & (CInt(src.Substring(5)) + 1).ToString("0000")
             Assert.Contains(newID & "-1", ids)
             Assert.Equal({"内装工事"}, Column("SELECT MITU_" & newID & "-1 WHERE AUTONO>0", "NAMAE"))
-            Assert.Equal({"青木工務店"}, Column("SELECT HYOUSHIM WHERE KENMEIID='" & newID & "' AND KENMEIEDA='1'", "TSAKI"))
+            Assert.Equal({"青木工務店", "北建設"}, Column("SELECT HYOUSHIM WHERE KENMEIID='" & newID & "' AND KENMEIEDA='1' ORDER BY HYOUSHINO", "TSAKI"))
         Finally
             ClientFormsTests.Finish(mdi)
         End Try
@@ -459,10 +461,16 @@ Public Class ClientMastersTests
 
     <Fact>
     Public Sub SelectKenmeiFiltersLocksChoosesAndMDIMainUnlocks()
-        Dim mdi = ClientFormsTests.Start("KL00", seed:=Sub()
+        Dim mdi = ClientFormsTests.Start("KL00", employee:=True, seed:=Sub()
                                     NoProjects()
                                     Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KL001','1','東邸','ﾋｶﾞｼ')")
                                     Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KL002','2','西邸','ﾆｼ')")
+                                    If Sql("SELECT TSAKIM WHERE IID='L01'").Rows.Count = 0 Then Sql("INSERT TSAKIM (IID,NAMAE) VALUES ('L01','北建設')")
+                                    Dim err As String = ""
+                                    Sql("SELECT HYOUSHIM WHERE AUTONO=0", err)
+                                    If err.Contains("ERR051") Then Sql("CREATE HYOUSHIM KENMEIID,KENMEIEDA,HYOUSHINO,MDATE,TSAKICD,TSAKI,TSAKITANTO,MTANTO,KINGAKU,DELMARK")
+                                    'A cover of 西邸 as 表紙 writes it: the recipient's code and name, the estimator's combo item.
+                                    Sql("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,TSAKICD,TSAKI,MTANTO) VALUES ('KL002','2','1','L01','北建設','T01:日報太郎')")
                                 End Sub)
         Try
             SetVar("_Kenmei_lock", False)
@@ -470,6 +478,15 @@ Public Class ClientMastersTests
             Dim f = Opened(Of frmSelectKenmei)()
             Dim list = Ctl(Of ListBox)(f, "ListBox1")
             Assert.Equal({"KL002-2:西邸", "KL001-1:東邸"}, Ui.Run(Function() list.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
+            'A recipient, then also an estimator, leaves the project with such a cover.
+            Dim tsaki = Ctl(Of ComboBox)(f, "cmbTSAKI")
+            Dim tanto = Ctl(Of ComboBox)(f, "cmbTANTO")
+            Ui.Run(Sub() tsaki.SelectedIndex = tsaki.Items.IndexOf("L01:北建設"))
+            Assert.Equal({"KL002-2:西邸"}, Ui.Run(Function() list.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
+            Ui.Run(Sub() tanto.SelectedIndex = tanto.Items.IndexOf("T01:日報太郎"))
+            Assert.Equal({"KL002-2:西邸"}, Ui.Run(Function() list.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
+            Click(Ctl(Of Button)(f, "Button2"))
+            Click(Ctl(Of Button)(f, "btnTANTO"))
             Dim kana = Ctl(Of TextBox)(f, "txtFURIGANA")
             Ui.Run(Sub()
                        kana.Text = "ﾋ"

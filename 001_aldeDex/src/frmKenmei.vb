@@ -576,22 +576,22 @@ Public Class frmKenmei
         PBAR.Refresh()
         cmd = "SELECT HYOUSHIM WHERE KENMEIID='" & ioID & "' AND KENMEIEDA='" & EDA & "'"
         dtKenmei = pubModule.QueryDTData(cmd, err)
-        If dtKenmei.Rows.Count > 0 Then
+        For i As Integer = 0 To dtKenmei.Rows.Count - 1
             cmd = "INSERT"
             cmd &= " HYOUSHIM ("
             cmd &= "KENMEIID,KENMEIEDA,HYOUSHINO,MDATE,TSAKICD,TSAKI,TSAKITANTO,MTANTO,KINGAKU) VALUES ("
             cmd &= "'" & IID & "',"
             cmd &= "'" & ioEDA & "',"
-            cmd &= "'" & dtKenmei.Rows(0)("HYOUSHINO").ToString & "',"
-            cmd &= "'" & dtKenmei.Rows(0)("MDATE").ToString & "',"
-            cmd &= "'" & dtKenmei.Rows(0)("TSAKICD").ToString & "',"
-            cmd &= "'" & dtKenmei.Rows(0)("TSAKI").ToString & "',"
-            cmd &= "'" & dtKenmei.Rows(0)("TSAKITANTO").ToString & "',"
-            cmd &= "'" & dtKenmei.Rows(0)("MTANTO").ToString & "',"
-            cmd &= "'" & dtKenmei.Rows(0)("KINGAKU").ToString & "')"
+            cmd &= "'" & dtKenmei.Rows(i)("HYOUSHINO").ToString & "',"
+            cmd &= "'" & dtKenmei.Rows(i)("MDATE").ToString & "',"
+            cmd &= "'" & dtKenmei.Rows(i)("TSAKICD").ToString & "',"
+            cmd &= "'" & dtKenmei.Rows(i)("TSAKI").ToString & "',"
+            cmd &= "'" & dtKenmei.Rows(i)("TSAKITANTO").ToString & "',"
+            cmd &= "'" & dtKenmei.Rows(i)("MTANTO").ToString & "',"
+            cmd &= "'" & dtKenmei.Rows(i)("KINGAKU").ToString & "')"
 
             dt = pubModule.QueryDTData(cmd, err)
-        End If
+        Next
         '見積り明細のコピー
         PBAR.StatusMes = "見積り明細データのコピー中です・・・"
         PBAR.Refresh()

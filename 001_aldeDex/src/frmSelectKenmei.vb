@@ -206,7 +206,7 @@ Public Class frmSelectKenmei
 
             Dim _dtrow() As DataRow
             If _tsaki <> "-" Then
-                _dtrow = _dtHyoshi.Select("KENMEIID='" & _KenmeiIID & "' AND EDA='" & _KenmeiEDA & "' AND TSAKI='" & _tsaki & "'")
+                _dtrow = _dtHyoshi.Select("KENMEIID='" & _KenmeiIID & "' AND KENMEIEDA='" & _KenmeiEDA & "' AND TSAKICD='" & _tsaki & "'")
                 If _dtrow.Length > 0 Then
                     _j = True
                 Else
@@ -215,7 +215,7 @@ Public Class frmSelectKenmei
             End If
 
             If _tanto <> "-" And _j = True Then
-                _dtrow = _dtHyoshi.Select("KENMEIID='" & _KenmeiIID & "' AND EDA='" & _KenmeiEDA & "' AND MTANTO='" & _tanto & "'")
+                _dtrow = _dtHyoshi.Select("KENMEIID='" & _KenmeiIID & "' AND KENMEIEDA='" & _KenmeiEDA & "' AND MTANTO LIKE '" & _tanto & ":*'")
                 If _dtrow.Length > 0 Then
                     _j = True
                 Else
