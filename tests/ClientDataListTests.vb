@@ -10,8 +10,7 @@ Public Class ClientDataListTests
     'A project with a cover sheet (HYOUSHIM) and an estimate table of the given number of lines.
     Private Shared Sub Project(id As String, lines As Integer)
         Dim err As String = ""
-        Sql("SELECT HYOUSHIM WHERE AUTONO=0", err)
-        If err.Contains("ERR051") Then Sql("CREATE HYOUSHIM KENMEIID,KENMEIEDA,HYOUSHINO,MDATE,TSAKICD,TSAKI,TSAKITANTO,MTANTO,KINGAKU,DELMARK")
+        CoverTable()
         Sql("INSERT KENMEIM (IID,EDA,NAMAE,YKIGEN,KINGAKU,TKINGAKU,DELMARK) VALUES ('" & id & "','1','" & id & "邸','" & Now.ToString("yyyyMMdd") & "','5000','5000','')", err)
         Assert.Equal("OK", err)
         Sql("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,MDATE,TSAKI,MTANTO,KINGAKU) VALUES ('" & id & "','1','1','" & Now.ToString("yyyyMMdd") & "','青木工務店','000:管理者','5000')", err)

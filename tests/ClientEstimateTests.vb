@@ -177,9 +177,10 @@ Public Class ClientEstimateTests
             Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnBUNRUIADD").PerformClick())
             Dim kh = Opened(Of frmADD_Keihi)()
             Ui.Run(Sub()
-                       Dim r = CType(Ctl(Of DataGridView)(kh, "DataGridView1").DataSource, DataTable).Select("BUNRUICD='9900'")(0)
+                       Dim keihi = CType(Ctl(Of DataGridView)(kh, "DataGridView1").DataSource, DataTable)
+                       Dim r = keihi.Select("BUNRUICD='9900'")(0)
                        r("CHK") = "1" : r("RITSU") = "10"
-                       r = CType(Ctl(Of DataGridView)(kh, "DataGridView1").DataSource, DataTable).Select("BUNRUICD='9010'")(0)
+                       r = keihi.Select("BUNRUICD='9010'")(0)
                        r("CHK") = "1" : r("RITSU") = "5"
                    End Sub)
             Click(Ctl(Of Button)(kh, "btnADD"))

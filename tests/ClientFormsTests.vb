@@ -27,6 +27,13 @@ Public Class ClientFormsTests
         Return dt
     End Function
 
+    'The cover table, as the cover form (frmHyoushi2) makes it at its first cover.
+    Friend Shared Sub CoverTable()
+        Dim err As String = ""
+        Sql("SELECT HYOUSHIM WHERE AUTONO=0", err)
+        If err.Contains("ERR051") Then Sql("CREATE HYOUSHIM KENMEIID,KENMEIEDA,HYOUSHINO,MDATE,TSAKICD,TSAKI,TSAKITANTO,MTANTO,KINGAKU,DELMARK")
+    End Sub
+
     'A control (or menu item) of a form by its designer name.
     Friend Shared Function Ctl(Of T)(f As Object, name As String) As T
         Return Ui.Run(Function() CType(f.GetType().GetProperty(name, ANY).GetValue(f), T))

@@ -421,9 +421,7 @@ Public Class ClientMastersTests
             Dim err As String = ""
             Sql("INSERT MITU_" & src & "-1 (KID,ZID,NAMAE,HOJOMODE) VALUES ('KK','01','内装工事','KK')", err)
             Assert.Equal("OK", err)
-            'The cover table, as the cover form (frmHyoushi2) makes it at its first cover.
-            Sql("SELECT HYOUSHIM WHERE AUTONO=0", err)
-            If err.Contains("ERR051") Then Sql("CREATE HYOUSHIM KENMEIID,KENMEIEDA,HYOUSHINO,MDATE,TSAKICD,TSAKI,TSAKITANTO,MTANTO,KINGAKU,DELMARK")
+            CoverTable()
             Sql("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,TSAKI,KINGAKU) VALUES ('" & src & "','1','1','青木工務店','1000')", err)
             Assert.Equal("OK", err)
             Sql("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,TSAKI,KINGAKU) VALUES ('" & src & "','1','2','北建設','2000')", err)
@@ -466,9 +464,7 @@ Public Class ClientMastersTests
                                     Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KL001','1','東邸','ﾋｶﾞｼ')")
                                     Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KL002','2','西邸','ﾆｼ')")
                                     If Sql("SELECT TSAKIM WHERE IID='L01'").Rows.Count = 0 Then Sql("INSERT TSAKIM (IID,NAMAE) VALUES ('L01','北建設')")
-                                    Dim err As String = ""
-                                    Sql("SELECT HYOUSHIM WHERE AUTONO=0", err)
-                                    If err.Contains("ERR051") Then Sql("CREATE HYOUSHIM KENMEIID,KENMEIEDA,HYOUSHINO,MDATE,TSAKICD,TSAKI,TSAKITANTO,MTANTO,KINGAKU,DELMARK")
+                                    CoverTable()
                                     'A cover of 西邸 as 表紙 writes it: the recipient's code and name, the estimator's combo item.
                                     Sql("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,TSAKICD,TSAKI,MTANTO) VALUES ('KL002','2','1','L01','北建設','T01:日報太郎')")
                                 End Sub)
@@ -477,14 +473,15 @@ Public Class ClientMastersTests
             Dim ar = Ui.Start(Sub() Ctl(Of ToolStripItem)(mdi, "ttMITUMORI").PerformClick())
             Dim f = Opened(Of frmSelectKenmei)()
             Dim list = Ctl(Of ListBox)(f, "ListBox1")
-            Assert.Equal({"KL002-2:西邸", "KL001-1:東邸"}, Ui.Run(Function() list.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
+            Dim shown = Function() Ui.Run(Function() list.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray())
+            Assert.Equal({"KL002-2:西邸", "KL001-1:東邸"}, shown())
             'A recipient, then also an estimator, leaves the project with such a cover.
             Dim tsaki = Ctl(Of ComboBox)(f, "cmbTSAKI")
             Dim tanto = Ctl(Of ComboBox)(f, "cmbTANTO")
             Ui.Run(Sub() tsaki.SelectedIndex = tsaki.Items.IndexOf("L01:北建設"))
-            Assert.Equal({"KL002-2:西邸"}, Ui.Run(Function() list.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
+            Assert.Equal({"KL002-2:西邸"}, shown())
             Ui.Run(Sub() tanto.SelectedIndex = tanto.Items.IndexOf("T01:日報太郎"))
-            Assert.Equal({"KL002-2:西邸"}, Ui.Run(Function() list.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
+            Assert.Equal({"KL002-2:西邸"}, shown())
             Click(Ctl(Of Button)(f, "Button2"))
             Click(Ctl(Of Button)(f, "btnTANTO"))
             Dim kana = Ctl(Of TextBox)(f, "txtFURIGANA")
@@ -492,7 +489,7 @@ Public Class ClientMastersTests
                        kana.Text = "ﾋ"
                        kana.GetType().GetMethod("OnKeyDown", ANY).Invoke(kana, New Object() {New KeyEventArgs(Keys.Enter)})
                    End Sub)
-            Assert.Equal({"KL001-1:東邸"}, Ui.Run(Function() list.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
+            Assert.Equal({"KL001-1:東邸"}, shown())
             Ui.Run(Sub() Ctl(Of CheckBox)(f, "chkLock").Checked = True)
             Assert.True(CBool(GetVar("_Kenmei_lock")))
             Click(Ctl(Of Button)(f, "btnNext"))
