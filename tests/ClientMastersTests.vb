@@ -458,6 +458,50 @@ Public Class ClientMastersTests
     End Sub
 
     <Fact>
+    Public Sub KenmeiFiltersOnEveryProjectsCoversByRecipientAndEstimator()
+        Dim mdi = ClientFormsTests.Start("KF00", employee:=True, seed:=Sub()
+                                    NoProjects()
+                                    Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KF001','1','東邸新築','ﾋｶﾞｼ')")
+                                    Sql("INSERT KENMEIM (IID,EDA,NAMAE,FURIGANA) VALUES ('KF002','1','西邸改修','ﾆｼ')")
+                                    For Each t In {"F01','青木工務店", "F02','北建設"}
+                                        If Sql("SELECT TSAKIM WHERE IID='" & t.Substring(0, 3) & "'").Rows.Count = 0 Then Sql("INSERT TSAKIM (IID,NAMAE) VALUES ('" & t & "')")
+                                    Next
+                                    CoverTable()
+                                    'The covers as 表紙 writes them: the recipient's code and name, the estimator's combo item,
+                                    'in HYOUSHIM and, for 東邸新築, as the HS row of its estimate table.
+                                    Ui.Run(Function() M.GetMethod("GetMainDT").Invoke(Nothing, {"KF001", "1"}))
+                                    Sql("INSERT MITU_KF001-1 (KID,ZID,NAMAE,SURYO,H1) VALUES ('HS','1','青木工務店','F01','T01:日報太郎')")
+                                    Sql("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,TSAKICD,TSAKI,MTANTO) VALUES ('KF001','1','1','F01','青木工務店','T01:日報太郎')")
+                                    Sql("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,TSAKICD,TSAKI,MTANTO) VALUES ('KF002','1','1','F02','北建設','T02:鈴木花子')")
+                                End Sub)
+        Try
+            Dim f = Kenmei(mdi)
+            Dim grid = Ctl(Of DataGridView)(f, "DataGridView1")
+            Dim covers = Ctl(Of DataGridView)(f, "dgHYOUSHI")
+            Dim tsaki = Ctl(Of ComboBox)(f, "cmbTSAKI")
+            Dim tanto = Ctl(Of ComboBox)(f, "cmbF_TANTO")
+            Const NONE As String = "-:絞り込みなし"
+            Dim listed = Function(recipient As String, estimator As String)
+                             Ui.Run(Sub()
+                                        tsaki.SelectedIndex = tsaki.Items.IndexOf(recipient)
+                                        tanto.SelectedIndex = tanto.Items.IndexOf(estimator)
+                                    End Sub)
+                             Click(Ctl(Of Button)(f, "btnF_KENMEI"))
+                             Return Ui.Run(Function() grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("IID").Value)).ToArray())
+                         End Function
+            Assert.Equal({"KF002"}, listed("F02:北建設", NONE))
+            Assert.Equal({"KF002", "KF001"}, listed(NONE, NONE))
+            '東邸新築 shown with SEL: its cover grid keeps its own cover, and the filter still reads every project's.
+            GridClick(grid, "SEL", "IID", "KF001")
+            Assert.Equal({"KF002"}, listed("F02:北建設", NONE))
+            Assert.Equal({"KF001"}, listed(NONE, "T01:日報太郎"))
+            Assert.Equal("青木工務店", Ui.Run(Function() CStr(covers.Rows(0).Cells("TSAKI").Value)))
+        Finally
+            ClientFormsTests.Finish(mdi)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SelectKenmeiFiltersLocksChoosesAndMDIMainUnlocks()
         Dim mdi = ClientFormsTests.Start("KL00", employee:=True, seed:=Sub()
                                     NoProjects()

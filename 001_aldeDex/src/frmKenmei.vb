@@ -815,6 +815,9 @@ Public Class frmKenmei
 
         dt = New DataTable
         dt = _dtKenmei.Clone
+        '表紙は全件名の有効なものから絞り込む
+        Dim err As String = ""
+        Dim dtHyoshi As DataTable = pubModule.QueryDTData("SELECT HYOUSHIM WHERE AUTONO>0 AND (DELMARK IS NULL OR DELMARK='')", err)
 
         For i = 0 To _dtKenmei.Rows.Count - 1
 
@@ -823,16 +826,16 @@ Public Class frmKenmei
             kanjiName = _dtKenmei.Rows(i)("NAMAE").ToString
 
             flg = True
-            If _dtHyoshi.Rows.Count > 0 AndAlso Not Tsaki = "-" Then
-                drKenmei = _dtHyoshi.Select("KENMEIID='" & IID & "' AND EDA='" & EDA & "' AND TSAKI='" & Tsaki & "'")
+            If dtHyoshi.Rows.Count > 0 AndAlso Not Tsaki = "-" Then
+                drKenmei = dtHyoshi.Select("KENMEIID='" & IID & "' AND KENMEIEDA='" & EDA & "' AND TSAKICD='" & Tsaki & "'")
                 If drKenmei.Length > 0 Then
                     flg = True
                 Else
                     flg = False
                 End If
             End If
-            If _dtHyoshi.Rows.Count > 0 AndAlso Not TANTO = "-" Then
-                drKenmei = _dtHyoshi.Select("KENMEIID='" & IID & "' AND EDA='" & EDA & "' AND MTANTO='" & TANTO & "'")
+            If dtHyoshi.Rows.Count > 0 AndAlso Not TANTO = "-" Then
+                drKenmei = dtHyoshi.Select("KENMEIID='" & IID & "' AND KENMEIEDA='" & EDA & "' AND MTANTO LIKE '" & TANTO & ":*'")
                 If drKenmei.Length > 0 Then
                     flg = True
                 Else
