@@ -316,13 +316,15 @@ Public Class ClientCoverPrintTests
             Box()
             Dim d = PrinterOK(p)
             'The preview renders the page; the page reports the missing file and ends the document.
+            'The preview control also renders it at its first paint, which may come after this render.
             Dim job = Ui.Start(Sub()
                                    d.Document.PrintController = New PreviewPrintController
                                    d.Document.Print()
                                End Sub)
+            Dim previewed = Function() Ui.Run(Function() GetType(PrintPreviewControl).GetField("page_infos", C.ANY).GetValue(d.PrintPreviewControl) IsNot Nothing)
             Dim text As String = Nothing
             Dim limit As Date = Now.AddSeconds(30)
-            Do Until job.IsCompleted OrElse Now > limit
+            Do Until job.IsCompleted AndAlso previewed() OrElse Now > limit
                 Dim t As String = Ui.Run(Function()
                                              Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.GetType().GetField("msgbox_text", C.ANY) IsNot Nothing)
                                              If b Is Nothing Then Return Nothing
