@@ -51,16 +51,21 @@ Public Class ClientCoverPrintTests
         Assert.Equal("登録終了です。", C.ClickBox(C.Ctl(Of Button)(f, "btnADD")))
     End Sub
 
-    'Answers the open message box (not the dialogs under it) and returns its text.
+    'Answers the open message box, if one is open (not the dialogs under it), and returns its text.
+    Private Shared Function Answer() As String
+        Return Ui.Run(Function()
+                          Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.DialogResult = DialogResult.None AndAlso x.GetType().GetField("msgbox_text", C.ANY) IsNot Nothing)
+                          If b Is Nothing Then Return Nothing
+                          b.DialogResult = DialogResult.OK
+                          Return CStr(b.GetType().GetField("msgbox_text", C.ANY).GetValue(b))
+                      End Function)
+    End Function
+
+    'Answers the message box that opens and returns its text.
     Private Shared Function Box() As String
         Dim text As String = Nothing
         Assert.True(C.Until(Function()
-                                text = Ui.Run(Function()
-                                                  Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.DialogResult = DialogResult.None AndAlso x.GetType().GetField("msgbox_text", C.ANY) IsNot Nothing)
-                                                  If b Is Nothing Then Return Nothing
-                                                  b.DialogResult = DialogResult.OK
-                                                  Return CStr(b.GetType().GetField("msgbox_text", C.ANY).GetValue(b))
-                                              End Function)
+                                text = Answer()
                                 Return text IsNot Nothing
                             End Function), "no message box opened")
         Return text
@@ -82,12 +87,17 @@ Public Class ClientCoverPrintTests
     End Function
 
     'Closes the preview (the print menu shows its one preview dialog again for the next document).
+    'Closing drops the preview's pages, and a paint before it hides prints the document again, so a
+    'box that the page shows then is answered.
     Private Shared Sub CloseView(d As PrintPreviewDialog)
         Ui.Run(Sub()
                    d.DialogResult = DialogResult.None
                    d.DialogResult = DialogResult.Cancel
                End Sub)
-        Assert.True(C.Until(Function() Ui.Run(Function() Not d.Visible)))
+        Assert.True(C.Until(Function()
+                                Answer()
+                                Return Ui.Run(Function() Not d.Visible)
+                            End Function))
     End Sub
 
     'Opens the 印刷メニュー from the cover form (a modal dialog that the cover form disposes).
@@ -316,21 +326,14 @@ Public Class ClientCoverPrintTests
             Box()
             Dim d = PrinterOK(p)
             'The preview renders the page; the page reports the missing file and ends the document.
-            'The preview control also renders it at its first paint, which may come after this render.
             Dim job = Ui.Start(Sub()
                                    d.Document.PrintController = New PreviewPrintController
                                    d.Document.Print()
                                End Sub)
-            Dim previewed = Function() Ui.Run(Function() GetType(PrintPreviewControl).GetField("page_infos", C.ANY).GetValue(d.PrintPreviewControl) IsNot Nothing)
             Dim text As String = Nothing
             Dim limit As Date = Now.AddSeconds(30)
-            Do Until job.IsCompleted AndAlso previewed() OrElse Now > limit
-                Dim t As String = Ui.Run(Function()
-                                             Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.GetType().GetField("msgbox_text", C.ANY) IsNot Nothing)
-                                             If b Is Nothing Then Return Nothing
-                                             b.DialogResult = DialogResult.OK
-                                             Return CStr(b.GetType().GetField("msgbox_text", C.ANY).GetValue(b))
-                                         End Function)
+            Do Until job.IsCompleted OrElse Now > limit
+                Dim t As String = Answer()
                 If t IsNot Nothing Then text = t
                 Threading.Thread.Sleep(100)
             Loop
