@@ -5,6 +5,9 @@ cd "$(dirname "$0")/.."
 dotnet build aldeDexSystem.sln -nologo -v q
 cd tests/bin/Debug/net48
 export MONO_IOMAP=all
+# Mono's file chooser reopens in the folder it last used (kept in ~/.mono/mwf_config). A folder left
+# there by an earlier clone may be gone, and the chooser then refuses every file, so each run starts without it.
+rm -f "$HOME/.mono/mwf_config"
 out=$(mktemp)
 set +e
 timeout 3000 xvfb-run -a mono xunit.console.exe Tests.dll -noappdomain -parallel none "$@" 2>&1 | tee "$out"
