@@ -51,21 +51,20 @@ Public Class ClientCoverPrintTests
         Assert.Equal("登録終了です。", C.ClickBox(C.Ctl(Of Button)(f, "btnADD")))
     End Sub
 
-    'Answers the open message box, if one is open (not the dialogs under it), and returns its text.
+    'On the UI thread: answers the open message box, if one is open (not the dialogs under it), and
+    'returns its text.
     Private Shared Function Answer() As String
-        Return Ui.Run(Function()
-                          Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.DialogResult = DialogResult.None AndAlso x.GetType().GetField("msgbox_text", C.ANY) IsNot Nothing)
-                          If b Is Nothing Then Return Nothing
-                          b.DialogResult = DialogResult.OK
-                          Return CStr(b.GetType().GetField("msgbox_text", C.ANY).GetValue(b))
-                      End Function)
+        Dim b = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.DialogResult = DialogResult.None AndAlso x.GetType().GetField("msgbox_text", C.ANY) IsNot Nothing)
+        If b Is Nothing Then Return Nothing
+        b.DialogResult = DialogResult.OK
+        Return CStr(b.GetType().GetField("msgbox_text", C.ANY).GetValue(b))
     End Function
 
     'Answers the message box that opens and returns its text.
     Private Shared Function Box() As String
         Dim text As String = Nothing
         Assert.True(C.Until(Function()
-                                text = Answer()
+                                text = Ui.Run(Function() Answer())
                                 Return text IsNot Nothing
                             End Function), "no message box opened")
         Return text
@@ -88,16 +87,16 @@ Public Class ClientCoverPrintTests
 
     'Closes the preview (the print menu shows its one preview dialog again for the next document).
     'Closing drops the preview's pages, and a paint before it hides prints the document again, so a
-    'box that the page shows then is answered.
+    'box that the page shows then is answered; once the preview is hidden, a box is the menu's next one.
     Private Shared Sub CloseView(d As PrintPreviewDialog)
         Ui.Run(Sub()
                    d.DialogResult = DialogResult.None
                    d.DialogResult = DialogResult.Cancel
                End Sub)
-        Assert.True(C.Until(Function()
-                                Answer()
-                                Return Ui.Run(Function() Not d.Visible)
-                            End Function))
+        Assert.True(C.Until(Function() Ui.Run(Function()
+                                                  If d.Visible Then Answer()
+                                                  Return Not d.Visible
+                                              End Function)))
     End Sub
 
     'Opens the 印刷メニュー from the cover form (a modal dialog that the cover form disposes).
@@ -333,7 +332,7 @@ Public Class ClientCoverPrintTests
             Dim text As String = Nothing
             Dim limit As Date = Now.AddSeconds(30)
             Do Until job.IsCompleted OrElse Now > limit
-                Dim t As String = Answer()
+                Dim t As String = Ui.Run(Function() Answer())
                 If t IsNot Nothing Then text = t
                 Threading.Thread.Sleep(100)
             Loop
