@@ -46,6 +46,7 @@ Public Class CustomTextBox
                         If sBuff.Length > iLen Then sBuff = sBuff.Substring(0, iLen)
                         Dim e As New KanaEventArgs(sBuff, bCancel)
                         OnKanaCommited(e)
+                        bCancel = e.Cancel
                     End If
                 Finally
                     ' Released in Finally so the context obtained above is returned even when a
@@ -67,6 +68,7 @@ Public Class CustomTextBox
                             ' Enter (13) and are not reported.
                             Dim e As New KanaEventArgs(Chr(m.WParam.ToInt32), bCancel)
                             OnKanaCommited(e)
+                            bCancel = e.Cancel
                         End If
                     End If
                 Finally
