@@ -172,6 +172,10 @@ Public Class ClientMastersTests
             Assert.Equal({"T002"}, Ui.Run(Function() grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("IID").Value)).ToArray()))
             SetText(Ctl(Of TextBox)(f, "txtFKANA"), "")
             Click(Ctl(Of Button)(f, "btnFilter"))
+            'クリア after SEL of a supplier leaves no tick for the next new customer.
+            GridClick(grid, "SEL", "IID", "T002")
+            Click(Ctl(Of Button)(f, "btnClear"))
+            Assert.False(Ui.Run(Function() Ctl(Of CheckBox)(f, "chkSHIIRE").Checked))
 
             Assert.Equal("削除しました。", GridDelete(grid, "T002"))
             Assert.Equal({"T001"}, Column("SELECT TSAKIM WHERE AUTONO>0 ORDER BY IID", "IID"))

@@ -101,7 +101,7 @@ Public Class FrmTsakiM
             If FILTER = "" Then
                 CWHERE += " WHERE AUTONO>0 ORDER BY IID"
             Else
-                CWHERE += " WHERE KANA LIKE '" & FILTER & "%' ORDER BY IID"
+                CWHERE += " WHERE KANA LIKE '" & FILTER.Replace("'", "''") & "%' ORDER BY IID"
             End If
 
             _dtTSAKIM = QueryDTData(CWHERE, CMSG)
@@ -219,7 +219,6 @@ Public Class FrmTsakiM
 
 
         CallExec()
-        PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.Msg, "データ登録完了です。", "得意先データ登録", "", "")
 
     End Sub
 
@@ -306,6 +305,8 @@ Public Class FrmTsakiM
 
             If CRES <> "OK" Then
                 PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.Err, CRES, Me.Text, "", "")
+            Else
+                PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.Msg, "データ登録完了です。", "得意先データ登録", "", "")
             End If
             lblAUTONO.Text = ""
         Catch ex As Exception
@@ -331,6 +332,8 @@ Public Class FrmTsakiM
 
         txtFAX.Text = ""
         lblAUTONO.Text = ""
+        chkSHIIRE.Checked = _IsSHIIREView
+        chkGAICHU.Checked = False
 
 
     End Sub
