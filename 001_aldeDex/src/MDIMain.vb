@@ -116,7 +116,7 @@ Public Class MDIMain
         While True
             System.Threading.Thread.Sleep(200)
             Try
-                dt.Clear()
+                If Not dt Is Nothing Then dt.Clear()
                 dt = ServerTCP.dtReceive(0, "")
                 If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                     '返り値がある場合
@@ -158,7 +158,7 @@ Public Class MDIMain
                     End Select
                 Else
                     '返り値がnullの場合（エラーパターン）
-                    If strRet = "-1" Then
+                    If dt Is Nothing Then
                         statusMes &= "e"
                         isConnect = False
                         PTS.SetToolLabel("！！サーバーに接続できません！！", ToollblStatus)
@@ -342,7 +342,9 @@ Public Class MDIMain
             ' may set _Kenmei_lock, which is read again right after.
             Dim f2 As New frmSelectKenmei
             ' Only Cancel stops here. Any other result goes on to open the form.
-            If f2.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            Dim res As Windows.Forms.DialogResult = f2.ShowDialog
+            f2.Dispose()
+            If res = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
             ' While a project is locked, the lock button turns pink and the title carries the
@@ -367,7 +369,9 @@ Public Class MDIMain
             Dim f2 As New frmSelectKenmei
             f2.StartPosition = FormStartPosition.CenterParent
             '件名の選択
-            If f2.ShowDialog <> Windows.Forms.DialogResult.OK Then
+            Dim res As Windows.Forms.DialogResult = f2.ShowDialog
+            f2.Dispose()
+            If res <> Windows.Forms.DialogResult.OK Then
                 Exit Sub
             End If
             If _Kenmei_lock = True Then
@@ -382,7 +386,9 @@ Public Class MDIMain
         '工事内訳の選択
         Dim frmKoumoku As New frmKoujiKoumoku
         frmKoumoku.StartPosition = FormStartPosition.CenterParent
-        If frmKoumoku.ShowDialog <> Windows.Forms.DialogResult.OK Then
+        Dim resKoumoku As Windows.Forms.DialogResult = frmKoumoku.ShowDialog
+        frmKoumoku.Dispose()
+        If resKoumoku <> Windows.Forms.DialogResult.OK Then
             Exit Sub
         End If
 
@@ -417,7 +423,9 @@ Public Class MDIMain
         Dim frm As frmKakeritsu
         If _Kenmei_lock = False Then
             Dim f2 As New frmSelectKenmei
-            If f2.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            Dim res As Windows.Forms.DialogResult = f2.ShowDialog
+            f2.Dispose()
+            If res = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
             If _Kenmei_lock = True Then
@@ -438,7 +446,9 @@ Public Class MDIMain
         If _Kenmei_lock = True Then
         Else
             Dim f2 As New frmSelectKenmei
-            If f2.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            Dim res As Windows.Forms.DialogResult = f2.ShowDialog
+            f2.Dispose()
+            If res = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
             If _Kenmei_lock = True Then
@@ -475,7 +485,9 @@ Public Class MDIMain
         Dim frm As frmGENKA_JIKKO
         If _Kenmei_lock = False Then
             Dim f2 As New frmSelectKenmei
-            If f2.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            Dim res As Windows.Forms.DialogResult = f2.ShowDialog
+            f2.Dispose()
+            If res = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
             If _Kenmei_lock = True Then
@@ -504,7 +516,9 @@ Public Class MDIMain
         If _Kenmei_lock = True Then
         Else
             Dim f2 As New frmSelectKenmei
-            If f2.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            Dim res As Windows.Forms.DialogResult = f2.ShowDialog
+            f2.Dispose()
+            If res = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
             If _Kenmei_lock = True Then
@@ -524,7 +538,9 @@ Public Class MDIMain
         If _Kenmei_lock = True Then
         Else
             Dim f2 As New frmSelectKenmei
-            If f2.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            Dim res As Windows.Forms.DialogResult = f2.ShowDialog
+            f2.Dispose()
+            If res = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
             If _Kenmei_lock = True Then
@@ -575,7 +591,9 @@ Public Class MDIMain
         If _Kenmei_lock = True Then
         Else
             Dim f2 As New frmSelectKenmei
-            If f2.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            Dim res As Windows.Forms.DialogResult = f2.ShowDialog
+            f2.Dispose()
+            If res = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
             If _Kenmei_lock = True Then
