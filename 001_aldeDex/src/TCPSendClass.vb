@@ -39,6 +39,9 @@ Public Class TCPSendClass
 
     Public Function Connect() As Boolean
         Try
+            If Not (SendSession Is Nothing) Then
+                SendSession.Close()
+            End If
             SendSession = New TcpClient
             SendSession.Connect(host, port)
             Return True
@@ -72,7 +75,9 @@ Public Class TCPSendClass
             wr.Flush()
 
         Catch ex As Exception
-            Connect()
+            If Not Connect() Then
+                Return
+            End If
 
             Dim ns As NetworkStream
             ns = SendSession.GetStream()
@@ -98,6 +103,9 @@ Public Class TCPSendClass
             Dim rd As BinaryReader = New BinaryReader(ns)
 
             While Not ns.DataAvailable
+                If SendSession.Client.Poll(0, SelectMode.SelectRead) AndAlso Not ns.DataAvailable Then
+                    Return Nothing
+                End If
                 Application.DoEvents()
                 Threading.Thread.Sleep(500)
             End While
@@ -126,6 +134,9 @@ Public Class TCPSendClass
         bLength = Receive(1)
         If Not bLength Is Nothing Then
             bData = Receive(bLength(0))
+            If bData Is Nothing Then
+                Return ""
+            End If
             Return Encoding.Unicode.GetString(bData)
         Else
             Return ""
