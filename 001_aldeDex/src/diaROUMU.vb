@@ -250,9 +250,14 @@ Public Class diaROUMU
             '2010/02/18　リストビューがビューテーブルと繋がっているため、すべてを変更している
             SQLcmbcd = "SELECT " & _Master_DB & " WHERE ROOTNO='900' ORDER BY IID"
             ' The shared labour table is refreshed only after a successful write, ordered by IID.
-            _dtRoumu = QueryDTData(SQLcmbcd, ErrMsg)
+            Dim dtR As DataTable = QueryDTData(SQLcmbcd, ErrMsg)
 
-            PTS.ShowMsg(PTSClass.MsgType.Information, "登録しました。", Text, "", "")
+            If ErrMsg = "OK" Then
+                _dtRoumu = dtR
+                PTS.ShowMsg(PTSClass.MsgType.Information, "登録しました。", Text, "", "")
+            Else
+                PTS.ShowMsg(PTSClass.MsgType.OnlyYES, ErrMsg, Text, "", "")
+            End If
 
         End If
 
