@@ -79,7 +79,7 @@ Public Class frmAdd_OYA
 
 
         sqlstr = "SELECT " & _Bunrui_DB
-        sqlstr = sqlstr & " WHERE ROOTNO='" & ROOTNO & "'"
+        sqlstr = sqlstr & " WHERE ROOTNO='" & QuoteSql(ROOTNO) & "'"
         myTable = QueryDTData(sqlstr, errMsg)
         If myTable.Rows.Count > 0 Then
             selMsg = "登録済みデータの「" & ROOTNO & " " & myTable.Rows(0)("OYANAME").ToString & "」を" _
@@ -97,7 +97,7 @@ Public Class frmAdd_OYA
                 sqlstr = sqlstr & "'" & "" & "',"
                 sqlstr = sqlstr & "'" & "" & "',"
                 sqlstr = sqlstr & "'" & Now.ToString & "')"
-                sqlstr = sqlstr & " WHERE ROOTNO='" & ROOTNO & "'"
+                sqlstr = sqlstr & " WHERE ROOTNO='" & QuoteSql(ROOTNO) & "'"
             Else
                 Exit Sub
             End If
@@ -120,6 +120,9 @@ Public Class frmAdd_OYA
             End If
         End If
         myTable = QueryDTData(sqlstr, errMsg)
+        If errMsg <> "OK" Then
+            PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.Information, errMsg, "", "", "")
+        End If
         Call BindMasterData()
 
 
@@ -165,6 +168,9 @@ Public Class frmAdd_OYA
                     sqlstr = "DELETE " & _Bunrui_DB & " WHERE ROOTNO='" & classNAME.Split(CChar(":")).GetValue(0) & "'"
                     Dim myTable As New DataTable
                     myTable = QueryDTData(sqlstr, errMsg)
+                    If errMsg <> "OK" Then
+                        PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.Information, errMsg, "", "", "")
+                    End If
                     Call BindMasterData()
                 End If
             End If
@@ -210,7 +216,7 @@ Public Class frmAdd_OYA
         BUNRUIID = txtBUNRUIID.Text
         BUNRUINAME = txtBUNRUINAME.Text
         sqlstr = "SELECT " & _Bunrui_DB
-        sqlstr = sqlstr & " WHERE OYAID='" & lblROOTNO.Text & "' AND BUNRUICD='" & BUNRUIID & "'"
+        sqlstr = sqlstr & " WHERE OYAID='" & QuoteSql(lblROOTNO.Text) & "' AND BUNRUICD='" & QuoteSql(BUNRUIID) & "'"
         myTable = QueryDTData(sqlstr, errMsg)
         If myTable.Rows.Count > 0 Then
             selMsg = "登録済みデータの「" & BUNRUIID & " " & myTable.Rows(0)("NAMAE").ToString & "」を" _
@@ -228,8 +234,8 @@ Public Class frmAdd_OYA
                 sqlstr = sqlstr & "'" & "" & "',"
                 sqlstr = sqlstr & "'" & "" & "',"
                 sqlstr = sqlstr & "'" & Now.ToString & "')"
-                sqlstr = sqlstr & " WHERE OYAID='" & lblROOTNO.Text & "'"
-                sqlstr = sqlstr & " AND BUNRUICD='" & BUNRUIID & "'"
+                sqlstr = sqlstr & " WHERE OYAID='" & QuoteSql(lblROOTNO.Text) & "'"
+                sqlstr = sqlstr & " AND BUNRUICD='" & QuoteSql(BUNRUIID) & "'"
             Else
                 Exit Sub
             End If
@@ -256,6 +262,9 @@ Public Class frmAdd_OYA
 
         End If
         myTable = QueryDTData(sqlstr, errMsg)
+        If errMsg <> "OK" Then
+            PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.Information, errMsg, "", "", "")
+        End If
         Call BindSBUNRUI(lblROOTNO.Text, txtROOTNAME.Text, True)
 
     End Sub
@@ -281,6 +290,9 @@ Public Class frmAdd_OYA
                     sqlstr = "DELETE " & _Bunrui_DB & " WHERE OYAID='" & lblROOTNO.Text & "' AND BUNRUICD='" & classNAME.Split(CChar(":")).GetValue(0) & "'"
                     Dim myTable As New DataTable
                     myTable = QueryDTData(sqlstr, errMsg)
+                    If errMsg <> "OK" Then
+                        PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.Information, errMsg, "", "", "")
+                    End If
                     Call BindSBUNRUI(lblROOTNO.Text, txtROOTNAME.Text, True)
                 End If
             End If
@@ -383,7 +395,7 @@ Public Class frmAdd_OYA
         ROOTNO = lblROOTMASTER.Text
         BUNRUICD = lblBUNRUIMASTER.Text
         sqlstr = "SELECT " & _Master_DB
-        sqlstr = sqlstr & " WHERE IID='" & BUNRUIID & "' AND ROOTNO='" & ROOTNO & "' AND BUNRUICD='" & BUNRUICD & "'"
+        sqlstr = sqlstr & " WHERE IID='" & QuoteSql(BUNRUIID) & "' AND ROOTNO='" & QuoteSql(ROOTNO) & "' AND BUNRUICD='" & QuoteSql(BUNRUICD) & "'"
         myTable = QueryDTData(sqlstr, errMsg)
         If myTable.Rows.Count > 0 Then
             selMsg = "登録済みデータの「" & BUNRUIID & " " & myTable.Rows(0)("NAMAE").ToString & "」を" _
@@ -417,7 +429,7 @@ Public Class frmAdd_OYA
                 sqlstr = sqlstr & "'" & "" & "',"
                 sqlstr = sqlstr & "'" & "" & "',"
                 sqlstr = sqlstr & "'" & Now.ToString & "')"
-                sqlstr = sqlstr & " WHERE IID='" & BUNRUIID & "' AND ROOTNO='" & ROOTNO & "' AND BUNRUICD='" & BUNRUICD & "'"
+                sqlstr = sqlstr & " WHERE IID='" & QuoteSql(BUNRUIID) & "' AND ROOTNO='" & QuoteSql(ROOTNO) & "' AND BUNRUICD='" & QuoteSql(BUNRUICD) & "'"
             Else
                 Exit Sub
             End If
@@ -513,12 +525,19 @@ Public Class frmAdd_OYA
                          MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If result = Windows.Forms.DialogResult.Yes Then
             sqlstr = "DELETE " & _Master_DB
-            sqlstr = sqlstr & " WHERE IID='" & BUNRUIID & "' AND ROOTNO='" & ROOTNO & "' AND BUNRUICD='" & BUNRUICD & "'"
+            sqlstr = sqlstr & " WHERE IID='" & QuoteSql(BUNRUIID) & "' AND ROOTNO='" & QuoteSql(ROOTNO) & "' AND BUNRUICD='" & QuoteSql(BUNRUICD) & "'"
             myTable = QueryDTData(sqlstr, errMsg)
+            If errMsg <> "OK" Then
+                PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.Information, errMsg, "", "", "")
+            End If
             Call BindMaster(BUNRUICD, ROOTNO, True)
         End If
 
 
 
     End Sub
+
+    Private Function QuoteSql(ByVal value As String) As String
+        Return value.Replace("'", "''")
+    End Function
 End Class
