@@ -143,6 +143,7 @@ Public Class frmDownload
         ret = checkUser2(CType(reg.GetValue("UID" + _PGID), Byte()), loginCheckURL & _PGID)
 
         If ret = False Or _retURL = "" Then
+            reg.Close()
             MessageBox.Show("Err-01:更新に必要なデータを取得出来ませんでした。", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -206,7 +207,10 @@ Public Class frmDownload
     End Sub
 
     Private Sub CheckedListBox1_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles CheckedListBox1.ItemCheck
-        lblMaxCnt.Text = CType(CheckedListBox1.CheckedItems.Count, String)
+        Dim cnt As Integer = CheckedListBox1.CheckedItems.Count
+        If e.CurrentValue = CheckState.Unchecked AndAlso e.NewValue <> CheckState.Unchecked Then cnt += 1
+        If e.CurrentValue <> CheckState.Unchecked AndAlso e.NewValue = CheckState.Unchecked Then cnt -= 1
+        lblMaxCnt.Text = CType(cnt, String)
     End Sub
 
     Private Sub CheckedListBox1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckedListBox1.MouseDoubleClick
