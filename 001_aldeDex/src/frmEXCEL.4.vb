@@ -220,11 +220,12 @@ Partial Public Class frmEXCEL
                 End If
                 iw = iw + 1
                 If i >= _dtKOUJIKOUMOKU.Rows.Count - 1 Then
-                    ' If the last item sits on row 21 of block 1, iw is 22, and without this shift
-                    ' the total would land on row 24, the company-name row. With the shift it
-                    ' lands on row 29. Otherwise the total sits two rows below the next free row:
-                    ' last item on row 10 puts the total on row 13.
-                    If iw = 22 Then iw = iw + 5
+                    ' If the last item sits on the last item row of a block (row 21, 47, ...), iw
+                    ' is 22, 48, ..., and without this shift the total would land on the
+                    ' company-name row (24, 50, ...). With the shift it lands on the next block's
+                    ' first item row (29, 55, ...). Otherwise the total sits two rows below the
+                    ' next free row: last item on row 10 puts the total on row 13.
+                    If iw Mod 26 = 22 Then iw = iw + 5
 
                     Font_making("合    　 計", "ＭＳ Ｐ明朝", 14, iw + 2, 2, True, Excel.XlHAlign.xlHAlignCenter)
                     Font_making(" " & PTS.CKanmaI(toka), "ＭＳ Ｐゴシック", 14, iw + 2, 6, True, Excel.XlHAlign.xlHAlignRight)
@@ -232,7 +233,7 @@ Partial Public Class frmEXCEL
                 Else
                     ' Row 23 follows the last item row of block 1, and adding 6 moves to row 29,
                     ' the first item row of block 2.
-                    If iw Mod 23 = 0 Then
+                    If iw Mod 26 = 23 Then
                         iw = iw + 6
                     End If
                 End If
