@@ -174,6 +174,7 @@ Partial Public Class frmEXCEL
         ' so "S<tab>1N<tab>A<tab>B" yields the rows (S,1N,A) and (S,1N,B), and a line with only
         ' two fields adds nothing.
         Dim pA() As String = ALItem(i).split(ControlChars.Tab)
+        If pA.Length < 2 Then Continue For
       
         Dim pmode As String = pA(0)
         Dim pKOUJI As String = pA(1)
@@ -316,6 +317,8 @@ Partial Public Class frmEXCEL
       Me.Cursor = Cursors.Default
     End Try
 
+    Me.Cursor = Cursors.WaitCursor
+
     Me.lblSTATUS.Text = "Excelオブジェクト作成開始..."
     Me.ProgressBar1.Value = 5
 
@@ -345,6 +348,7 @@ Partial Public Class frmEXCEL
           Call CloseExcel()
         Catch ex2 As Exception
         End Try
+        Me.Cursor = Cursors.Default
         Exit Sub
       End Try
 
