@@ -433,7 +433,7 @@ Public Class frmGAICHU_MITU
                         For ixk As Integer = 0 To drX.Length - 1
                             strGC = drX(ixk)("GAICHU").ToString
                             If IsNumeric(drX(ixk)("TANKA").ToString) Then tTANKA = drX(ixk)("TANKA").ToString
-                            Dim drDT() As DataRow = dt.Select("GAICHU='" & strGC & "'")
+                            Dim drDT() As DataRow = dt.Select("GAICHU='" & QuoteText(strGC) & "'")
                             If drDT.Length > 0 Then
                                 If IsNumeric(drDT(0)("TANKA").ToString) Then
                                     drDT(0)("TANKA") = CDec(drDT(0)("TANKA").ToString) + tTANKA
@@ -1037,6 +1037,7 @@ Public Class frmGAICHU_MITU
         ' QueryDTData reports success with strErr "OK". On any other value the header row is not
         ' written and the caches are not reloaded.
         If strErr = "OK" Then
+            bFlagWork = False
             If _dtGAICHU.Rows.Count > 0 Then
 
                 drWork = _dtGAICHU.Select("ROOTNO='0' AND BUNRUICD='0' AND GAICHUCD='" & strGAICHUCODE & "'")
@@ -1186,11 +1187,14 @@ Public Class frmGAICHU_MITU
                 txtMITU_File.Text = ""
             Else
                 ' Paths come from the subcontractor's header row. When it has none, both boxes
-                ' keep whatever paths they already hold.
+                ' are cleared.
                 Dim dr() As DataRow = _dtGAICHU.Select("ROOTNO='0' AND BUNRUICD='0' AND GAICHUCD='" & strGAICHUCODE & "'")
                 If dr.Length > 0 Then
                     txtMITU_File.Text = dr(0)("YOBI1").ToString
                     txtCHUMON_File.Text = dr(0)("YOBI2").ToString
+                Else
+                    txtCHUMON_File.Text = ""
+                    txtMITU_File.Text = ""
                 End If
 
             End If
