@@ -68,7 +68,7 @@ Public Class ClientDailyCostTests
             Menu(mdi, "tsmGAICHU_NIPPO")
             Dim f = Child(Of frmGAICHU_NIPPO)(mdi)
             Dim add = Ctl(Of Button)(f, "btnADD")
-            Assert.Equal("作業金額を入力してください。", ClickBox(add))
+            Assert.Equal("登録する作業内容を入力してください。", ClickBox(add))
             For Each w In {"足場組立:50000", "足場解体:30000"}
                 Ui.Run(Sub()
                            Dim g = Ctl(Of ComboBox)(f, "cmbGAICHU")

@@ -8,6 +8,7 @@ Public Class frmGAICHU_NIPPO
     Private _KENMEIID As String = ""
     Private _KENMEIEDA As String = ""
     Private _IsOpen As Boolean
+    Private _execOK As Boolean = False
 
     Dim _sagyoYM As Integer = 0
 
@@ -117,7 +118,9 @@ Public Class frmGAICHU_NIPPO
             Exit Sub
         End If
         CallExec()
-        pubModule.PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.標準, "データ登録完了です。", "外注実績登録", "", "")
+        If _execOK Then
+            pubModule.PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.標準, "データ登録完了です。", "外注実績登録", "", "")
+        End If
 
     End Sub
 
@@ -148,6 +151,7 @@ Public Class frmGAICHU_NIPPO
         Dim naiyou As String = ""
         Dim updateFlg As Boolean
         Dim updID As String
+        _execOK = False
 
 
         Dim kenmei As String = ""
@@ -243,6 +247,8 @@ Public Class frmGAICHU_NIPPO
             dt = pubModule.QueryDTData(sql, msg)
             If msg <> "OK" Then
                 pubModule.PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.強調, msg, Me.Text, "", "")
+            Else
+                _execOK = True
             End If
 
         Catch ex As Exception
@@ -328,12 +334,13 @@ Public Class frmGAICHU_NIPPO
     End Sub
 
     Private Sub btnKenmei_Click(sender As Object, e As EventArgs) Handles btnKenmei.Click
-        Dim f As New frmSelectKenmei
-        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            txtKenmeiID.Text = f.KENMEIID
-            txtKENMEIEDA.Text = f.KENMEIEDA
-            Call getKENMEI()
-        End If
+        Using f As New frmSelectKenmei
+            If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                txtKenmeiID.Text = f.KENMEIID
+                txtKENMEIEDA.Text = f.KENMEIEDA
+                Call getKENMEI()
+            End If
+        End Using
     End Sub
 
     Private Sub GetNIPPODATA()
@@ -464,7 +471,7 @@ Public Class frmGAICHU_NIPPO
 
 
     Private Sub cmbBUNRUI_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbBUNRUI.SelectedIndexChanged
-        If cmbBUNRUI.SelectedIndex < 0 Then
+        If cmbBUNRUI.SelectedIndex <= 0 Then
             Exit Sub
         End If
         txtNAME.Text = cmbBUNRUI.SelectedItem.ToString.Split(CChar(":")).GetValue(1)
