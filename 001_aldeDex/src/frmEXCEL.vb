@@ -130,8 +130,8 @@ Partial Public Class frmEXCEL
   End Sub
 
   ''' <summary>
-  ''' Reads the tab-separated layout file into rows of MODE, RC and CAL. A read error is swallowed,
-  ''' so an unreadable or empty file gives an empty table that has no columns at all.
+  ''' Reads the tab-separated layout file into rows of MODE, RC and CAL. A read error is reported,
+  ''' and an unreadable or empty file gives an empty table that has no columns at all.
   ''' </summary>
   Function LoadExcelRC(ByVal FileName As String) As DataTable
 
@@ -152,6 +152,8 @@ Partial Public Class frmEXCEL
       Loop
 
     Catch e As Exception
+      PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.ERR_SYSTEM, e.Message, "データ取得エラーです", , )
+      PTS.SaveLog(e.ToString())
     Finally
       'ストリームを破棄
       If sr IsNot Nothing Then sr.Close()

@@ -20,6 +20,8 @@ Partial Public Class frmGENKA_JIKKO
                 STmp = SR.ReadLine
             Loop
         Catch ex As Exception
+            PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.ERR_SYSTEM, ex.Message, "データ取得エラーです", , )
+            PTS.SaveLog(ex.ToString())
         Finally
             If SR IsNot Nothing Then SR.Close()
         End Try
@@ -32,10 +34,11 @@ Partial Public Class frmGENKA_JIKKO
             dt.Columns.Add("CAL")
             ' Each field after the second becomes its own row sharing the first two fields. For
             ' example, "A<tab>X<tab>1<tab>2" gives rows (A,X,1) and (A,X,2). A line with exactly
-            ' two fields adds nothing, and one with fewer than two throws.
+            ' two fields adds nothing, and one with fewer than two is skipped.
             For i = 0 To (alLines.Count - 1)
                 Dim sLine() As String
                 sLine = alLines.Item(i).split(ControlChars.Tab)
+                If sLine.Length < 2 Then Continue For
                 Dim mode As String = sLine(0)
                 Dim code_1 As String = sLine(1)
 
@@ -138,10 +141,9 @@ Partial Public Class frmGENKA_JIKKO
                 tmpName = tmpName1
             ElseIf rbGroup2.Checked = True Then
                 sq = "ROOTNO='" & tmpID & "' AND BUNRUICD='" & tmpCD & "'"
-                ' In this grouping the entry shows the item name although the key is the major
-                ' number plus the minor code, so only the first item name of each minor code is
-                ' listed.
-                tmpName = tmpName3
+                ' In this grouping the entry shows the minor-category name, falling back to the
+                ' item name when it is empty, as the grid rows do.
+                tmpName = If(tmpName2 = "", tmpName3, tmpName2)
             Else
                 sq = "ROOTNO='" & tmpID & "' AND BUNRUICD='" & tmpCD & "' AND NAMAE='" & tmpName3 & "'"
                 tmpName = tmpName3

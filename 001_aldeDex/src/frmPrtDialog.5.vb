@@ -150,7 +150,7 @@ Partial Public Class frmPrtDialog
 
     ''' <summary>
     ''' Reads a tab-separated layout file in the system default ANSI encoding. If the read fails,
-    ''' the error is swallowed and only the lines read so far are kept. An empty or unreadable file
+    ''' the error is reported and only the lines read so far are kept. An empty or unreadable file
     ''' returns a table with no columns at all.
     ''' </summary>
     Public Function LoadExcelRC(ByVal FileName As String) As DataTable
@@ -179,7 +179,8 @@ Partial Public Class frmPrtDialog
 
         Catch ex As Exception
             'ファイルを開くのに失敗したとき
-            Exit Try
+            PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.ERR_SYSTEM, ex.Message, "データ取得エラーです", , )
+            PTS.SaveLog(ex.ToString())
 
         Finally
             If sr IsNot Nothing Then
