@@ -261,7 +261,7 @@ Partial Public Class frmGENKA_JIKKO
                         dtS.Rows.Add(COT)
                     End If
                     '見積名データテーブルの補完更新
-                    COT2 = dtM.Select("NAMAE='" & WORKMEI & "'")
+                    COT2 = dtM.Select("NAMAE='" & WORKMEI & "' OR NAMAE='" & WORKMEI & "*'")
                     If COT2.Length > 0 Then
                         If MODEs = GETMODES.NIPPO Then COT2(0).Item("NAMAE") = WORKMEI & "*"
                     Else
