@@ -177,16 +177,14 @@ Partial Public Class frmGENKA_JIKKO
 
             Call Font_making("工期　" & txtKOUKIS.Text & "　～　" & txtKOUKIE.Text, "ＭＳ Ｐゴシック", 9, 9, 2, True, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
-            ' The era year is the calendar year minus 1988.
-            Dim stryear As String = Now.ToString("yyyy")
-
-            If IsNumeric(stryear) Then
-                stryear = CInt(stryear) - 1988
-            End If
+            ' The era name and era year come from the Japanese calendar.
+            Dim jpCulture As New System.Globalization.CultureInfo("ja-JP")
+            jpCulture.DateTimeFormat.Calendar = New System.Globalization.JapaneseCalendar()
+            Dim stryear As String = Now.ToString("ggy", jpCulture)
 
             ' The era year is built into the custom format string. Its digits and the characters
             ' around it are not date specifiers, so only M and d are replaced.
-            Call Font_making("作成　" & Now.ToString("平成" & stryear & "年　M月　d日"), "ＭＳ Ｐゴシック", 11, 6, 18, True, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+            Call Font_making("作成　" & Now.ToString(stryear & "年　M月　d日"), "ＭＳ Ｐゴシック", 11, 6, 18, True, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
             exTitle = .Cells(9, 14).address & ":" & .Cells(9, 22).address
 
@@ -393,7 +391,7 @@ Partial Public Class frmGENKA_JIKKO
                 Call Font_making(strNippou, "ＭＳ Ｐ明朝", 9, 12 + _intK, 19, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
                 Call Font_making(strBikou, "ＭＳ Ｐ明朝", 9, 12 + _intK, 23, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
-                If _intK > 40 Then
+                If _intK > 39 Then
                     ' This gives the row the same merges and borders as row 12 in the prepared
                     ' block.
                     exTitle = .Cells(12 + _intK, 2).address & ":" & .Cells(12 + _intK, 4).address
@@ -460,6 +458,7 @@ Partial Public Class frmGENKA_JIKKO
 
             '集計（計）
             Call Font_making("集　計", "ＭＳ Ｐ明朝", 9, 12 + _intK, 2, True, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+            exTitle = .Cells(12 + _intK, 1).address & ":" & .Cells(12 + _intK, 26).address
             Call Draw_line(exTitle, XlBordersIndex.xlEdgeBottom, XlLineStyle.xlContinuous, XlBorderWeight.xlMedium)
 
             ' The column letters E, I, M, N, O and S must match the column numbers 5, 9, 13, 14,
@@ -472,10 +471,10 @@ Partial Public Class frmGENKA_JIKKO
             Call Font_making("=SUM(O12:O" & CStr(11 + _intK) & ")", "ＭＳ Ｐ明朝", 9, 11 + _intK + 1, 15, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
             Call Font_making("=SUM(S12:S" & CStr(11 + _intK) & ")", "ＭＳ Ｐ明朝", 9, 11 + _intK + 1, 19, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
-            ' The subcontractor section starts at row 52 unless the totals row is past 52. In that
+            ' The subcontractor section starts at row 52 unless the totals row is on or past 52. In that
             ' case it starts two rows below the totals, e.g. totals on row 55 put it at row 57.
             Dim RowSp As Integer = 52
-            If 12 + _intK > 52 Then
+            If 12 + _intK > 51 Then
                 RowSp = 12 + _intK + 2
             End If
 
