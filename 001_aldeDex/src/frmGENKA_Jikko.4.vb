@@ -94,7 +94,9 @@ Partial Public Class frmGENKA_JIKKO
                 ' height.
                 Case "LINE"
                     '罫線で印刷
-                    e.Graphics.DrawLine(New Pen(Color.Black, 0.5), xx, yy, WW, HH)
+                    Using linePen As New Pen(Color.Black, 0.5)
+                        e.Graphics.DrawLine(linePen, xx, yy, WW, HH)
+                    End Using
                 Case Else
                     ' The length check keeps Substring(0, 3) from throwing on strings under three
                     ' characters.
@@ -104,7 +106,9 @@ Partial Public Class frmGENKA_JIKKO
                         If STR1.Substring(0, 3) = "IMG" Then
                             '画像系の出力
                             '"IMG/logo.jpg"
-                            e.Graphics.DrawImage(Image.FromFile(STR1.Split("/"c).GetValue(1)), xx, yy, WW, HH)
+                            Using img As Image = Image.FromFile(STR1.Split("/"c).GetValue(1))
+                                e.Graphics.DrawImage(img, xx, yy, WW, HH)
+                            End Using
                         Else
                             '単一項目印刷
                             PrintString(e, STR1.Replace("<>", vbCrLf), PY, PX, xx, yy, WW, HH, SIZE, fs, False, "ＭＳ Ｐ明朝")
@@ -475,11 +479,11 @@ Partial Public Class frmGENKA_JIKKO
         bunrui = cmbtxt.Split(":"c)
 
         If bunrui.Length = 2 Then
-            WHERE = "ROOTNO='" & bunrui(0) & "'"
+            WHERE = "ROOTNO='" & EscapeSql(bunrui(0)) & "'"
         ElseIf bunrui.Length = 3 Then
-            WHERE = "ROOTNO='" & bunrui(0) & "' AND BUNRUICD='" & bunrui(1) & "'"
+            WHERE = "ROOTNO='" & EscapeSql(bunrui(0)) & "' AND BUNRUICD='" & EscapeSql(bunrui(1)) & "'"
         ElseIf bunrui.Length = 4 Then
-            WHERE = "ROOTNO='" & bunrui(0) & "' AND BUNRUICD='" & bunrui(1) & "' AND NAMAE='" & bunrui(2) & "'"
+            WHERE = "ROOTNO='" & EscapeSql(bunrui(0)) & "' AND BUNRUICD='" & EscapeSql(bunrui(1)) & "' AND NAMAE='" & EscapeSql(bunrui(2)) & "'"
         Else
             Return
         End If
@@ -510,7 +514,7 @@ Partial Public Class frmGENKA_JIKKO
         If bunrui.Length > 1 Then
 
             ' The grid lookup always uses the second part as NAMAE, whatever the part count.
-            drY = dt.Select("NAMAE='" & bunrui(1) & "'")
+            drY = dt.Select("NAMAE='" & EscapeSql(bunrui(1)) & "'")
 
             If drY.Length > 0 Then
                 '該当データあり
