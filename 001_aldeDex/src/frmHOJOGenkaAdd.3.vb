@@ -600,14 +600,18 @@ Partial Public Class frmHOJOGenkaAdd
             Z_ROOTNO = Rows(0).Item("ROOTNO").ToString
             Z_BUNRUICD = Rows(0).Item("BUNRUICD").ToString
             ' Rows is reused for the classification lookups. If a lookup finds nothing, the name
-            ' field keeps the previous record's value.
+            ' field is cleared.
             Rows = _dtBUNRUI.Select("ROOTNO='" & Z_ROOTNO & "'", "")
             If Rows.Length > 0 Then
                 Z_ROOTNONAME = Rows(0).Item("OYANAME").ToString
+            Else
+                Z_ROOTNONAME = ""
             End If
             Rows = _dtBUNRUI.Select("OYAID='" & Z_ROOTNO & "' AND BUNRUICD='" & Z_BUNRUICD & "'", "")
             If Rows.Length > 0 Then
                 Z_BUNRUICDNAME = Rows(0).Item("NAMAE").ToString
+            Else
+                Z_BUNRUICDNAME = ""
             End If
             ' InitLoad runs only after all Z_ fields describe the new record.
             InitLoad()
