@@ -152,6 +152,7 @@ Public Class ClientCoverPrintTests
             Assert.Equal(img, Ui.Run(Function() C.Ctl(Of TextBox)(f, "txtImgPath1").Text))
             Register(f, "001", "甲商事")
             Register(f, "002", "乙商事")
+            Assert.Equal("003", Ui.Run(Function() C.Ctl(Of TextBox)(f, "txtHNO").Text))
 
             Dim h = C.Sql("SELECT HYOUSHIM WHERE KENMEIID='HS01' ORDER BY HYOUSHINO")
             Assert.Equal({"001:甲商事:19,000", "002:乙商事:19,000"}, h.Rows.Cast(Of DataRow).Select(Function(r) r("HYOUSHINO").ToString & ":" & r("TSAKI").ToString & ":" & r("KINGAKU").ToString).ToArray())

@@ -163,12 +163,12 @@ Public Class frmHyoushi2
                 dro("AUTONO") = _dtHyoushi.Rows(col)("AUTONO").ToString
                 dtHyoushi.Rows.Add(dro)
                 If IsNumeric(dro("HYOUSHINO").ToString) = True Then
-                    intMaxHNO = CInt(dro("HYOUSHINO").ToString)
+                    intMaxHNO = Math.Max(intMaxHNO, CInt(dro("HYOUSHINO").ToString))
                 End If
 
             Next
             If intMaxHNO > 0 Then
-                txtHNO.Text = intMaxHNO.ToString("000")
+                txtHNO.Text = (intMaxHNO + 1).ToString("000")
             Else
                 txtHNO.Text = "00" & col
             End If
@@ -257,7 +257,7 @@ Public Class frmHyoushi2
                             Dim strD As String = drSEL(0)("MDATE").ToString.Substring(6, 2)
                             DateTimePicker1.Value = CDate(strY & "/" & strM & "/" & strD & " 12:00:00")
                         Else
-                            DateTimePicker1.Value = Nothing
+                            DateTimePicker1.Value = Now
 
                         End If
                         txtKINGAKU.Text = drSEL(0)("KINGAKU").ToString
@@ -337,15 +337,14 @@ Public Class frmHyoushi2
         txtID.Text = _KENMEIID
         txtEDA.Text = _SagyoKenmeiEDA
         DateTimePicker1.Value = Now
-        '件名マスタ取得
-        BindKenmei()
-
         '自社情報
         BindJisha()
         '自社担当者
         BindSHAIN()
         '提出先情報
         BindTSAKI("")
+        '件名マスタ取得
+        BindKenmei()
 
 
         '表紙データ一覧の作成
