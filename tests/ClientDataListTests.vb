@@ -156,7 +156,7 @@ Public Class ClientDataListTests
         Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, button).PerformClick())
         Box(f, DialogResult.OK)
         Dim p = Opened(Of PrintPreviewDialog)()
-        Dim rows As Integer = Field(Of DataTable)(f, If(button = "btnKenmei", "_dtHYOSHI", "_viewDT")).Rows.Count
+        Dim rows As Integer = Field(Of DataTable)(f, "_viewDT").Rows.Count
         Assert.True(Until(Function() Field(Of Integer)(f, "rowCnt") = rows), button & ": not every row was rendered")
         Ui.Run(Sub() p.Close())
         Ui.Finish(ar)

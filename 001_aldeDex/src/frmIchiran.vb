@@ -193,7 +193,9 @@ Public Class frmIchiran
                     End Select
                     Select Case PrtTxt '印刷文字列
                         Case "LINE"
-                            e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.Black, 0.5F), ixPOS, iyPOS, iMaxW, iMaxH)
+                            Using linePen As New System.Drawing.Pen(System.Drawing.Color.Black, 0.5F)
+                                e.Graphics.DrawLine(linePen, ixPOS, iyPOS, iMaxW, iMaxH)
+                            End Using
                         Case "BACK"
                             Dim mycolor As SolidBrush = New SolidBrush(System.Drawing.Color.WhiteSmoke)
                             e.Graphics.FillRectangle(mycolor, New System.Drawing.Rectangle(ixPOS, iyPOS, iMaxW, iMaxH))
@@ -201,7 +203,9 @@ Public Class frmIchiran
                         Case Else
                             If PrtTxt.Length > 2 Then
                                 If PrtTxt.Substring(0, 3) = "IMG" Then
-                                    e.Graphics.DrawImage(System.Drawing.Image.FromFile(PrtTxt.Split("/").GetValue(1)), ixPOS, iyPOS, iMaxW, iMaxH)
+                                    Using prtImg As System.Drawing.Image = System.Drawing.Image.FromFile(PrtTxt.Split("/").GetValue(1))
+                                        e.Graphics.DrawImage(prtImg, ixPOS, iyPOS, iMaxW, iMaxH)
+                                    End Using
                                 Else
                                     PrintString(e, PrtTxt, Py, Px, ixPOS, iyPOS, iMaxW, iMaxH, iFontSize, FontSty, False, "ＭＳ Ｐ明朝") '''--20090102
                                 End If
@@ -371,7 +375,9 @@ Public Class frmIchiran
                     End Select
                     Select Case PrtTxt '印刷文字列
                         Case "LINE"
-                            e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.Black, 0.5F), ixPOS, iyPOS, iMaxW, iMaxH)
+                            Using linePen As New System.Drawing.Pen(System.Drawing.Color.Black, 0.5F)
+                                e.Graphics.DrawLine(linePen, ixPOS, iyPOS, iMaxW, iMaxH)
+                            End Using
                         Case "BACK"
                             Dim mycolor As SolidBrush = New SolidBrush(System.Drawing.Color.WhiteSmoke)
                             e.Graphics.FillRectangle(mycolor, New System.Drawing.Rectangle(ixPOS, iyPOS, iMaxW, iMaxH))
@@ -379,7 +385,9 @@ Public Class frmIchiran
                         Case Else
                             If PrtTxt.Length > 2 Then
                                 If PrtTxt.Substring(0, 3) = "IMG" Then
-                                    e.Graphics.DrawImage(System.Drawing.Image.FromFile(PrtTxt.Split("/").GetValue(1)), ixPOS, iyPOS, iMaxW, iMaxH)
+                                    Using prtImg As System.Drawing.Image = System.Drawing.Image.FromFile(PrtTxt.Split("/").GetValue(1))
+                                        e.Graphics.DrawImage(prtImg, ixPOS, iyPOS, iMaxW, iMaxH)
+                                    End Using
                                 Else
                                     PrintString(e, PrtTxt, Py, Px, ixPOS, iyPOS, iMaxW, iMaxH, iFontSize, FontSty, False, "ＭＳ Ｐ明朝") '''--20090102
                                 End If
@@ -554,7 +562,9 @@ Public Class frmIchiran
                             ' For LINE, colW and colH are the end point, not a size. X 20, Y 100,
                             ' W 1130, H 100 draws a horizontal line from (20,100) to (1130,100).
                             ' For BACK they are the width and height of the filled rectangle.
-                            e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.Black, 0.5F), ixPOS, iyPOS, iMaxW, iMaxH)
+                            Using linePen As New System.Drawing.Pen(System.Drawing.Color.Black, 0.5F)
+                                e.Graphics.DrawLine(linePen, ixPOS, iyPOS, iMaxW, iMaxH)
+                            End Using
                         Case "BACK"
                             Dim mycolor As SolidBrush = New SolidBrush(System.Drawing.Color.WhiteSmoke)
                             e.Graphics.FillRectangle(mycolor, New System.Drawing.Rectangle(ixPOS, iyPOS, iMaxW, iMaxH))
@@ -568,7 +578,9 @@ Public Class frmIchiran
                                     ' A path that itself contains "/" is cut at that slash. A text
                                     ' starting with IMG but having no "/" has no second element
                                     ' and throws.
-                                    e.Graphics.DrawImage(System.Drawing.Image.FromFile(PrtTxt.Split("/").GetValue(1)), ixPOS, iyPOS, iMaxW, iMaxH)
+                                    Using prtImg As System.Drawing.Image = System.Drawing.Image.FromFile(PrtTxt.Split("/").GetValue(1))
+                                        e.Graphics.DrawImage(prtImg, ixPOS, iyPOS, iMaxW, iMaxH)
+                                    End Using
                                 Else
                                     PrintString(e, PrtTxt, Py, Px, ixPOS, iyPOS, iMaxW, iMaxH, iFontSize, FontSty, False, "ＭＳ Ｐ明朝") '''--20090102
                                 End If
@@ -599,10 +611,10 @@ Public Class frmIchiran
                     Dim dr() As DataRow
                     Dim dr1() As DataRow
                     Dim dt As DataTable
-                    ' Rows are read from _dtHYOSHI by rowCnt in the query's MDATE, KENMEIID order,
-                    ' and the end test below also uses _dtHYOSHI's row count.
-                    iidStr = _dtHYOSHI.Rows(rowCnt)("KENMEIID").ToString
-                    AedaStr = _dtHYOSHI.Rows(rowCnt)("KENMEIEDA").ToString
+                    ' Rows are read from _viewDT by rowCnt in its HYOUSHINO, MDATE, KENMEIID order,
+                    ' and the end test below also uses _viewDT's row count.
+                    iidStr = _viewDT.Rows(rowCnt)("KENMEIID").ToString
+                    AedaStr = _viewDT.Rows(rowCnt)("KENMEIEDA").ToString
                     ' Single quotes are doubled so an ID containing ' stays inside the
                     ' DataTable.Select string literal.
                     dr1 = _dtKENMEI.Select("IID='" & iidStr.Replace("'", "''") & "' AND EDA='" & AedaStr.Replace("'", "''") & "'")
@@ -618,10 +630,10 @@ Public Class frmIchiran
                         Kingaku = "\" & PTS.CKanmaI(dr1(0)("KINGAKU").ToString)
                         Sei = ""
                     End If
-                    Tsaki = _dtHYOSHI.Rows(rowCnt)("TSAKI").ToString
-                    MDate = _dtHYOSHI.Rows(rowCnt)("MDATE").ToString
-                    MTanto = _dtHYOSHI.Rows(rowCnt)("MTANTO").ToString
-                    TID = _dtHYOSHI.Rows(rowCnt)("HYOUSHINO").ToString
+                    Tsaki = _viewDT.Rows(rowCnt)("TSAKI").ToString
+                    MDate = _viewDT.Rows(rowCnt)("MDATE").ToString
+                    MTanto = _viewDT.Rows(rowCnt)("MTANTO").ToString
+                    TID = _viewDT.Rows(rowCnt)("HYOUSHINO").ToString
                     ' If the value contains a colon, only the part between the first and second
                     ' colon is printed. Otherwise the whole value is printed.
                     If MTanto.Split(":").Length > 1 Then
@@ -666,7 +678,7 @@ Public Class frmIchiran
                     PrintString(e, Sei, StringAlignment.Center, StringAlignment.Center, 940, 105 + ItemHeight, 190, 20, 9, FontStyle.Regular, False, "ＭＳ Ｐ明朝") '''--20090102
                     ItemHeight += 25
                     rowCnt += 1
-                    If rowCnt > _dtHYOSHI.Rows.Count - 1 Then
+                    If rowCnt > _viewDT.Rows.Count - 1 Then
                         e.HasMorePages = False
                         Exit For
                     End If
