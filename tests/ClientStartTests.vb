@@ -132,6 +132,10 @@ Public Class ClientStartTests
             Assert.False(Ui.Run(Function() ok.Enabled))
             Assert.Equal("該当データは存在しません。", EnterCode(login, "NOSUCH"))
             Assert.False(Ui.Run(Function() ok.Enabled))
+            'Editing the code after Enter takes back the login until the new code is entered.
+            EnterCode(login, "000")
+            C.SetText(C.Ctl(Of TextBox)(login, "TextBox1"), "00")
+            Assert.False(Ui.Run(Function() ok.Enabled))
             EnterCode(login, "000")
             C.SetText(C.Ctl(Of TextBox)(login, "TextBox2"), "999")
             Assert.Equal("登録してあるパスワードと一致しません！", C.ClickBox(ok))

@@ -199,6 +199,7 @@ Public Class frmLogin
         End If
         Me.Button1.Enabled = False
         Me.StartPosition = FormStartPosition.CenterScreen
+        Me.CenterToScreen()
     End Sub
 
     Private Sub TextBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox2.KeyDown
@@ -206,6 +207,9 @@ Public Class frmLogin
     End Sub
 
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
+        Me.Button1.Enabled = False
+        PASSWORD = ""
+        MKENGEN = ""
     End Sub
 
 End Class
