@@ -388,12 +388,14 @@ Partial Public Class frmMITUMORI2
             ' a second calculation and clears the flag.
             _isFUKUGO_CAL = True
             CalFukugoShori()
+        Else
+            _isFUKUGO_CAL = False
         End If
     End Sub
 
     'H1,H2,H3の項目でLEAVEされたときの処理
     Private Sub txtH123_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtH3.Leave, txtH2.Leave, txtH1.Leave
-        ' The flag is set only by Enter. It is consumed by exactly one Leave.
+        ' The flag is set only by Enter. It is cleared by any other key or by the next Leave.
         If _isFUKUGO_CAL = True Then
             _isFUKUGO_CAL = False
             Exit Sub
@@ -517,7 +519,7 @@ Partial Public Class frmMITUMORI2
         Dim _Khotyu As Decimal
 
 
-        Dim kousyukey As String = "-"
+        Dim kousyukey As String = ""
 
 
         Dim _StrTMPNO As String
@@ -538,7 +540,7 @@ Partial Public Class frmMITUMORI2
             kousyukey = ComboBox1.SelectedItem.ToString().Split(":").GetValue(0)
 
         End If
-        ' kousyukey stays "-" when nothing is selected. This check only catches an item whose code
+        ' kousyukey stays "" when nothing is selected, and is also "" for an item whose code
         ' before ":" is empty.
         If kousyukey = "" Then
 
@@ -673,6 +675,10 @@ Partial Public Class frmMITUMORI2
                 ' followed by KENMEIID-KENMEIEDA.
                 Dim Sql As String = "DELETE MITU_" + _KENMEIID + "-" + _KENMEIEDA + " WHERE ZID='" + _StrTMPNO.Replace("'", "''") + "'"
                 _dtDELETE = QueryDTData(Sql, getERR)
+                If getERR <> "OK" Then
+                    PTS.ShowMsg(MsgType.ERR, getERR, Me.Text, "", "")
+                    Exit Sub
+                End If
 
             Else
                 'キャンセル
