@@ -231,7 +231,7 @@ Partial Public Class frmMITUMORI2
             If cmbBunrui1.SelectedIndex >= 0 Then
                 ROOTNO = cmbBunrui1.SelectedItem.ToString.Split(":").GetValue(0).ToString
             End If
-            If cmbBunrui1.SelectedIndex >= 0 Then
+            If cmbBUNRUI2.SelectedIndex >= 0 Then
                 ' Built as "code(rootno)". For example, item "05:…" with root "2" gives "05(2)".
                 ' The lblBUNRUICD fallback holds the bare code without this suffix.
                 BUNRUICD = cmbBUNRUI2.SelectedItem.ToString.Split(":").GetValue(0).ToString & "(" & ROOTNO & ")"
@@ -505,9 +505,9 @@ Partial Public Class frmMITUMORI2
         If tDr.Length > 0 Then
             d.ZMASTER_RNAME = tDr(0)("OYANAME").ToString
         End If
-        ' Unlike Button3, this lookup filters on BUNRUICD alone and takes the first match under
-        ' any parent.
-        tDr = _dtBUNRUI.Select("BUNRUICD='" & lblBUNRUICD.Text & "'", "")
+        ' Like Button3, this lookup filters on both parent and code, because codes may repeat
+        ' under different parents.
+        tDr = _dtBUNRUI.Select("OYAID='" & lblROOTNO.Text & "' AND BUNRUICD='" & lblBUNRUICD.Text & "'", "")
         If tDr.Length > 0 Then
             d.ZMASTER_BNAME = tDr(0)("NAMAE").ToString
         End If

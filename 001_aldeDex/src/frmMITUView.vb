@@ -135,7 +135,7 @@ Public Class frmMITUView
                     End If
                 End If
                 '子
-                dr = _dtBUNRUI.Select("BUNRUICD='" & strBC & "'", "BUNRUICD")
+                dr = _dtBUNRUI.Select("OYAID='" & strBA & "' AND BUNRUICD='" & strBC & "'", "BUNRUICD")
                 If dr.Length > 0 Then
                     dr_Bunrui2 = dtSK.Select("IID='" & strBC & "'")
                     If dr_Bunrui2.Length = 0 Then
