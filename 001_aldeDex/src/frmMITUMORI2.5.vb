@@ -27,12 +27,14 @@ Partial Public Class frmMITUMORI2
             ROWNO = dgMITU.Rows(e.RowIndex).Cells("ROWNO").Value
 
             dr = _dtMain.Select("KID='" & KGID & "' AND ROWNO='" & ROWNO & "'")
-            dr(0).BeginEdit()
-            dr(0)(cellNAME) = dgMITU.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
+            If dr.Length > 0 Then
+                dr(0).BeginEdit()
+                dr(0)(cellNAME) = dgMITU.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
 
 
-            dr(0)("CHG") = "1"
-            dr(0).EndEdit()
+                dr(0)("CHG") = "1"
+                dr(0).EndEdit()
+            End If
         End If
         '内部変更した場合は内部に戻す
         isValueChg = False
@@ -76,7 +78,7 @@ Partial Public Class frmMITUMORI2
 
             '削除フラグセット
             For idx = 0 To _dtMain.Rows.Count - 1
-                If strTMPNO = _dtMain.Rows(idx)("ZID").ToString Then
+                If strTMPNO <> "" AndAlso strTMPNO = _dtMain.Rows(idx)("ZID").ToString Then
                     strSQL = "UPDATE"
                     strSQL = strSQL & " MITU_" & _KENMEIID & "-" & _KENMEIEDA & " ("
                     strSQL = strSQL & "DELMARK,UDATE) VALUES ("
@@ -462,8 +464,8 @@ Partial Public Class frmMITUMORI2
 
                     If ZUNO = "" Or ZUNO = "99999" Then
                     Else
+                        If newJun <> "" Then newJun &= ","
                         newJun &= AutoNO
-                        If zmCount < dr0.Length - 1 Then newJun &= ","
                     End If
                 Next
 
@@ -473,6 +475,10 @@ Partial Public Class frmMITUMORI2
 
 
                     myData = QueryDTData(StrSQL, StrMsg)
+                    If StrMsg <> "OK" AndAlso StrMsg <> "該当データは存在しません。" Then
+                        PTS.ShowMsg(5, StrMsg, Me.Text, "", "")
+                        Exit Sub
+                    End If
                     dataExists = False
                     If myData.Rows.Count > 0 Then
                         dataExists = True
@@ -494,6 +500,10 @@ Partial Public Class frmMITUMORI2
                         StrSQL &= " WHERE KID='" & SelKG & "' AND ROWNO='99999' AND (DELMARK IS NULL OR DELMARK='')"
                     End If
                     myData = QueryDTData(StrSQL, StrMsg)
+                    If StrMsg <> "OK" Then
+                        PTS.ShowMsg(5, StrMsg, Me.Text, "", "")
+                        Exit Sub
+                    End If
 
                 End If
             End If
