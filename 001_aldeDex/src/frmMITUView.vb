@@ -303,7 +303,7 @@ Public Class frmMITUView
 
             Select Case Me.DataGridView1.Columns(e.ColumnIndex).Name
                 Case "SEL"
-                    Dim dr As DataRow = dtGrid.Rows(e.RowIndex)
+                    Dim dr As DataRow = DirectCast(Me.DataGridView1.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
 
                     Me._retDT.Clear()
                     ' Clone copies the grid's schema without rows, so retDT ends up holding
