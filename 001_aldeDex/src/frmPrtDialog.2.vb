@@ -234,8 +234,10 @@ Partial Public Class frmPrtDialog
             ' Saved values come back as strings and are converted implicitly. A value that does
             ' not convert to Boolean or Integer throws, and the Catch below then resets everything
             ' to defaults.
-            chkSHOHIZEI.Checked = PTS.GetPARAM("PRT", "CHK12", "")
-            chkKAGAMI.Checked = PTS.GetPARAM("PRT", "CHK13", "")
+            If _View_Mode <> "M" Then
+                chkSHOHIZEI.Checked = PTS.GetPARAM("PRT", "CHK12", "")
+                chkKAGAMI.Checked = PTS.GetPARAM("PRT", "CHK13", "")
+            End If
 
             ItemID = PTS.GetPARAM("PRT", "KK1", "")
             ' A saved index outside the combo's range throws and leads to the same reset. A saved
