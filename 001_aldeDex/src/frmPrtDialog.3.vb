@@ -260,9 +260,9 @@ Partial Public Class frmPrtDialog
                 colMOJI = colMOJI.Replace("[MITUDATE]", MITUDATE)
                 colMOJI = colMOJI.Replace("[JISHAMEI]", JISHAMEI)
                 colMOJI = colMOJI.Replace("[JDAIHYO]", JDAIHYO)
-                ' When JYUBIN is empty, the [JYUBIN] tag is not replaced and stays in the text.
+                ' When JYUBIN is empty, the [JYUBIN] tag is replaced with an empty string.
                 ' [JTEL] and [JFAX] below behave the same way.
-                If JYUBIN <> "" Then colMOJI = colMOJI.Replace("[JYUBIN]", "〒" & JYUBIN)
+                If JYUBIN <> "" Then colMOJI = colMOJI.Replace("[JYUBIN]", "〒" & JYUBIN) Else colMOJI = colMOJI.Replace("[JYUBIN]", "")
                 colMOJI = colMOJI.Replace("[JJUSHO]", JJUSHO)
                 colMOJI = colMOJI.Replace("[JMAIL]", JMAIL)
                 colMOJI = colMOJI.Replace("[MKIGEN]", YUKOKGN)
@@ -274,8 +274,8 @@ Partial Public Class frmPrtDialog
                     colMOJI = colMOJI.Replace("[ZEI]", "*上記金額には消費税は含まれておりません。")
                 End If
 
-                If JTEL <> "" Then colMOJI = colMOJI.Replace("[JTEL]", "TEL " & JTEL)
-                If JFAX <> "" Then colMOJI = colMOJI.Replace("[JFAX]", "FAX " & JFAX)
+                If JTEL <> "" Then colMOJI = colMOJI.Replace("[JTEL]", "TEL " & JTEL) Else colMOJI = colMOJI.Replace("[JTEL]", "")
+                If JFAX <> "" Then colMOJI = colMOJI.Replace("[JFAX]", "FAX " & JFAX) Else colMOJI = colMOJI.Replace("[JFAX]", "")
                 colMOJI = colMOJI.Replace("[JHP]", JHP)
 
                 If IMGFILE1 <> "" Then
@@ -353,7 +353,9 @@ Partial Public Class frmPrtDialog
                         If colFontSize <= 0 Then
                             colFontSize = 0.5
                         End If
-                        e.Graphics.DrawLine(New Pen(Color.Black, colFontSize), colX, colY, colW, colH)
+                        Using linePen As New Pen(Color.Black, colFontSize)
+                            e.Graphics.DrawLine(linePen, colX, colY, colW, colH)
+                        End Using
                     Case Else
                         ' The length check keeps Substring(0, 3) from failing on texts under three
                         ' characters.
@@ -364,7 +366,9 @@ Partial Public Class frmPrtDialog
                             ' nothing.
                             If colMOJI.Substring(0, 3) = "IMG" Then
                                 If System.IO.File.Exists(colMOJI.Split("/").GetValue(1)) Then
-                                    e.Graphics.DrawImage(System.Drawing.Image.FromFile(colMOJI.Split("/").GetValue(1)), colX, colY, colW, colH)
+                                    Using img As System.Drawing.Image = System.Drawing.Image.FromFile(colMOJI.Split("/").GetValue(1))
+                                        e.Graphics.DrawImage(img, colX, colY, colW, colH)
+                                    End Using
                                 End If
                             Else
                                 If Kinto = True Then
