@@ -88,12 +88,16 @@ Partial Public Class frmPrtDialog
                     Case "LINE"
                         ' For LINE entries, W and H are the end point of the line, not a width and
                         ' height.
-                        e.Graphics.DrawLine(New Pen(Color.Black, 0.5), X, Y, W, H)
+                        Using linePen As New Pen(Color.Black, 0.5)
+                            e.Graphics.DrawLine(linePen, X, Y, W, H)
+                        End Using
                     Case Else
                         If MOJI.Length > 2 AndAlso MOJI.Substring(0, 3) = "IMG" Then
                             ' IMG entries take the image file path from the text after the first
                             ' "/".
-                            e.Graphics.DrawImage(Image.FromFile(MOJI.Split("/"c).GetValue(1)), X, Y, W, H)
+                            Using prtImage As Image = Image.FromFile(MOJI.Split("/"c).GetValue(1))
+                                e.Graphics.DrawImage(prtImage, X, Y, W, H)
+                            End Using
                         Else
                             PrintString(e, MOJI, PY, PX, X, Y, W, H, FontSize, Type, False, "ＭＳ Ｐ明朝")
                         End If
