@@ -198,10 +198,11 @@ Partial Public Class frmPrtDialog
             Dt.Columns.Add("RC")
             Dt.Columns.Add("CAL")
             For i = 0 To texts.Count - 1
-                ' Each line must have at least two tab-separated fields (mode and RC). Every field
-                ' after the second becomes its own row. For example, "H1<TAB>R<TAB>20<TAB>15"
-                ' gives two rows: (H1, R, 20) and (H1, R, 15).
+                ' A line needs at least two tab-separated fields (mode and RC); one with fewer is
+                ' skipped. Every field after the second becomes its own row. For example,
+                ' "H1<TAB>R<TAB>20<TAB>15" gives two rows: (H1, R, 20) and (H1, R, 15).
                 Dim tabtext() As String = texts(i).split(ControlChars.Tab)
+                If tabtext.Length < 2 Then Continue For
                 Dim mode As String = tabtext(0)
                 Dim rc As String = tabtext(1)
 
@@ -231,11 +232,6 @@ Partial Public Class frmPrtDialog
         Me.Cursor = Cursors.WaitCursor
 
         Try
-
-        Catch ex As Exception
-        Finally
-            Me.Cursor = Cursors.Default
-        End Try
 
         lblSTATUS.Text = "Excelオブジェクト作成開始..."
         ProgressBar1.Value = 5
@@ -324,9 +320,14 @@ Partial Public Class frmPrtDialog
             '要らないshee1,2,3を削除する
             '     現在不要なシートはアクティブシートの次にある
             .Application.DisplayAlerts = False
-            .Worksheets("Sheet1").Delete() '不要シートを削除する
-            .Worksheets("Sheet2").Delete() '不要シートを削除する
-            .Worksheets("Sheet3").Delete() '不要シートを削除する
+            For Each sheetName As String In New String() {"Sheet1", "Sheet2", "Sheet3"}
+                For Each ws As Excel.Worksheet In .Worksheets
+                    If ws.Name = sheetName Then
+                        ws.Delete() '不要シートを削除する
+                        Exit For
+                    End If
+                Next
+            Next
             .Application.DisplayAlerts = True
 
             .ActiveWorkbook.Close(True)
@@ -344,7 +345,15 @@ Partial Public Class frmPrtDialog
 
         PTS.ShowMsg(PTSClass.MsgType.CancelOnly, "出力完了です ！", "", "エクスポート処理", "")
 
-        Me.Cursor = Cursors.Default
+        Catch ex As Exception
+            Try
+                CloseExcel()
+            Catch ex2 As Exception
+            End Try
+            Throw
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 

@@ -321,6 +321,10 @@ Namespace Microsoft.Office.Interop.Excel
             Return ws
         End Function
 
+        Public Function GetEnumerator() As IEnumerator
+            Return _list.ToArray().GetEnumerator()
+        End Function
+
         ''' <summary>A sheet by its 1-based position or by its name.</summary>
         Default Public ReadOnly Property Item(ByVal Index As Object) As Worksheet
             Get
