@@ -147,6 +147,12 @@ Partial Public Class frmPrtDialog
             Dim PRE As String
             Dim NEXT1 As String
             Dim NAIYOU As String
+            Dim Last_Item As Integer = -1
+            For j = 0 To _dtKoujiKoumoku.Rows.Count - 1
+                If _dtKoujiKoumoku.Rows(j)("MODE").ToString <> "BETU" Then
+                    Last_Item = j
+                End If
+            Next
             For i = 0 To _dtKoujiKoumoku.Rows.Count - 1
                 OYAID = ""
                 IID = ""
@@ -189,18 +195,18 @@ Partial Public Class frmPrtDialog
                     End If
                     ' Rows with a zero or negative amount show only the name, but their amount is
                     ' still included in the total.
-                    If CInt(KINGAKU) > 0 Then
+                    If CDec(KINGAKU) > 0 Then
                         Font_making("1", "ＭＳ Ｐゴシック", 12, P, 3, False, Microsoft.Office.Interop.Excel.Constants.xlCenter, Microsoft.Office.Interop.Excel.XlUnderlineStyle.xlUnderlineStyleNone)
                         Font_making("式", "ＭＳ Ｐ明朝", 12, P, 4, False, Microsoft.Office.Interop.Excel.Constants.xlCenter, Microsoft.Office.Interop.Excel.XlUnderlineStyle.xlUnderlineStyleNone)
                         Font_making(" " & PTS.CKanmaI(KINGAKU), "ＭＳ Ｐゴシック", 12, P, 6, False, Microsoft.Office.Interop.Excel.Constants.xlRight, Microsoft.Office.Interop.Excel.XlUnderlineStyle.xlUnderlineStyleNone)
                     End If
                     P = P + 1
-                    ' The grand total is written only when the final table row is not BETU.
-                    If i >= _dtKoujiKoumoku.Rows.Count - 1 Then
-                        ' On the first page, P = 22 means the total would land on row 24, the
-                        ' footer. Adding 5 places it on row 29, the first item row of the next
-                        ' page.
-                        If P = 22 Then
+                    ' The grand total is written after the last row that is not BETU.
+                    If i >= Last_Item Then
+                        ' P Mod 26 = 22 (22, 48, ...) means the total would land on the page's
+                        ' footer (row 24, 50, ...). Adding 5 places it on the first item row of
+                        ' the next page (row 29, 55, ...).
+                        If P Mod 26 = 22 Then
                             P = P + 5
                         End If
                         Font_making("合    　 計", "ＭＳ Ｐ明朝", 12, P + 2, 2, True, Microsoft.Office.Interop.Excel.Constants.xlCenter, Microsoft.Office.Interop.Excel.XlUnderlineStyle.xlUnderlineStyleNone)
@@ -208,7 +214,7 @@ Partial Public Class frmPrtDialog
                     Else
                         ' On the first page, P reaches 23 after row 22. Adding 6 moves it to row
                         ' 29, the first item row of the second page.
-                        If P Mod 23 = 0 Then
+                        If P Mod 26 = 23 Then
                             P = P + 6
                         End If
                     End If
