@@ -495,7 +495,7 @@ Partial Public Class frmPrtDialog
 
             Else
                 PrintString(e, KOUMOKU, Drawing.StringAlignment.Center, Drawing.StringAlignment.Center, 92, 480, 260, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
-                PrintString(e, CInt(KINGAKU).ToString("#,##0"), Drawing.StringAlignment.Center, Drawing.StringAlignment.Far, 840, 480, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
+                PrintString(e, CDec(KINGAKU).ToString("#,##0"), Drawing.StringAlignment.Center, Drawing.StringAlignment.Far, 840, 480, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
             End If
             ' The subtotal and discount lines print only when NEBIKI is numeric; the total at 705
             ' always prints.
@@ -503,23 +503,23 @@ Partial Public Class frmPrtDialog
 
             Else
                 PrintString(e, "小        計", Drawing.StringAlignment.Center, Drawing.StringAlignment.Center, 92, 655, 260, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
-                PrintString(e, CInt(KINGAKU).ToString("#,##0"), Drawing.StringAlignment.Center, Drawing.StringAlignment.Far, 840, 655, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
+                PrintString(e, CDec(KINGAKU).ToString("#,##0"), Drawing.StringAlignment.Center, Drawing.StringAlignment.Far, 840, 655, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
                 kainjo = kainjo + 25
 
                 PrintString(e, "値   引   き", Drawing.StringAlignment.Center, Drawing.StringAlignment.Center, 92, 680, 260, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
                 ' With Option Strict Off, the string NEBIKI is compared as a number. Only a
                 ' positive discount gets the _NEBIKISTRING prefix.
                 If NEBIKI > 0 Then
-                    PrintString(e, _NEBIKISTRING & CInt(NEBIKI).ToString("#,##0"), Drawing.StringAlignment.Center, Drawing.StringAlignment.Far, 840, 680, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
+                    PrintString(e, _NEBIKISTRING & CDec(NEBIKI).ToString("#,##0"), Drawing.StringAlignment.Center, Drawing.StringAlignment.Far, 840, 680, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
 
                 Else
-                    PrintString(e, CInt(NEBIKI).ToString("#,##0"), Drawing.StringAlignment.Center, Drawing.StringAlignment.Far, 840, 680, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
+                    PrintString(e, CDec(NEBIKI).ToString("#,##0"), Drawing.StringAlignment.Center, Drawing.StringAlignment.Far, 840, 680, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
 
                 End If
 
             End If
-            ' An empty or non-numeric TotalKingaku makes CInt fail, and the Catch reports it.
-            PrintString(e, CInt(TotalKingaku).ToString("#,##0"), Drawing.StringAlignment.Center, Drawing.StringAlignment.Far, 840, 705, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
+            ' An empty or non-numeric TotalKingaku makes CDec fail, and the Catch reports it.
+            PrintString(e, CDec(TotalKingaku).ToString("#,##0"), Drawing.StringAlignment.Center, Drawing.StringAlignment.Far, 840, 705, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
 
 
             e.HasMorePages = False

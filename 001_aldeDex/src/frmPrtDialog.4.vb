@@ -151,7 +151,7 @@ Partial Public Class frmPrtDialog
 
                     ' TotalTanka carries over between pages, so the final figure covers every
                     ' printed row.
-                    TotalTanka += CInt(strKingaku)
+                    TotalTanka += CDec(strKingaku)
                     If strOYAID = "" Then '親項目の場合
                         PrintString(e, GetNo(KN1, "1"), StringAlignment.Near, StringAlignment.Far, 63, 105 + YY, 28, 20, 11, FontStyle.Regular, False, "ＭＳ Ｐ明朝")
                         PrintString(e, Atai & strKNAME & Put, StringAlignment.Near, StringAlignment.Near, 95, 105 + YY, 260, 20, 11, FontStyle.Regular, False, "ＭＳ Ｐ明朝")
@@ -160,7 +160,7 @@ Partial Public Class frmPrtDialog
                     End If
 
                     ' Zero amounts leave the quantity, unit and amount columns blank.
-                    If CInt(strKingaku) > 0 Then '明細金額
+                    If CDec(strKingaku) > 0 Then '明細金額
                         PrintString(e, "1.0", StringAlignment.Near, StringAlignment.Center, 560, 105 + YY, 90, 20, 11, FontStyle.Regular, False, "ＭＳ Ｐ明朝")
                         PrintString(e, "式", StringAlignment.Near, StringAlignment.Center, 650, 105 + YY, 90, 20, 11, FontStyle.Regular, False, "ＭＳ Ｐ明朝")
                         PrintString(e, strKingaku & Put, StringAlignment.Near, StringAlignment.Far, 840, 105 + YY, 130, 20, 11, FontStyle.Regular, False, "ＭＳ Ｐ明朝")

@@ -189,7 +189,7 @@ Partial Public Class frmPrtDialog
             howcnt = howcnt + 1
             ' A discount row is written only for a positive number, and only then does the
             ' breakdown grow by a row.
-            If IsNumeric(MITU.NEBIKI) AndAlso CInt(MITU.NEBIKI) > 0 Then
+            If IsNumeric(MITU.NEBIKI) AndAlso CDec(MITU.NEBIKI) > 0 Then
                 Font_making("出　精　値　引　き", "ＭＳ Ｐ明朝", 12, howcnt, 4, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
                 Font_making("▲" & MITU.NEBIKI, "ＭＳ Ｐゴシック", 12, howcnt, 9, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
                 howcnt = howcnt + 1

@@ -276,7 +276,7 @@ Partial Public Class frmPrtDialog
             'ページ数チェック
             '-------------------------------------------------------------------------------
             If cc_ac >= 22 Then
-                cc_ac = 1
+                cc_ac = StartRow - 1
                 ' Moves to the next 26-row frame. With NowPage 1 and StartRow 3 the next line goes
                 ' to row 29, the third row of page 2, as row 3 is on page 1. This wrap is repeated
                 ' after every line advance below and the copies must stay identical.
@@ -314,7 +314,7 @@ Partial Public Class frmPrtDialog
                 cc_ab = cc_ab + 1
                 cc_ac = cc_ac + 1
                 If cc_ac >= 22 Then
-                    cc_ac = 1
+                    cc_ac = StartRow - 1
                     cc_ab = 26 * NowPage + StartRow
                     NowPage = NowPage + 1
                 End If
@@ -345,10 +345,8 @@ Partial Public Class frmPrtDialog
                 ' adds nothing to the subtotal.
                 If IsNumeric(SURYO) And IsNumeric(TANKA) Then
                     Call Font_making(PTS.CKanmaDEC(SURYO, TANKA, MARUMEKETA.S00, MARUME.ROUND), "ＭＳ Ｐゴシック", 10, cc_ab, 6, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)  '金額 
-                    ' CInt keeps each amount and the running subtotal within Int32, so a larger
-                    ' value throws OverflowException. CInt also rounds any fraction, halves to
-                    ' even.
-                    VtotalKIN = CInt(VtotalKIN) + CInt(PTS.CKanmaDEC(SURYO, TANKA, MARUMEKETA.S00, MARUME.ROUND))
+                    ' Each amount is rounded to a whole number, halves to even.
+                    VtotalKIN = VtotalKIN + Math.Round(CDec(PTS.CKanmaDEC(SURYO, TANKA, MARUMEKETA.S00, MARUME.ROUND)))
                 Else
                     Call Font_making("-----", "ＭＳ Ｐゴシック", 10, cc_ab, 6, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)  '金額 
                 End If
@@ -366,7 +364,7 @@ Partial Public Class frmPrtDialog
                 cc_ac = cc_ac + 1
                 cc_ab = cc_ab + 1
                 If cc_ac >= 22 Then
-                    cc_ac = 1
+                    cc_ac = StartRow - 1
                     cc_ab = 26 * NowPage + StartRow
                     NowPage = NowPage + 1
                 End If
@@ -381,7 +379,7 @@ Partial Public Class frmPrtDialog
                 Else
                     Call Font_making(NAMAE & "　 合 計", "ＭＳ Ｐ明朝", 12, cc_ab, 2, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
                     Call Font_making(" " & PTS.CKanmaI(VtotalKIN), "ＭＳ Ｐゴシック", 12, cc_ab, 6, True, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
-                    intP_TOTAL = intP_TOTAL + CInt(VtotalKIN)
+                    intP_TOTAL = intP_TOTAL + VtotalKIN
 
                 End If
             End If
@@ -394,7 +392,7 @@ Partial Public Class frmPrtDialog
 
         'ページ数チェック
         If cc_ac >= 22 Then
-            cc_ac = 1
+            cc_ac = StartRow - 1
             cc_ab = 26 * NowPage + StartRow
             NowPage = NowPage + 1
         End If

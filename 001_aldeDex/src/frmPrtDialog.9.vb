@@ -286,7 +286,7 @@ Partial Public Class frmPrtDialog
             strPrt = ""
             ' A discount that is not a positive number counts as 0, as in the Excel export.
             ' Example: SHOKEI 100000 and NEBIKI 10000 give (100000 - 10000) * 0.05 = 4500.
-            If Not (IsNumeric(Me.MITU.NEBIKI) AndAlso CInt(Me.MITU.NEBIKI) > 0) Then Me.MITU.NEBIKI = "0"
+            If Not (IsNumeric(Me.MITU.NEBIKI) AndAlso CDec(Me.MITU.NEBIKI) > 0) Then Me.MITU.NEBIKI = "0"
             Dim stShohi As String = PTS.CKanmaI((CDec(Me.MITU.SHOKEI) - CDec(Me.MITU.NEBIKI)) * 0.05)
             ' The string must be exactly "True". Any other value, including "true", takes the
             ' tax-excluded branch.

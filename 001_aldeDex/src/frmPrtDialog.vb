@@ -122,7 +122,7 @@ Partial Public Class frmPrtDialog
     Private KN1 As Integer = 0
     Private KN2 As Integer = 0
     Private _prtMode As PrtMode
-    Private TotalTanka As Integer = 0
+    Private TotalTanka As Decimal = 0
 
     '印刷情報
     Private ExcelRC_File As String = System.Windows.Forms.Application.StartupPath & "\excel_KK.txt"
