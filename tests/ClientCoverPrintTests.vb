@@ -305,7 +305,7 @@ Public Class ClientCoverPrintTests
                 Assert.Contains(cells.Replace("|", vbTab), String.Join(vbLf, xls))
             Next
             Dim csv = File.ReadAllLines(Path.Combine(dir, "HX01.csv"))
-            For Each l In {"工事名称,試験物件HX01", "金額,""19,000""(税別)", "2．,外構工事,,1,式,""5,000""", "石膏ボード,t12.5,""10"",""1,500"",""15,000"",", "総合計,""20,000"""}
+            For Each l In {"工事名称,試験物件HX01", "金額,""19,000""(税別)", "2．,外構工事,,1,式,""5,000""", "合計,,,""19,000""", "石膏ボード,t12.5,""10"",""1,500"",""15,000"",", "総合計,""20,000"""}
                 Assert.Contains(l, csv)
             Next
         Finally

@@ -252,6 +252,12 @@ Partial Public Class frmPrtDialog
         _Book.SaveAs(filePath)
     End Sub
 
+    ''' <summary>Quotes a CSV field only when it holds a comma, a quote or a line break.</summary>
+    Private Shared Function CsvField(ByVal value As String) As String
+        If value.IndexOfAny(New Char() {","c, Chr(34), ControlChars.Cr, ControlChars.Lf}) < 0 Then Return value
+        Return Chr(34) & value.Replace(Chr(34), Chr(34) & Chr(34)) & Chr(34)
+    End Function
+
     ''' <summary>
     ''' CSVファイルの出力処理（工事データー＋表紙データ情報）
     ''' </summary>
@@ -322,7 +328,7 @@ Partial Public Class frmPrtDialog
             arr.Add("名称,数量,単位,金額,")
             arr.Add("別紙内訳書通り,,," & Chr(34) & Me.MITU.SHOKEI & Chr(34))
             arr.Add("出精値引き,,,▲" & Chr(34) & Me.MITU.NEBIKI & Chr(34))
-            arr.Add("合計,,," & Chr(34) & PTS.CKanmaI(strPrt) & Chr(34))
+            arr.Add("合計,,," & Chr(34) & PTS.CKanmaI(CDec(Me.MITU.SHOKEI) - CDec(Me.MITU.NEBIKI)) & Chr(34))
             arr.Add("")
         End If
 
@@ -386,10 +392,11 @@ Partial Public Class frmPrtDialog
                         arr.Add(GetNo(cntShosai, 1) & "．," & NAMAE & PrtKoumoku & ",,1,式," & Chr(34) & KINGAKU & Chr(34))
                     End If
 
-                    '合計行
-                    If iPrt >= Me._dtKoujiKoumoku.Rows.Count - 1 Then
-                        arr.Add("合計,,1,式," & Chr(34) & PTS.CKanmaI(KingakuSum) & Chr(34))
-                    End If
+                End If
+
+                '合計行
+                If iPrt >= Me._dtKoujiKoumoku.Rows.Count - 1 Then
+                    arr.Add("合計,,1,式," & Chr(34) & PTS.CKanmaI(KingakuSum) & Chr(34))
                 End If
             Next
             arr.Add("")
@@ -476,9 +483,9 @@ Partial Public Class frmPrtDialog
                     Memo = ""
 
                     ' "<>" in these texts marks a line break and is turned into a newline here.
-                    Memo = meisaiRows(j).Item("BIKOU").ToString.Replace("<>", ControlChars.NewLine)
-                    HINMEI = meisaiRows(j).Item("NAMAE").ToString.Replace("<>", ControlChars.NewLine)
-                    KIKAKU = meisaiRows(j).Item("KIKAKU").ToString.Replace("<>", ControlChars.NewLine)
+                    Memo = CsvField(meisaiRows(j).Item("BIKOU").ToString.Replace("<>", ControlChars.NewLine))
+                    HINMEI = CsvField(meisaiRows(j).Item("NAMAE").ToString.Replace("<>", ControlChars.NewLine))
+                    KIKAKU = CsvField(meisaiRows(j).Item("KIKAKU").ToString.Replace("<>", ControlChars.NewLine))
                     TANI = meisaiRows(j).Item("TANI").ToString
                     SURYOStr = PTS.CKanmaDEC(meisaiRows(j).Item("SURYO").ToString, Dsuryo, Me._SURYOKETA, PTSClass2005.PTSClass.MARUME.ROUNDDOWN)
                     TANKAStr = PTS.CKanmaDEC(meisaiRows(j).Item("VIEWTANKA").ToString, DTANKA, Me._TANKAKETA, PTSClass2005.PTSClass.MARUME.ROUNDDOWN)
@@ -487,10 +494,9 @@ Partial Public Class frmPrtDialog
                     ' amount and adds nothing to the subtotal.
                     If IsNumeric(SURYOStr) And IsNumeric(TANKAStr) Then
                         arr.Add(HINMEI & "," & KIKAKU & "," & Chr(34) & SURYOStr & Chr(34) & "," & Chr(34) & TANKAStr & Chr(34) & "," & Chr(34) & PTS.CKanmaDEC(SURYOStr, TANKAStr, PTSClass2005.PTSClass.MARUMEKETA.SHOSU1, PTSClass2005.PTSClass.MARUME.ROUNDDOWN) & Chr(34) & "," & Memo)
-                        ' CInt rounds the running subtotal and each line amount to whole numbers,
-                        ' with halves going to even, so a line of 12.5 adds 12 and one of 13.5
-                        ' adds 14. A total above the Integer range throws OverflowException.
-                        dKingaku = CInt(dKingaku) + CInt(PTS.CKanmaDEC(SURYOStr, TANKAStr, PTSClass2005.PTSClass.MARUMEKETA.SHOSU1, PTSClass2005.PTSClass.MARUME.ROUNDDOWN))
+                        ' Each line amount is rounded to a whole number, with halves going to
+                        ' even, so a line of 12.5 adds 12 and one of 13.5 adds 14.
+                        dKingaku = dKingaku + Math.Round(CDec(PTS.CKanmaDEC(SURYOStr, TANKAStr, PTSClass2005.PTSClass.MARUMEKETA.SHOSU1, PTSClass2005.PTSClass.MARUME.ROUNDDOWN)))
 
                     Else
                         arr.Add(HINMEI & "," & KIKAKU & "," & Chr(34) & SURYOStr & Chr(34) & "," & Chr(34) & TANKAStr & Chr(34) & ",-----," & Memo)
@@ -504,7 +510,7 @@ Partial Public Class frmPrtDialog
 
                 ' A BETU subtotal is printed in parentheses and is left out of the grand total.
                 If MODE = "BETU" Then
-                    arr.Add(NAMAE & ",合 計(別紙扱い),( " & Chr(34) & Chr(34) & PTS.CKanmaI(dKingaku) & Chr(34) & Chr(34) & " )")
+                    arr.Add(NAMAE & ",合 計(別紙扱い)," & Chr(34) & "( " & PTS.CKanmaI(dKingaku) & " )" & Chr(34))
                 Else
                     arr.Add(NAMAE & ",合 計," & Chr(34) & PTS.CKanmaI(dKingaku) & Chr(34))
                     TotalKingakuCount = TotalKingakuCount + dKingaku
@@ -533,6 +539,8 @@ Partial Public Class frmPrtDialog
                 Next
             Catch ex As Exception
                 PTS.ShowMsg(PTSClass2005.PTSClass.MsgType.ErrMsg, "ファイル処理エラーです。" & ex.ToString, "エラー", "", "")
+                Me.Cursor = Cursors.Default
+                Exit Sub
             Finally
                 ' Closing in Finally releases the file even if a write fails. Lines already
                 ' written stay in the file.
