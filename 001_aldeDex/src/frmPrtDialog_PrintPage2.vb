@@ -87,7 +87,9 @@ Partial Public Class frmPrtDialog
                 Case "LINE"
                     ' For LINE rows, the colW and colH values are the end point of the line,
                     ' not a size.
-                    e.Graphics.DrawLine(New Pen(Color.Black, 0.5), X, Y, TmpI, H)
+                    Using pn As New Pen(Color.Black, 0.5)
+                        e.Graphics.DrawLine(pn, X, Y, TmpI, H)
+                    End Using
                 Case Else
                     ' The length test keeps Substring(0, 3) from throwing on texts shorter
                     ' than three characters.
@@ -95,7 +97,9 @@ Partial Public Class frmPrtDialog
                         If tmpD.Substring(0, 3) = "IMG" Then
                             ' Image entries have the form IMG/path, and the part after the
                             ' first slash is loaded as the file.
-                            e.Graphics.DrawImage(Image.FromFile(tmpD.Split("/").GetValue(1)), X, Y, TmpI, H)
+                            Using img As Image = Image.FromFile(tmpD.Split("/").GetValue(1))
+                                e.Graphics.DrawImage(img, X, Y, TmpI, H)
+                            End Using
                         Else
                             PrintString(e, tmpD, DrSY, DrS, X, Y, TmpI, H, Sz, DrFStyle, False, "ＭＳ Ｐ明朝")
                         End If
