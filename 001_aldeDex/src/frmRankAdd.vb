@@ -171,6 +171,7 @@ Public Class frmRankAdd
     End Sub
 
     Private Sub ListBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox2.SelectedIndexChanged
+        If ListBox2.SelectedItem Is Nothing Then Exit Sub
         txtRankID.Text = ListBox2.SelectedItem.ToString.Split(CType(":", Char)).GetValue(0)
         txtRName.Text = ListBox2.SelectedItem.ToString.Split(CType(":", Char)).GetValue(1)
         txtK.Text = ListBox2.SelectedItem.ToString.Split(CType(":", Char)).GetValue(2)
