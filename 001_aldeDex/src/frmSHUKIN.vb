@@ -105,7 +105,7 @@ Public Class frmSHUKIN
         End If
         _bkSYM = _SYM
         _bkEYM = _EYM
-        Dim TDATE As Date = dtpSTART.Value
+        Dim TDATE As Date = New Date(dtpSTART.Value.Year, dtpSTART.Value.Month, 1)
         _dtNIPPO.Clear()
         _dtNIPPO.Columns.Clear()
         Do While TDATE.ToString("yyyyMM") <= dtpEND.Value.ToString("yyyyMM")
@@ -234,10 +234,10 @@ Public Class frmSHUKIN
                 End If
                 TGAWA = YMD
             ElseIf rbKENMEI.Checked = True Then
-                ' With a property chosen, only rows whose "(ID-EDA)name" label contains the ID
-                ' text are kept. With none chosen, all properties are totalled.
+                ' With a property chosen, only rows whose ID and branch number equal the chosen
+                ' ones are kept. With none chosen, all properties are totalled.
                 If txtKENMEIID.Text <> "" Then
-                    If TKENMEI.IndexOf(txtKENMEIID.Text) >= 0 Then
+                    If KENMEIID = txtKENMEIID.Text AndAlso KENMEIEDA = txtEDA.Text Then
                     Else
                         Continue For
                     End If
@@ -508,12 +508,14 @@ Public Class frmSHUKIN
 
         If File.Exists(LDFILE) = False Then
             PTS.ShowMsg(MsgType.ERR, "出勤リスト印刷用情報ファイルが見つかりません。", "印刷エラー", "", "")
+            e.Cancel = True
             Exit Sub
         End If
         dtFILE.Clear()
         dtFILE = LoadFile(LDFILE)
         If dtFILE.Rows.Count = 0 Then
             PTS.ShowMsg(MsgType.ERR, "出勤リスト印刷用情報ファイルががこわれています。", "印刷エラー", "", "")
+            e.Cancel = True
             Exit Sub
         End If
     End Sub
@@ -569,13 +571,17 @@ Public Class frmSHUKIN
             Select Case MOJI
                 ' For LINE rows, W and H are the end point of the line, not a size.
                 Case "LINE"
-                    e.Graphics.DrawLine(New Pen(System.Drawing.Color.Black, 0.5), X, Y, W, H)
+                    Using LPEN As New Pen(System.Drawing.Color.Black, 0.5)
+                        e.Graphics.DrawLine(LPEN, X, Y, W, H)
+                    End Using
                 Case Else
                     ' The length test guards Substring(0, 3), and AndAlso skips it for shorter
                     ' text. An "IMG/..." row draws the file named after the first slash, scaled
                     ' into the W x H box.
                     If MOJI.Length > 2 AndAlso MOJI.Substring(0, 3) = "IMG" Then
-                        e.Graphics.DrawImage(Image.FromFile(MOJI.Split("/").GetValue(1)), X, Y, W, H)
+                        Using IMG As Image = Image.FromFile(MOJI.Split("/").GetValue(1))
+                            e.Graphics.DrawImage(IMG, X, Y, W, H)
+                        End Using
                     Else
                         PrintString(e, MOJI, PY, PX, X, Y, W, H, FSIZE, FSTYLE, False, "ＭＳ Ｐ明朝")
                     End If
