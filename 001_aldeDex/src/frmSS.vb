@@ -42,6 +42,7 @@ Public Class frmSS
     ''' </summary>
     Private Sub frmSS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         txtNAME.Text = _pStrExpr
+        txtKIKAKU.Text = _pstrKIKAKU
         Button1.PerformClick()
     End Sub
 
@@ -54,6 +55,7 @@ Public Class frmSS
                 ' Column names here must match the grid column names set in Button1_Click.
                 Case "SEL"
                     'プログラムカナマスタ等へカーソル項目を転送する
+                    dtRET.Rows.Clear()
                     dtRET.Columns.Clear()
                     dtRET.Columns.Add("IID")
                     dtRET.Columns.Add("NAMAE")
@@ -202,7 +204,7 @@ Public Class frmSS
                             True, True, strNames, _
                             False, False, True)
         Catch ex As Exception
-
+            PTS.ShowMsg(PTSClass.MsgType.ERR_MSG, ex.Message, "検索処理エラー", "", "")
         End Try
     End Sub
 End Class
