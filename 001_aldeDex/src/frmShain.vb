@@ -124,7 +124,10 @@ Public Class frmShain
         txtKINKYU.Text = ""
         txtMENKYO.Text = ""
         txtFile.Text = ""
-        cmbRoumu.SelectedIndex = 0
+        If cmbRoumu.Items.Count > 0 Then cmbRoumu.SelectedIndex = 0
+        txtPASS.Text = ""
+        chkMaster.Checked = True
+        chkData.Checked = True
         lblAUTONO.Text = ""
     End Sub
     Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
@@ -273,19 +276,19 @@ Public Class frmShain
 
             Dim buf As String = ""
             Dim ROUMUCD As String = ""
-            If cmbRoumu.SelectedIndex < 0 Then
-                buf = cmbRoumu.Items(0).ToString
-            Else
+            If cmbRoumu.SelectedIndex >= 0 Then
                 buf = cmbRoumu.SelectedItem.ToString
+            ElseIf cmbRoumu.Items.Count > 0 Then
+                buf = cmbRoumu.Items(0).ToString
             End If
-            ROUMUCD = buf.Split("／").GetValue(1)
+            If buf <> "" Then ROUMUCD = buf.Split("／").GetValue(1)
 
             bikou = txtBIKOU.Text.Replace(vbNewLine, "<>")
             tantocd = _TANTOCD
 
             Dim drS() As DataRow
             Dim tantonm As String = ""
-            drS = _dtSHAIN.Select("IID='" & iid & "'")
+            drS = _dtSHAIN.Select("IID='" & iid.Replace("'", "''") & "'")
             If drS.Length > 0 Then
                 AUTONO = drS(0)("AUTONO").ToString
                 tantonm = drS(0)("NAMAE").ToString
