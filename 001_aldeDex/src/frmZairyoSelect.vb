@@ -81,7 +81,7 @@ Public Class frmZairyoSelect
         ' If neither grid has rows, the add form opens with none of the three numbers set.
         If dgLAST.Rows.Count > 0 AndAlso dgLAST.SelectedRows.Count > 0 Then
 
-            frm.BUNRUINO = CStr(dgBUNRUI2.Rows(0).Cells("SID").Value)
+            frm.BUNRUINO = Me.txtBUNRUINO.Text
             frm.ROOTNO = CStr(dgLAST.Rows(dgLAST.SelectedRows(0).Index).Cells("ROOTNO").Value)
             frm.SHOSAINO = ""
 
@@ -383,9 +383,9 @@ Public Class frmZairyoSelect
         If _isDataNew Then
             ret = MessageBox.Show("明細を追加後、リスト送信を行っていません。データを登録せずに、閉じてもよろしいですか？", "フォーム終了確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If ret <> Windows.Forms.DialogResult.Yes Then
-                dtRET.Rows.Clear()
                 Exit Sub
             End If
+            dtRET.Rows.Clear()
         End If
         Me.Close()
     End Sub
