@@ -183,7 +183,7 @@ Partial Module pubModule
 
                     ' Rows with the same NAMAE are merged into one summary line, e.g. two rows
                     ' with 1,000 and 500 give 1,500.
-                    Dim drs() As DataRow = dtSMARY.Select("NAMAE='" & drMITUMORI(i)("NAMAE").ToString & "'")
+                    Dim drs() As DataRow = dtSMARY.Select("NAMAE='" & drMITUMORI(i)("NAMAE").ToString.Replace("'", "''") & "'")
                     If drs.Length = 0 Then
                         drSUMRY = dtSMARY.NewRow
                         drSUMRY("NAMAE") = drMITUMORI(i)("NAMAE").ToString
@@ -225,11 +225,12 @@ Partial Module pubModule
         Dim TantoCD As String = _TANTOCD
         Dim flg As Boolean = False
         ' Only a positive numeric AUTONO marks an update. The row to update is then found by
-        ' TMPNO, not by AUTONO, and the first match wins.
+        ' AUTONO; if none matches, it is added as a new row.
         If IsNumeric(AUTONO) AndAlso CInt(AUTONO) > 0 Then
             flg = True
-            Dim drs() As DataRow = MainDT.Select("TMPNO='" & TMPNO & "'")
+            Dim drs() As DataRow = MainDT.Select("AUTONO='" & CInt(AUTONO) & "'")
             If drs.Length = 0 Then
+                flg = False
                 drWork = MainDT.NewRow
             Else
                 drWork = drs(0)
@@ -374,6 +375,7 @@ Partial Module pubModule
             CHK = "0"
             MODES = dtDATA.Rows(i)("MODES").ToString
             VIEWNAME = dtDATA.Rows(i)("VIEWNAME").ToString
+            KIKAKU = dtDATA.Rows(i)("KIKAKU").ToString
             SETU1 = dtDATA.Rows(i)("SETU1").ToString
             SETU2 = dtDATA.Rows(i)("SETU2").ToString
             SURYO = dtDATA.Rows(i)("SURYO").ToString
