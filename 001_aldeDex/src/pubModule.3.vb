@@ -198,7 +198,7 @@ Partial Module pubModule
                 Case Keys.O
                     RetKana = "お"
                 Case Else
-                    RetKana = e.KeyValue
+                    RetKana = ChrW(e.KeyValue)
             End Select
         End If
         Return RetKana
