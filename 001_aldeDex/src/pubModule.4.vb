@@ -42,7 +42,7 @@ Partial Module pubModule
         If Not dtF Is Nothing Then dtF.Rows.Clear()
 
         Dim DR() As DataRow
-        DR = _dtHOJO.Select(strWHERE & " AND (DELMARK IS NULL OR DELMARK<>'')", "AUTONO")
+        DR = _dtHOJO.Select("(" & strWHERE & ") AND (DELMARK IS NULL OR DELMARK='')", "AUTONO")
         Dim i As Integer
         For i = 0 To DR.Length - 1
             ' Rows are changed in place in the shared _dtHOJO cache before ImportRow copies them,
