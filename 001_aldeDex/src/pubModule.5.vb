@@ -64,7 +64,7 @@ Partial Module pubModule
         Dim GrDR() As DataRow
         ' Top-level items are added first because SetTreeView attaches a child only to a node
         ' already at the top level. A child whose parent is missing is not shown.
-        dr = dtKOUMOKU.Select("OYAID IS NULL OR OYAID ='' AND (DELMARK IS NULL OR DELMARK='')", "VIEWNO")
+        dr = dtKOUMOKU.Select("(OYAID IS NULL OR OYAID ='') AND (DELMARK IS NULL OR DELMARK='')", "VIEWNO")
         SetTreeView(TreeView1, dr)
         '取得分（親子関係を設定する）
         GrDR = dtKOUMOKU.Select("OYAID<>'' AND (DELMARK IS NULL OR DELMARK='')", "VIEWNO")
@@ -372,7 +372,7 @@ Partial Module pubModule
                 For lp As Integer = 0 To Shukei.Length - 1
                     IID = Shukei(lp)
                     '追加項目を取得（追加項目のみDBに次登録）
-                    If (IID.Length = 2) Or ((IID.Substring(0, 2) = "99")) Then
+                    If (IID.Length = 2) OrElse ((IID.Length > 2) AndAlso (IID.Substring(0, 2) = "99")) Then
                         Dim Jyouken As String = ""
                         Jyouken = "IID='" & IID & "'"
                         dr = dtKK.Select(Jyouken & " AND (DELMARK IS NULL OR DELMARK='')")
@@ -399,7 +399,7 @@ Partial Module pubModule
 
                             '同じKID項目を取得
                             For lp2 As Integer = 0 To Shukei.Length - 1
-                                If (IID = (Shukei(lp2)).Substring(0, 2)) And (Shukei(lp2).Length = 4) Then
+                                If (Shukei(lp2).Length = 4) AndAlso (IID = (Shukei(lp2)).Substring(0, 2)) Then
 
                                     Jyouken = "IID='" & Shukei(lp2) & "'"
                                     dr = dtKK.Select(Jyouken & " AND (DELMARK IS NULL OR DELMARK='')")
@@ -682,7 +682,7 @@ Partial Module pubModule
                             ' quantity 1.0 式. Rows of 1,000 and 500 give one row of 1,500 with
                             ' unit price 1,500. A name met only once keeps its own quantity and
                             ' unit price.
-                            dr = ShosaiDT.Select("NAMAE='" & NAMAE & "' AND HOJOMODE<>'M' AND KID='" & DDMM & "'")
+                            dr = ShosaiDT.Select("NAMAE='" & NAMAE.Replace("'", "''") & "' AND HOJOMODE<>'M' AND KID='" & DDMM & "'")
                             If dr.Length > 0 Then
                                 dr(0).BeginEdit()
                                 '明細の合計を求める
