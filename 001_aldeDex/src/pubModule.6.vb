@@ -199,7 +199,7 @@ Partial Module pubModule
 
         ' These rows use the stored price for the mode, with no ratio or labour part, and leave
         ' retRoumu and retSURYO untouched. A mode outside the three cases returns "".
-        If (BUNRUICD.Substring(0, 2) = "90" Or BUNRUICD.Substring(0, 2) = "99") And (ROOT.Substring(0, 2) = "90" Or ROOT.Substring(0, 2) = "99") Then
+        If (BUNRUICD.Substring(0, 2) = "90" Or BUNRUICD.Substring(0, 2) = "99") And (ROOT.StartsWith("90", StringComparison.Ordinal) Or ROOT.StartsWith("99", StringComparison.Ordinal)) Then
             Select Case useHMode
                 Case HOJOMODE.URI
                     retString = PTS.CKanmaDEC(dr("TANKA").ToString(), "", TANKA_KETA, MARUME.ROUND)
@@ -458,7 +458,7 @@ Partial Module pubModule
                         ' Rows of the same KID with the same NAMAE collapse into one output row,
                         ' and its VIEWTANKA is the running sum. Only the first of them sets VIEWNO
                         ' 98000.
-                        drKID = retDT.Select("NAMAE='" & NAMAE & "' AND KID='" & sKid & "'")
+                        drKID = retDT.Select("NAMAE='" & NAMAE.Replace("'", "''") & "' AND KID='" & sKid & "'")
                         If drKID.Length > 0 Then
                             drKID(0)("VIEWTANKA") = CDec(drKID(0)("VIEWTANKA")) + CDec(ViewTankaCalc)
                         Else

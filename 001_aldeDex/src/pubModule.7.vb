@@ -139,7 +139,7 @@ Partial Module pubModule
                 Dim DBROOT As String = drMain(iMcnt).Item("ROOTNO").ToString
                 Dim bKEIHI As Boolean = False
 
-                If (DBBUN.Substring(0, 2) = "90" Or DBBUN.Substring(0, 2) = "99") And (DBROOT.Substring(0, 2) = "90" Or DBROOT.Substring(0, 2) = "99") Then bKEIHI = True
+                If (DBBUN.StartsWith("90", StringComparison.Ordinal) Or DBBUN.StartsWith("99", StringComparison.Ordinal)) And (DBROOT.StartsWith("90", StringComparison.Ordinal) Or DBROOT.StartsWith("99", StringComparison.Ordinal)) Then bKEIHI = True
 
                 If DBROOT = "800" Then
                 Else
