@@ -255,12 +255,14 @@ Partial Module pubModule
             ' are swallowed so closing the form is never blocked.
             SendSTR("BYE" & SEND_ETX)
 
-            If ServerTCP.ClientSession(0).Connected Then
+            If Not ServerTCP.ClientSession(0) Is Nothing AndAlso ServerTCP.ClientSession(0).Connected Then
                 ServerTCP.Disconnect(0, False)
                 ServerTCP.ClientSession(0) = Nothing
             End If
-            If Not LocalTCP Is Nothing AndAlso Not LocalTCP.ClientSession(0) Is Nothing AndAlso LocalTCP.ClientSession(0).Connected Then
+            If Not LocalTCP Is Nothing Then
                 LocalTCP.ListenStop()
+            End If
+            If Not LocalTCP Is Nothing AndAlso Not LocalTCP.ClientSession(0) Is Nothing AndAlso LocalTCP.ClientSession(0).Connected Then
                 LocalTCP.Disconnect(0, False)
             End If
         Catch ex As Exception
@@ -435,7 +437,7 @@ Partial Module pubModule
                         errMes = Rows(0)("SYSMES").ToString
                         recv.Rows.Remove(Rows(0))
                     Else
-                        If sSQL(0) = "SELECT" Then
+                        If sSQL(0) = "SELECT" AndAlso Rows.Length > 0 Then
                             errMes = Rows(0)("SYSMES").ToString
                             recv.Rows.Remove(Rows(0))
                         End If
@@ -543,9 +545,10 @@ TheEnd:
             Else
                 e.Graphics.DrawString(str, myFont, myBrush, r, sf)
             End If
-            myFont.Dispose()
-            myBrush.Dispose()
         End If
+        myFont.Dispose()
+        myBrush.Dispose()
+        sf.Dispose()
 
     End Sub
     Public Sub samplePrt(ByVal e As System.Drawing.Printing.PrintPageEventArgs)
@@ -560,6 +563,7 @@ TheEnd:
         e.Graphics.DrawString("！！サンプルです！！", myFont, myBrush, r, sf)
         myFont.Dispose()
         myBrush.Dispose()
+        sf.Dispose()
     End Sub
 
     ''' <summary>
