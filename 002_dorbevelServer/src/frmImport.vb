@@ -130,9 +130,9 @@ Public Class frmImport
                             Dim AUTONO As String = ""
                             Dim INDATE As String = ""
 
-                            If s2.Length < 16 Then
+                            If s2.Length < 19 Then
                                 System.Diagnostics.Debug.WriteLine(al(irec).ToString)
-                                Exit Try
+                                Continue For
                             End If
 
                             rootno = s2(15).Replace("""", "") & _
@@ -208,7 +208,7 @@ Public Class frmImport
                                 recD = Form1.ADDMemoryDT(sql, jurnal)
                                 If Not jurnal = "OK" Then
                                     PTS.ShowMsg(PTSClass.MsgType.Err, jurnal, "Importエラーです！(Z)", "", "")
-                                    Exit While
+                                    Exit Sub
 
                                 End If
 
