@@ -42,9 +42,18 @@ Module pubModule
     System.Net.Dns.GetHostName())
 
     ''' <summary>
-    ''' Takes whichever address the resolver lists first, with no filtering by address family.
+    ''' Takes the first IPv4 address the resolver lists, or the first address when there is none.
     ''' </summary>
-    Public pubmyIP As String = ipAdd(0).ToString()
+    Public pubmyIP As String = GetIPv4Address(ipAdd)
+
+    Private Function GetIPv4Address(ByVal addrs As System.Net.IPAddress()) As String
+        For Each a As System.Net.IPAddress In addrs
+            If a.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork Then
+                Return a.ToString()
+            End If
+        Next
+        Return addrs(0).ToString()
+    End Function
 
     '============================================================================================================================
     Public AppPath As String = System.Windows.Forms.Application.StartupPath        'アプリケーションパス
