@@ -171,6 +171,7 @@ Public Class frmDownload
 		Dim uflg As Boolean = Me.checkUser2(CType(rkCU.GetValue("UIDesys"), Byte()), Me.loginCheckURL & _PGID)
 		If uflg = False Or _retURL = "" Then
 			MessageBox.Show("Err-01:更新に必要なデータを取得出来ませんでした。", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+			rkCU.Close()
 			Exit Sub
 		End If
 
@@ -180,6 +181,7 @@ Public Class frmDownload
 			isComp = False
 			Dim devURL As String = ""
 			devURL = _retURL
+			Dim dlData(9)() As Byte
 			Dim i As Integer = 0
 			Do
 				If newFile(i) = "" Then
@@ -203,8 +205,7 @@ Public Class frmDownload
 						readStream = wClient.OpenRead(webURL)
 						Reader = New System.IO.BinaryReader(readStream)
 
-						wFS = New System.IO.FileStream(oldFile(i), System.IO.FileMode.Create)
-						wBW = New System.IO.BinaryWriter(wFS)
+						wBW = New System.IO.BinaryWriter(New System.IO.MemoryStream())
 						Dim ReadSize As Long = 0
 
 						'ファイルを40kずつ読み込んでいきながらダウンロードし書き込む
@@ -216,6 +217,8 @@ Public Class frmDownload
 								ReadSize = Me.ProgressBar1.Maximum
 							End If
 						Loop
+						wBW.Flush()
+						dlData(i) = CType(wBW.BaseStream, System.IO.MemoryStream).ToArray()
 						'閉じる
 						If Not wBW Is Nothing Then
 							wBW.Close()
@@ -264,6 +267,13 @@ Public Class frmDownload
 				Me.Refresh()
 				i += 1
 			Loop Until i > 9
+			If retErr = "" Then
+				For j As Integer = 0 To 9
+					If Not dlData(j) Is Nothing Then
+						System.IO.File.WriteAllBytes(oldFile(j), dlData(j))
+					End If
+				Next
+			End If
 			isComp = (retErr = "")
 		Catch ex As System.IO.IOException
 			MessageBox.Show("Err-02:更新に必要なデータを取得出来ませんでした。" & ex.ToString, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
