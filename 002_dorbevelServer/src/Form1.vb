@@ -235,7 +235,7 @@ Public Class Form1
                             '１行目はフィールド名称として格納
                             Me.DBTable.Clear()
                             Me.DBTable.Columns.Clear()
-                            Dim mes1() As String = Split(mes, Chr(7))
+                            Dim mes1() As String = Split(mes, Chr(DATAKUGIRI))
                             For j As Integer = 0 To mes1.Length - 1
                                 If mes1(j).Trim = "AUTONO" Then
                                     Me.DBTable.Columns.Add(mes1(j).Trim, GetType(Integer))
@@ -250,13 +250,13 @@ Public Class Form1
                                 End If
                             Next
                         Else
-                            Dim mes1() As String = Split(mes, Chr(7), 4)
+                            Dim mes1() As String = Split(mes, Chr(DATAKUGIRI), 4)
                             Dim HEAD As String = mes1(1)
                             Dim strAUTONO As String = mes1(0)
                             Dim strFieldList As String = mes1(2)
                             Dim strValueList As String = mes1(3)
                             Dim strField() As String = mes1(2).Split(","c)
-                            Dim strValues() As String = mes1(3).Split(Chr(7))
+                            Dim strValues() As String = mes1(3).Split(Chr(DATAKUGIRI))
 
                             '最適化・構成変更で書き出した行（項目リストなし）は更新済み(U)でも追加データ
                             Select Case If(HEAD = "U" AndAlso strFieldList = "", "I", HEAD)
@@ -388,7 +388,7 @@ Public Class Form1
                         strLine = strCSV(i)
                         If Not strLine.Trim = "" Then
 
-                            Dim strValue() As String = strLine.Split(Chr(7))
+                            Dim strValue() As String = strLine.Split(Chr(DATAKUGIRI))
 
                             dr = dtINDEX.NewRow
                             If Not dr.Item(0) = "D" Then
@@ -1224,7 +1224,7 @@ ExitMes:
                         For i = 0 To strTarget.Length - 1
                             dr.Item(strTarget(i).Trim) = strValues(i)
                             strField = strField & strTarget(i).Trim & ","
-                            strValue = strValue & strValues(i) & Chr(7)
+                            strValue = strValue & strValues(i) & Chr(DATAKUGIRI)
                         Next
                         dr.Item("INDATE") = Now.ToString
                         strField = strField & "INDATE"
@@ -1291,7 +1291,7 @@ ExitMes:
                             For j As Integer = 0 To strSource.Length - 1
                                 dr(i).Item(strTarget(j).Trim) = strSource(j)
                                 strField = strField & strTarget(j).Trim & ","
-                                strValue = strValue & strSource(j) & Chr(7)
+                                strValue = strValue & strSource(j) & Chr(DATAKUGIRI)
                             Next
                             dr(i).Item("UDATE") = Now.ToString
                             strField = strField & "UDATE"
@@ -1474,7 +1474,7 @@ ERREND:
         If isJurnalExec = True Then Return True
         isJurnalExec = True
         Dim strExecMode As String = "ADDNG"
-        Dim sendData() As Byte = {8, 0, 3, 2}
+        Dim sendData() As Byte = {GYOKUGIRI1, GYOKUGIRI2, GYOKUGIRI3, GYOKUGIRI4}
 
         Try
             'テーブルごとにジャーナルを出力
@@ -1497,11 +1497,11 @@ ERREND:
                         Select Case strExecMode2
                             Case "INSERTIDX", "DELETEIDX"
                                 tableName = DBTable(t).IndexFileName
-                                strData = strAUTONO & Chr(7) & strExecMode2.Substring(0, 1) & Chr(7) & strFIELD & Chr(7) & strVALUES
+                                strData = strAUTONO & Chr(DATAKUGIRI) & strExecMode2.Substring(0, 1) & Chr(DATAKUGIRI) & strFIELD & Chr(DATAKUGIRI) & strVALUES
 
                             Case "UPDATE", "DELETE"
                                 tableName = DBTable(t).FileName
-                                strData = strAUTONO & Chr(7) & strExecMode2.Substring(0, 1) & Chr(7) & strFIELD & Chr(7) & strVALUES
+                                strData = strAUTONO & Chr(DATAKUGIRI) & strExecMode2.Substring(0, 1) & Chr(DATAKUGIRI) & strFIELD & Chr(DATAKUGIRI) & strVALUES
 
 
                             Case Else
@@ -1519,19 +1519,19 @@ ERREND:
                                     For sf As Integer = 0 To strFIELD.Split(","c).Length - 1
                                         If dctemp2 = strFIELD.Split(","c).GetValue(sf).ToString Then
 
-                                            strFIDLIST &= strVALUES.Split(Chr(7)).GetValue(sf) & Chr(7)
+                                            strFIDLIST &= strVALUES.Split(Chr(DATAKUGIRI)).GetValue(sf) & Chr(DATAKUGIRI)
                                             isDupe1 = True
                                             Exit For
 
                                         End If
                                     Next
                                     If isDupe1 = False Then
-                                        strFIDLIST = strFIDLIST & Chr(7)
+                                        strFIDLIST = strFIDLIST & Chr(DATAKUGIRI)
                                     End If
 
 
                                 Next
-                                strData = strAUTONO & Chr(7) & strExecMode2.Substring(0, 1) & Chr(7) & Chr(7) & strFIDLIST
+                                strData = strAUTONO & Chr(DATAKUGIRI) & strExecMode2.Substring(0, 1) & Chr(DATAKUGIRI) & Chr(DATAKUGIRI) & strFIDLIST
                         End Select
 
                         'ジャーナルを実行ファイルへ出力処理
@@ -1663,7 +1663,7 @@ ERREND:
                 sysMes = "ERR010:すでに同名のテーブルが存在します。同名のテーブルを削除後実行してください。"
             Else
                 columnName = "AUTONO,DATATYPE," & columnName.Trim & dContorl
-                columnName = columnName.Replace(",", Chr(7))
+                columnName = columnName.Replace(",", Chr(DATAKUGIRI))
                 SaveFile(FPath, columnName)
                 sysMes = "OK"
                 DataReload(tableName)
@@ -1780,15 +1780,15 @@ ExitMes:
             End If
             strOutput = ""
             For i = 0 To dginfo.Columns.Count - 1
-                strOutput = strOutput & dginfo.Columns(i).ColumnName & Chr(7)
+                strOutput = strOutput & dginfo.Columns(i).ColumnName & Chr(DATAKUGIRI)
             Next
             SaveFile(FPath, strOutput)
             strOutput = ""
             For r As Integer = 0 To dginfo.Rows.Count - 1
                 strOutput = ""
                 For i = 0 To dginfo.Columns.Count - 1
-                    strOutput = strOutput & dginfo.Rows(r).Item(dginfo.Columns(i).ColumnName).ToString & Chr(7)
-                    If i = 1 Then strOutput = strOutput & Chr(7)
+                    strOutput = strOutput & dginfo.Rows(r).Item(dginfo.Columns(i).ColumnName).ToString & Chr(DATAKUGIRI)
+                    If i = 1 Then strOutput = strOutput & Chr(DATAKUGIRI)
                 Next
 
                 SaveFile(FPath, strOutput)
@@ -1866,7 +1866,7 @@ OPTEXIT:
             IO.File.Move(FPath, FPath & ".tmp")
             For i = 0 To Me.DBTable(id).DBTable.Columns.Count - 1
                 strRet = strRet & DBTable(id).DBTable.Columns(i).ColumnName
-                If i < Me.DBTable(id).DBTable.Columns.Count - 1 Then strRet = strRet & Chr(7)
+                If i < Me.DBTable(id).DBTable.Columns.Count - 1 Then strRet = strRet & Chr(DATAKUGIRI)
             Next
             SaveFile(FPath, strRet)
             strRet = ""
@@ -1877,8 +1877,8 @@ OPTEXIT:
             For r As Integer = 0 To DBTable(id).DBTable.Rows.Count - 1
                 strdata = ""
                 For i = 0 To DBTable(id).DBTable.Columns.Count - 1
-                    strdata = strdata & Me.DBTable(id).DBTable.Rows(r).Item(DBTable(id).DBTable.Columns(i).ColumnName).ToString & Chr(7)
-                    If i = 1 Then strdata = strdata & Chr(7)
+                    strdata = strdata & Me.DBTable(id).DBTable.Rows(r).Item(DBTable(id).DBTable.Columns(i).ColumnName).ToString & Chr(DATAKUGIRI)
+                    If i = 1 Then strdata = strdata & Chr(DATAKUGIRI)
                 Next
                 SaveFile(FPath, strdata)
             Next
