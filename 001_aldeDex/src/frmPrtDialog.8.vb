@@ -222,11 +222,11 @@ Partial Public Class frmPrtDialog
                 _ExcelApp.Selection.Copy()
                 Page_No = Page_No + 1                               'ページ番号歩進
                 ' & binds looser than +, so i = 2 gives "A53", the top of the third frame.
-                Range1 = "A" & (26 * i) + 1                         '貼り付け先の基点を計算
+                Range1 = "A" & (RowADD * i) + 1                         '貼り付け先の基点を計算
                 _ExcelApp.Range(Range1).Select()                                'コピー域のスタート設定
                 _ExcelApp.ActiveSheet.Paste()                       '貼り付け
                 'ページＮｏ
-                Call Font_making("No.(" & _KENMEIID & "-" & _EDA & "__" & Page_No & ")", "ＭＳ Ｐ明朝", 11, (26 * i) + 1, 6, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+                Call Font_making("No.(" & _KENMEIID & "-" & _EDA & "__" & Page_No & ")", "ＭＳ Ｐ明朝", 11, (RowADD * i) + 1, 6, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
             Next
         End If
         '-------------------------------------------------------------------------------
@@ -280,7 +280,7 @@ Partial Public Class frmPrtDialog
                 ' Moves to the next 26-row frame. With NowPage 1 and StartRow 3 the next line goes
                 ' to row 29, the third row of page 2, as row 3 is on page 1. This wrap is repeated
                 ' after every line advance below and the copies must stay identical.
-                cc_ab = 26 * NowPage + StartRow
+                cc_ab = RowADD * NowPage + StartRow
                 NowPage = NowPage + 1
             End If
             '-------------------------------------------------------------------------------
@@ -315,7 +315,7 @@ Partial Public Class frmPrtDialog
                 cc_ac = cc_ac + 1
                 If cc_ac >= 22 Then
                     cc_ac = StartRow - 1
-                    cc_ab = 26 * NowPage + StartRow
+                    cc_ab = RowADD * NowPage + StartRow
                     NowPage = NowPage + 1
                 End If
                 '-------------------------------------------------------------------------------
@@ -365,7 +365,7 @@ Partial Public Class frmPrtDialog
                 cc_ab = cc_ab + 1
                 If cc_ac >= 22 Then
                     cc_ac = StartRow - 1
-                    cc_ab = 26 * NowPage + StartRow
+                    cc_ab = RowADD * NowPage + StartRow
                     NowPage = NowPage + 1
                 End If
                 '-----------------------------------
@@ -393,7 +393,7 @@ Partial Public Class frmPrtDialog
         'ページ数チェック
         If cc_ac >= 22 Then
             cc_ac = StartRow - 1
-            cc_ab = 26 * NowPage + StartRow
+            cc_ab = RowADD * NowPage + StartRow
             NowPage = NowPage + 1
         End If
 
