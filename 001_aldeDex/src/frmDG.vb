@@ -104,7 +104,7 @@ Public Class frmDG
 
     Public Sub CallRefresh()
         ' Uses the stored mode, rounding and view settings. Set these properties before calling.
-        Call SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, dtMain, _KID, dgMITU, Nothing, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, False, _AllView)
+        Call SetDG_MITUMORI(_KENMEIID, _KENMEIEDA, dtMain, _KID, dgMITU, Nothing, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, False, _AllView)
     End Sub
 
     Private Sub btnADD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnADD.Click

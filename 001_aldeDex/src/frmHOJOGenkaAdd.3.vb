@@ -511,9 +511,9 @@ Partial Public Class frmHOJOGenkaAdd
         End If
         ' lbl1 applies only the txtH1 factor, lbl2 adds the txtH2 factor, and lbl3 adds labour and
         ' the txtH3 factor. lblFUKUGO mirrors lbl3.
-        lbl1.Text = PTS.CKanmaDEC(GetCalTanka2(NukiGougits, 0, 1, Burden, 1), "", _KETA_S3, PTSClass2005.PTSClass.MARUME.F)
-        lbl2.Text = PTS.CKanmaDEC(GetCalTanka2(NukiGougits, 0, 1, Burden, FUKUGO), "", _KETA_S3, PTSClass2005.PTSClass.MARUME.F)
-        lbl3.Text = PTS.CKanmaDEC(GetCalTanka2(NukiGougits, ROUMU, Morimoris, Burden, FUKUGO), "", _KETA_S3, PTSClass2005.PTSClass.MARUME.F)
+        lbl1.Text = PTS.CKanmaDEC(GetCalTanka(NukiGougits, 0, 1, Burden, 1), "", _KETA_S3, PTSClass2005.PTSClass.MARUME.F)
+        lbl2.Text = PTS.CKanmaDEC(GetCalTanka(NukiGougits, 0, 1, Burden, FUKUGO), "", _KETA_S3, PTSClass2005.PTSClass.MARUME.F)
+        lbl3.Text = PTS.CKanmaDEC(GetCalTanka(NukiGougits, ROUMU, Morimoris, Burden, FUKUGO), "", _KETA_S3, PTSClass2005.PTSClass.MARUME.F)
         lblFUKUGO.Text = lbl3.Text
     End Sub
 

@@ -254,7 +254,7 @@ Partial Public Class frmMITUMORI2
                 _dtROUMUHI.Rows.Clear()
                 _dtTUIKA.Rows.Clear()
 
-                Call GetHojoData0525()
+                Call GetHojoData()
 
                 Get_HOJOfromMITUMORI(_dtMain, tmpno, _dtROUMUHI, _dtTUIKA, _dtFUKUGO)
                 setHojoDT_DG()
@@ -275,7 +275,7 @@ Partial Public Class frmMITUMORI2
                 Next
                 ' Runs only after every input above has been filled, so the totals come from the
                 ' loaded line.
-                Call CalAll_0502()
+                Call CalAll()
                 txtSURYO.Focus()
                 txtSURYO.SelectAll()
                 lblAUTONO.Text = Autono

@@ -296,7 +296,7 @@ Partial Public Class frmMITUMORI2
 
 
         _dtMain = BindMitumori(_KENMEIID, _KENMEIEDA, _KGID, Nothing, Nothing, False)
-        SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, _dtMain, _KGID, dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, CheckBox3.Checked)
+        SetDG_MITUMORI(_KENMEIID, _KENMEIEDA, _dtMain, _KGID, dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, CheckBox3.Checked)
         calTotal()
 
     End Sub
@@ -371,7 +371,7 @@ Partial Public Class frmMITUMORI2
 
             _dtMain = BindMitumori(_KENMEIID, _KENMEIEDA, _KGID, JUNJO, _dtMain, False)
 
-            SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, _dtMain, _KGID, dgMITU, DGHLISTALL, JUNJO, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, CheckBox3.Checked)
+            SetDG_MITUMORI(_KENMEIID, _KENMEIEDA, _dtMain, _KGID, dgMITU, DGHLISTALL, JUNJO, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, CheckBox3.Checked)
             calTotal()
 
             ' The grid is rebuilt in JUNJO order, so the moved row now sits at selRow.
@@ -469,7 +469,7 @@ Partial Public Class frmMITUMORI2
                 lblBUNRUICD.Text = _BUNRUI
                 lblTANKA.Text = dt.Rows(0)("TANKA").ToString()
                 ' Recalculate only after all fields have been filled from the master.
-                CalAll_0502()
+                CalAll()
 
                 callBesshi(_ROOTNO)
 
@@ -836,7 +836,7 @@ Partial Public Class frmMITUMORI2
 
             _dtMain = BindMitumori(_KENMEIID, _KENMEIEDA, _KGID, Nothing, Nothing, False)
 
-            SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, _dtMain, _KGID, dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, CheckBox3.Checked)
+            SetDG_MITUMORI(_KENMEIID, _KENMEIEDA, _dtMain, _KGID, dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, CheckBox3.Checked)
             calTotal()
 
 

@@ -214,7 +214,7 @@ Partial Public Class frmMITUMORI2
     ''' selections take priority, and the labels filled by the master lookup are used as the
     ''' fallback.
     ''' </summary>
-    Private Function GetHojoData0525() As Boolean
+    Private Function GetHojoData() As Boolean
 
         Dim EDANO As String
         Dim ROOTNO As String
@@ -408,12 +408,12 @@ Partial Public Class frmMITUMORI2
 
             ' The order matters. Side tables are loaded, then bound to their grids, then
             ' everything is recalculated, and only then does focus move to quantity.
-            GetHojoData0525()
+            GetHojoData()
 
             setHojoDT_DG()
 
 
-            CalAll_0502()
+            CalAll()
 
             txtSURYO.Focus()
             txtSURYO.SelectAll()
@@ -524,7 +524,7 @@ Partial Public Class frmMITUMORI2
         End If
         _isCalOK = True
 
-        CalAll_0502()
+        CalAll()
 
 
     End Sub
@@ -667,9 +667,9 @@ Partial Public Class frmMITUMORI2
 
         ' lbl1 applies only the txtH1 factor, lbl2 adds txtH2, and lbl3 adds labour with the txtH3
         ' surcharge.
-        lbl1.Text = PTS.CKanmaDEC(GetCalTanka2(KF, 0, 1, RS, 1), , _TANKAKETA)
-        lbl2.Text = PTS.CKanmaDEC(GetCalTanka2(KF, 0, 1, RS, RZ), , _TANKAKETA)
-        lbl3.Text = PTS.CKanmaDEC(GetCalTanka2(KF, RK, CType(RG, Decimal), RS, RZ), , _TANKAKETA)
+        lbl1.Text = PTS.CKanmaDEC(GetCalTanka(KF, 0, 1, RS, 1), , _TANKAKETA)
+        lbl2.Text = PTS.CKanmaDEC(GetCalTanka(KF, 0, 1, RS, RZ), , _TANKAKETA)
+        lbl3.Text = PTS.CKanmaDEC(GetCalTanka(KF, RK, RG, RS, RZ), , _TANKAKETA)
         ' The final composite price is lbl3 rounded with the zero-digit setting.
         lblFUKUGOT.Text = PTS.CKanmaDEC(lbl3.Text, , PTSClass2005.PTSClass.MARUMEKETA.ZERO)
         lblFUKUGO.Text = lblFUKUGOT.Text
@@ -683,7 +683,7 @@ Partial Public Class frmMITUMORI2
         End If
         _isCalOK = True
 
-        CalAll_0502()
+        CalAll()
 
     End Sub
     Private Sub txtKINGAKU_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtKINGAKU.TextChanged

@@ -97,7 +97,7 @@ Partial Public Class frmMITUMORI2
 
             dr(0).EndEdit()
 
-            SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, _dtMain, KGID, dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, False)
+            SetDG_MITUMORI(_KENMEIID, _KENMEIEDA, _dtMain, KGID, dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, False)
             Call calTotal()
 
         End If
@@ -339,7 +339,7 @@ Partial Public Class frmMITUMORI2
             KID = ComboBox1.SelectedItem.ToString.Split(":"c).GetValue(0)
         End If
 
-        SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, _dtMain, KID, dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, False)
+        SetDG_MITUMORI(_KENMEIID, _KENMEIEDA, _dtMain, KID, dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, False)
         Call calTotal()
     End Sub
 
@@ -353,11 +353,11 @@ Partial Public Class frmMITUMORI2
             KID = ComboBox1.SelectedItem.ToString.Split(":"c).GetValue(0)
         End If
         If CheckBox3.Checked = True Then
-            SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, _dtMain, KID, dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, True)
+            SetDG_MITUMORI(_KENMEIID, _KENMEIEDA, _dtMain, KID, dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, True)
         Else
 
 
-            SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, _dtMain, KID, dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, False)
+            SetDG_MITUMORI(_KENMEIID, _KENMEIEDA, _dtMain, KID, dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, False)
 
         End If
 
@@ -415,7 +415,7 @@ Partial Public Class frmMITUMORI2
 
         End If
     End Sub
-    Private Sub CalAll_0502()
+    Private Sub CalAll()
         If txtKINGAKU.Text = "" Then txtKINGAKU.Text = "0"
         lblTTANKA.Text = txtKINGAKU.Text
         CalRoumuShori(-1)
@@ -556,7 +556,7 @@ Partial Public Class frmMITUMORI2
                 lblROOTNO.Text = rNO
                 lblBUNRUICD.Text = rCD
                 lblTANKA.Text = dt.Rows(0)("TANKA").ToString
-                CalAll_0502()
+                CalAll()
                 callBesshi(rNO)
             End If
 

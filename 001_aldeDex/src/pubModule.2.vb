@@ -10,7 +10,7 @@ Imports PTSClass2005
 
 Partial Module pubModule
 
-    Public Sub SetDG_MITUMORI_0506(ByVal KENMEIID As String, ByVal KENMEIEDA As String, ByVal MainDT As DataTable, _
+    Public Sub SetDG_MITUMORI(ByVal KENMEIID As String, ByVal KENMEIEDA As String, ByVal MainDT As DataTable, _
                               ByVal KID As String, ByVal DG As DataGridView, ByVal sDG As DataGridView, _
                               ByVal JUNJO As ArrayList, ByVal sMode As sMode, ByVal hMode As HOJOMODE, ByVal SURYOKETA As PTSClass.MARUMEKETA, ByVal TANKAKETA As PTSClass.MARUMEKETA, Optional ByVal isSELUSE As Boolean = True, Optional AllView As Boolean = False)
         Dim i As Integer

@@ -226,7 +226,7 @@ Partial Module pubModule
         Finally
         End Try
     End Sub
-    Public Function GetCalTanka2(ByVal TANKA As Decimal, ByVal ROUMU As Decimal, ByVal SURYOR As Decimal, ByVal FUZOKUR As Decimal, ByVal ZATUZAIR As Decimal) As Decimal
+    Public Function GetCalTanka(ByVal TANKA As Decimal, ByVal ROUMU As Decimal, ByVal SURYOR As Decimal, ByVal FUZOKUR As Decimal, ByVal ZATUZAIR As Decimal) As Decimal
         Dim SURYO As Decimal = 0
         Dim ZATSUHI As Decimal = 0
         Dim ZATSUZAI As Decimal = 0

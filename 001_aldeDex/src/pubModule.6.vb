@@ -262,7 +262,7 @@ Partial Module pubModule
                 SURYO = "0.0"
             Else
                 If useMode = sMode.FUKUGO Then
-                    CalTanka = GetCalTanka2(CDec(TANKA2), iROU, CDec(H3), CDec(H1), CDec(H2))
+                    CalTanka = GetCalTanka(CDec(TANKA2), iROU, CDec(H3), CDec(H1), CDec(H2))
                     ' FUKUGO rounds with MARUMEKETA.ROUND instead of TANKA_KETA.
                     retString = PTS.CKanmaDEC(CalTanka, gentanka_r, MARUMEKETA.ROUND, MARUME.ROUND)
                 Else
