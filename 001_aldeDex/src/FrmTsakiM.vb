@@ -409,7 +409,7 @@ Public Class FrmTsakiM
         End If
     End Sub
 
-    Private Sub CustomTextBox1_KanaCommitted(ByVal e As KanaEventArgs) Handles txtName.KanaCommitted
+    Private Sub txtName_KanaCommitted(ByVal e As KanaEventArgs) Handles txtName.KanaCommitted
         If e.Cancel Then
             txtFURIGANA.Text = String.Empty
         Else

@@ -362,7 +362,7 @@ Public Class MDIMain
 
     End Sub
 
-    Private Sub ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ttMITUMORI.Click
+    Private Sub ttMITUMORI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ttMITUMORI.Click
         Dim frm As frmMITUMORI2
 
         If _Kenmei_lock = False Then
@@ -419,7 +419,7 @@ Public Class MDIMain
         frm.Dispose()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ttKAKERITSU.Click
+    Private Sub ttKAKERITSU_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ttKAKERITSU.Click
         Dim frm As frmKakeritsu
         If _Kenmei_lock = False Then
             Dim f2 As New frmSelectKenmei
@@ -573,10 +573,10 @@ Public Class MDIMain
     Private Sub ToolStripButton1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.MouseLeave
         ToolStripButton1.Image = My.Resources.Resource1.lblBtn2
     End Sub
-    Private Sub ToolBtnShiharai_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBtnIchiran.MouseEnter
+    Private Sub ToolBtnIchiran_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBtnIchiran.MouseEnter
         ToolBtnIchiran.Image = My.Resources.Resource1.lblBtn1
     End Sub
-    Private Sub ToolBtnShiharai_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBtnIchiran.MouseLeave
+    Private Sub ToolBtnIchiran_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBtnIchiran.MouseLeave
         ToolBtnIchiran.Image = My.Resources.Resource1.lblBtn2
     End Sub
 

@@ -378,7 +378,7 @@ Public Class frmGAICHU_NIPPO
 
     End Sub
 
-    Private Sub cmbShain_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbGAICHU.SelectedIndexChanged
+    Private Sub cmbGAICHU_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbGAICHU.SelectedIndexChanged
         If cmbGAICHU.SelectedIndex < 0 Then
             Exit Sub
         End If

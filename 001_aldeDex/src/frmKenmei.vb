@@ -858,7 +858,7 @@ Public Class frmKenmei
 
     End Sub
 
-    Private Sub CustomTextBox1_KanaCommitted(ByVal e As aldeDex.KanaEventArgs) Handles txtNAME.KanaCommitted
+    Private Sub txtNAME_KanaCommitted(ByVal e As aldeDex.KanaEventArgs) Handles txtNAME.KanaCommitted
 
         If e.Cancel Then
             ' Discard the entire kana string composed thus far since we were supposed to

@@ -574,7 +574,7 @@ Partial Public Class frmMITUMORI2
         frm.Dispose()
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDEL.Click
+    Private Sub btnDEL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDEL.Click
         Try
             ' An empty lblAUTONO means no grid line has been loaded into the controls.
             If lblAUTONO.Text = "" Then

@@ -511,7 +511,7 @@ Partial Public Class frmMITUMORI2
         Next
     End Sub
 
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExpr.Click
+    Private Sub btnExpr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExpr.Click
         Dim strExpr As String = ""
 
         Dim dt As DataTable

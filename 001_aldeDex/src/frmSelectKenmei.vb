@@ -152,7 +152,7 @@ Public Class frmSelectKenmei
         End If
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLock.CheckedChanged
+    Private Sub chkLock_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLock.CheckedChanged
         ' When checked, the selected item goes into the main window's title. When unchecked, the
         ' plain title comes back.
         _Kenmei_lock = chkLock.Checked

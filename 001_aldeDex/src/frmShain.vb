@@ -404,7 +404,7 @@ Public Class frmShain
     End Sub
 
 
-    Private Sub CustomTextBox1_KanaCommitted(ByVal e As KanaEventArgs) Handles txtNAME.KanaCommitted
+    Private Sub txtNAME_KanaCommitted(ByVal e As KanaEventArgs) Handles txtNAME.KanaCommitted
         If e.Cancel Then
             txtFURIGANA.Text = String.Empty
         Else

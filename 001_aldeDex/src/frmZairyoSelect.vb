@@ -74,7 +74,7 @@ Public Class frmZairyoSelect
 
 
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSHOSAI.Click
+    Private Sub btnSHOSAI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSHOSAI.Click
 
         Dim frm As New frmAdd_OYA
 
@@ -95,7 +95,7 @@ Public Class frmZairyoSelect
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBUNRUI2.Click
+    Private Sub btnBUNRUI2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBUNRUI2.Click
 
         Dim frm As New frmAdd_OYA
         If dgBUNRUI2.SelectedRows.Count > 0 AndAlso dgBUNRUI2.SelectedRows.Count > 0 Then
@@ -421,7 +421,7 @@ Public Class frmZairyoSelect
         End If
     End Sub
 
-    Private Sub txtKINGAKU_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTanka.KeyDown
+    Private Sub txtTanka_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTanka.KeyDown
         If e.KeyCode = Keys.Enter Then
             CalExec()
         End If
