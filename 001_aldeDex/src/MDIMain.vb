@@ -109,7 +109,7 @@ Public Class MDIMain
     ''' Polls the server every 200 ms in an endless loop. The loop leaves only on a "BYE" message,
     ''' so after that no further polling happens from this method.
     ''' </summary>
-    Private Sub MainThread2()
+    Private Sub PollServerLoop()
         Dim strRet As String = ""
         Dim isTimeout As Boolean = False
         Dim dt As New DataTable
@@ -166,7 +166,7 @@ Public Class MDIMain
                 End If
             Catch ex As Exception
                 PTS.SaveLog(ex.ToString)
-                Debug.WriteLine("MDI_Main:" & "MainThread2:" & ex.ToString)
+                Debug.WriteLine("MDI_Main:" & "PollServerLoop:" & ex.ToString)
             End Try
         End While
     End Sub

@@ -65,7 +65,7 @@ Public Class Form1
 
     Private _NowDay As String = "" ' ログファイル用日付(YYYYMMDD)変数
 
-    Dim RecieveThread As New System.Threading.Thread(AddressOf MainThread2)
+    Dim RecieveThread As New System.Threading.Thread(AddressOf AcceptClientsLoop)
 
     Public isJurnalExec As Boolean = False
 
@@ -505,10 +505,10 @@ Public Class Form1
 
     Delegate Sub SetTextCallback(ByVal [text] As String)
     Delegate Sub SetLabelCallback(ByVal [text] As String)
-    Delegate Sub SetTextCallback2(ByVal [text] As String)
+    Delegate Sub AppendThreadStatusCallback(ByVal [text] As String)
 
     '接続待ち受けスレッド
-    Private Sub MainThread2()
+    Private Sub AcceptClientsLoop()
         While True
             System.Threading.Thread.Sleep(200)
             ServerLisner.ClientSession(_workerID) = ServerLisner.ListenGet()
@@ -532,7 +532,7 @@ Public Class Form1
     End Sub
 
     'スレッドデリゲート
-    Public Sub MainThread1(ByVal clientID As Integer)
+    Public Sub ServeClient(ByVal clientID As Integer)
         Dim strDATATYPE As String
         Dim strNowTableName As String
         Dim mes As String = ""
@@ -717,7 +717,7 @@ Public Class Form1
             Else
                 value = value & "はアイドル状態"
             End If
-            SetText2(value & vbCrLf)
+            AppendThreadStatus(value & vbCrLf)
         Next
 
         'ラベル変更
@@ -941,18 +941,18 @@ Success:
                 Me.Invoke(d, New Object() {[text]})
             Else
                 'テキストボックスにテキストを設定
-                AppendText99([text])
+                AppendLogLine([text])
             End If
 
         Catch ex As Exception
 
         End Try
     End Sub
-    Public Sub SetText2(ByVal [text] As String)
+    Public Sub AppendThreadStatus(ByVal [text] As String)
         Try
             ' InvokeRequiredを調べて、必要ならInvokeメソッドを呼び出す
             If Me.txtIP.InvokeRequired Then
-                Dim d As New SetTextCallback2(AddressOf SetText2)
+                Dim d As New AppendThreadStatusCallback(AddressOf AppendThreadStatus)
                 Me.Invoke(d, New Object() {[text]})
             Else
                 'テキストボックスにテキストを設定
@@ -963,7 +963,7 @@ Success:
         End Try
     End Sub
 
-    Private Sub AppendText99(ByVal mes As String)
+    Private Sub AppendLogLine(ByVal mes As String)
         If Me.txtMes.Text.Length > Me.txtMes.MaxLength * 0.95 Then
             Me.txtMes.Text = Me.txtMes.Text.Remove(0, Me.txtMes.MaxLength / 2)
         End If

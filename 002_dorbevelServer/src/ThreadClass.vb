@@ -1,5 +1,5 @@
 ''' <summary>
-''' Runs Owner.MainThread1(Id) on a pool thread every SleepPeriod milliseconds until Cancel is
+''' Runs Owner.ServeClient(Id) on a pool thread every SleepPeriod milliseconds until Cancel is
 ''' called. Owner must be set before Go.
 ''' </summary>
 Public Class ThreadClass
@@ -51,10 +51,10 @@ Public Class ThreadClass
             'キャンセルの時
             If Not _isCancelled Then
                 ' Cancel is checked only before sleeping, so a Cancel during the sleep still
-                ' allows one more MainThread1 call.
+                ' allows one more ServeClient call.
                 Threading.Thread.Sleep(SleepPeriod)
                 'なんか処理する
-                Owner.MainThread1(Id)
+                Owner.ServeClient(Id)
             Else
                 Exit Do
             End If
