@@ -637,8 +637,8 @@ Partial Public Class frmMITUMORI2
 
         If lblTMPNO.Text = "" Then
             ' A new line's key is the category code, item ID, a timestamp to the second and
-            ' HashMake(8).
-            _StrTMPNO = kousyukey + txtIID.Text + Now.ToString("yyMMddHHmmss") + HashMake(8)
+            ' RandomAlphanumeric(8).
+            _StrTMPNO = kousyukey + txtIID.Text + Now.ToString("yyMMddHHmmss") + RandomAlphanumeric(8)
 
         Else
             ' A filled lblTMPNO means a line picked from the grid is being edited.
@@ -689,7 +689,7 @@ Partial Public Class frmMITUMORI2
                     ' Clearing AUTONO and making a new TMPNO turns the edited line into a new one
                     ' at the end.
                     lblAUTONO.Text = ""
-                    _StrTMPNO = kousyukey + txtIID.Text + Now.ToString("yyMMddHHmmss") + HashMake(8)
+                    _StrTMPNO = kousyukey + txtIID.Text + Now.ToString("yyMMddHHmmss") + RandomAlphanumeric(8)
 
                 Else
                     PTS.ShowMsg(MsgType.OK, "登録をキャンセルします。", "データ登録確認", "", "")

@@ -359,7 +359,7 @@ Partial Module pubModule
         Return returnTN
     End Function
 
-    Public Function HashMake(ByVal Idx As Integer) As String
+    Public Function RandomAlphanumeric(ByVal Idx As Integer) As String
         Dim retStr As String = ""
         Dim randomM As New System.Random(Now.Millisecond)
         Dim KEY As Integer
