@@ -113,17 +113,17 @@ Partial Public Class frmEXCEL
 
     ' Only the company row with IID '001' is used. If it is missing, every jisha field keeps its
     ' default value.
-    Dim Jjisahandan() As DataRow = pubModule._dtJISHA.Select("IID='001'")
+    Dim drJISHA() As DataRow = pubModule._dtJISHA.Select("IID='001'")
 
-    If Jjisahandan.Length > 0 Then
-      jisha.Sonota1 = Jjisahandan(0)("BIKOU1").ToString
-      jisha.Name1 = Jjisahandan(0)("NAMAE").ToString
-      jisha.Daihyou = Jjisahandan(0)("DAIHYO").ToString
-      jisha.yuubin = Jjisahandan(0)("YUBIN").ToString
-      jisha.address = Jjisahandan(0)("JUSHO").ToString
-      jisha.tel = Jjisahandan(0)("TEL").ToString
-      jisha.Sonota2 = Jjisahandan(0)("BIKOU2").ToString
-      jisha.ginkou = Jjisahandan(0)("BIKOU2").ToString
+    If drJISHA.Length > 0 Then
+      jisha.Sonota1 = drJISHA(0)("BIKOU1").ToString
+      jisha.Name1 = drJISHA(0)("NAMAE").ToString
+      jisha.Daihyou = drJISHA(0)("DAIHYO").ToString
+      jisha.yuubin = drJISHA(0)("YUBIN").ToString
+      jisha.address = drJISHA(0)("JUSHO").ToString
+      jisha.tel = drJISHA(0)("TEL").ToString
+      jisha.Sonota2 = drJISHA(0)("BIKOU2").ToString
+      jisha.ginkou = drJISHA(0)("BIKOU2").ToString
     End If
 
 
@@ -246,10 +246,10 @@ Partial Public Class frmEXCEL
       MITU.KENMEIBIKOU = dr(0)("BIKOU").ToString
       ' The customer name is set only when the customer ID is found, and otherwise the earlier
       ' value stays.
-      Dim taki() As DataRow = pubModule._dtTSAKIM.Select("IID='" & dr(0)("TSAKI").ToString.Replace("'", "''") & "'")
+      Dim drTSAKI() As DataRow = pubModule._dtTSAKIM.Select("IID='" & dr(0)("TSAKI").ToString.Replace("'", "''") & "'")
 
-      If taki.Length > 0 Then
-        MITU.TSAKI = taki(0)("NAMAE").ToString
+      If drTSAKI.Length > 0 Then
+        MITU.TSAKI = drTSAKI(0)("NAMAE").ToString
       End If
 
       MITU.TSAKITANTO = dr(0)("TSAKITANTO").ToString

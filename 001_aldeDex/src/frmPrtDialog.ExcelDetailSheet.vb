@@ -45,8 +45,8 @@ Partial Public Class frmPrtDialog
         Dim intCountP As Integer
         Dim intCountGyoudaiP As Integer
 
-        Dim cc_ab As Integer                'データ行
-        Dim cc_ac As Integer                'データ行カウント
+        Dim dataRowIndex As Integer                'データ行
+        Dim dataRowCount As Integer                'データ行カウント
         Dim intP_TOTAL As Decimal           '総合計
         Dim VtotalKIN As Decimal            '合計金額
 
@@ -230,8 +230,8 @@ Partial Public Class frmPrtDialog
             Next
         End If
         '-------------------------------------------------------------------------------
-        cc_ab = 2   'データ開始行
-        cc_ac = 1   'データ行カウント
+        dataRowIndex = 2   'データ開始行
+        dataRowCount = 1   'データ行カウント
         intP_TOTAL = 0
         sNo = 0     '小項目カウンタ
         No = 0      '中項目カウンタ
@@ -261,26 +261,26 @@ Partial Public Class frmPrtDialog
             '親子チェック
             '-------------------------------------------------------------------------------
             If OYA_ID <> "" Then
-                cc_ab = cc_ab + 1   'データ開始行
-                cc_ac = cc_ac + 1   '行数の計算
+                dataRowIndex = dataRowIndex + 1   'データ開始行
+                dataRowCount = dataRowCount + 1   '行数の計算
             Else
                 If i = 0 Then
-                    cc_ab = cc_ab + 1   'データ開始行
-                    cc_ac = cc_ac + 1   '行数の計算
+                    dataRowIndex = dataRowIndex + 1   'データ開始行
+                    dataRowCount = dataRowCount + 1   '行数の計算
                 Else
-                    cc_ab = cc_ab + 2   'データ開始行
-                    cc_ac = cc_ac + 2   'データ行カウント
+                    dataRowIndex = dataRowIndex + 2   'データ開始行
+                    dataRowCount = dataRowCount + 2   'データ行カウント
                 End If
             End If
             '-------------------------------------------------------------------------------
             'ページ数チェック
             '-------------------------------------------------------------------------------
-            If cc_ac >= 22 Then
-                cc_ac = StartRow - 1
+            If dataRowCount >= 22 Then
+                dataRowCount = StartRow - 1
                 ' Moves to the next 26-row frame. With NowPage 1 and StartRow 3 the next line goes
                 ' to row 29, the third row of page 2, as row 3 is on page 1. This wrap is repeated
                 ' after every line advance below and the copies must stay identical.
-                cc_ab = RowADD * NowPage + StartRow
+                dataRowIndex = RowADD * NowPage + StartRow
                 NowPage = NowPage + 1
             End If
             '-------------------------------------------------------------------------------
@@ -288,7 +288,7 @@ Partial Public Class frmPrtDialog
                 No = No + 1       '大項目カウント
                 ' No restarts at each row without OYA_ID, so rows with OYA_ID must follow directly
                 ' after the row without it that they belong to in _dtKoujiKoumoku.
-                Call Font_making(" " & GetNo(No, 2) & "．" & NAMAE, "ＭＳ Ｐ明朝", 12, cc_ab, 2, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+                Call Font_making(" " & GetNo(No, 2) & "．" & NAMAE, "ＭＳ Ｐ明朝", 12, dataRowIndex, 2, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
             Else
                 No = 0           '大項目カウント
                 sNo = sNo + 1 '小項目カウント
@@ -296,13 +296,13 @@ Partial Public Class frmPrtDialog
                 '別紙か否かのチェック
                 '-----------------------------------------------------------------------
                 If MODE = "BETU" Then
-                    Call Font_making("別紙", "ＭＳ Ｐゴシック", 12, cc_ab, 1, False, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone) 'No.
+                    Call Font_making("別紙", "ＭＳ Ｐゴシック", 12, dataRowIndex, 1, False, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone) 'No.
                 Else
                     ' The leading apostrophe makes Excel store the number as text instead of
                     ' parsing it.
-                    Call Font_making("'" & GetNo(sNo, 1) & "．", "ＭＳ Ｐゴシック", 12, cc_ab, 1, False, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone) 'No.
+                    Call Font_making("'" & GetNo(sNo, 1) & "．", "ＭＳ Ｐゴシック", 12, dataRowIndex, 1, False, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone) 'No.
                 End If
-                Call Font_making(NAMAE, "ＭＳ Ｐ明朝", 12, cc_ab, 2, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone) '項目名
+                Call Font_making(NAMAE, "ＭＳ Ｐ明朝", 12, dataRowIndex, 2, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone) '項目名
                 '-----------------------------------------------------------------------
             End If
             '中項目荷重列
@@ -311,11 +311,11 @@ Partial Public Class frmPrtDialog
             For k = 0 To kumiRows.Length - 1
                 'ページ数チェック
                 '-------------------------------------------------------------------------------
-                cc_ab = cc_ab + 1
-                cc_ac = cc_ac + 1
-                If cc_ac >= 22 Then
-                    cc_ac = StartRow - 1
-                    cc_ab = RowADD * NowPage + StartRow
+                dataRowIndex = dataRowIndex + 1
+                dataRowCount = dataRowCount + 1
+                If dataRowCount >= 22 Then
+                    dataRowCount = StartRow - 1
+                    dataRowIndex = RowADD * NowPage + StartRow
                     NowPage = NowPage + 1
                 End If
                 '-------------------------------------------------------------------------------
@@ -335,20 +335,20 @@ Partial Public Class frmPrtDialog
                 TANI = kumiRows(k).Item("TANI").ToString
                 SURYO = PTS.CKanmaDEC(kumiRows(k).Item("SURYO").ToString, CStr(keisu), _SURYOKETA, MARUME.ROUND)
                 TANKA = PTS.CKanmaDEC(kumiRows(k).Item("VIEWTANKA").ToString, CStr(tankaKeisu), _TANKAKETA, MARUME.ROUND)
-                Call Font_making(NAMAE1 & " " & KIKAKU, "ＭＳ Ｐ明朝", 10, cc_ab, 2, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
-                Call FormatWrapText(cc_ab, "B")
-                Call Font_making(SURYO, "ＭＳ Ｐゴシック", 10, cc_ab, 3, False, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone)  '数量
-                Call Font_making(TANI, "ＭＳ Ｐ明朝", 10, cc_ab, 4, False, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone)    '単位
-                Call Font_making(TANKA, "ＭＳ Ｐゴシック", 10, cc_ab, 5, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)   '単価
+                Call Font_making(NAMAE1 & " " & KIKAKU, "ＭＳ Ｐ明朝", 10, dataRowIndex, 2, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+                Call FormatWrapText(dataRowIndex, "B")
+                Call Font_making(SURYO, "ＭＳ Ｐゴシック", 10, dataRowIndex, 3, False, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone)  '数量
+                Call Font_making(TANI, "ＭＳ Ｐ明朝", 10, dataRowIndex, 4, False, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone)    '単位
+                Call Font_making(TANKA, "ＭＳ Ｐゴシック", 10, dataRowIndex, 5, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)   '単価
 
                 ' Both formatted strings must be numeric. Otherwise the amount shows "-----" and
                 ' adds nothing to the subtotal.
                 If IsNumeric(SURYO) And IsNumeric(TANKA) Then
-                    Call Font_making(PTS.CKanmaDEC(SURYO, TANKA, MARUMEKETA.S00, MARUME.ROUND), "ＭＳ Ｐゴシック", 10, cc_ab, 6, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)  '金額 
+                    Call Font_making(PTS.CKanmaDEC(SURYO, TANKA, MARUMEKETA.S00, MARUME.ROUND), "ＭＳ Ｐゴシック", 10, dataRowIndex, 6, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)  '金額 
                     ' Each amount is rounded to a whole number, halves to even.
                     VtotalKIN = VtotalKIN + Math.Round(CDec(PTS.CKanmaDEC(SURYO, TANKA, MARUMEKETA.S00, MARUME.ROUND)))
                 Else
-                    Call Font_making("-----", "ＭＳ Ｐゴシック", 10, cc_ab, 6, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)  '金額 
+                    Call Font_making("-----", "ＭＳ Ｐゴシック", 10, dataRowIndex, 6, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)  '金額 
                 End If
 
 
@@ -361,11 +361,11 @@ Partial Public Class frmPrtDialog
             Else
                 ' A row without OYA_ID and with a zero subtotal gets no total line. A row with
                 ' OYA_ID always gets one, even at zero.
-                cc_ac = cc_ac + 1
-                cc_ab = cc_ab + 1
-                If cc_ac >= 22 Then
-                    cc_ac = StartRow - 1
-                    cc_ab = RowADD * NowPage + StartRow
+                dataRowCount = dataRowCount + 1
+                dataRowIndex = dataRowIndex + 1
+                If dataRowCount >= 22 Then
+                    dataRowCount = StartRow - 1
+                    dataRowIndex = RowADD * NowPage + StartRow
                     NowPage = NowPage + 1
                 End If
                 '-----------------------------------
@@ -373,12 +373,12 @@ Partial Public Class frmPrtDialog
                 If MODE = "BETU" Then
                     ' BETU totals print in parentheses and, unlike the other branch, are not added
                     ' to intP_TOTAL.
-                    Call Font_making(NAMAE & "　 合 計(別紙扱い)", "ＭＳ Ｐ明朝", 12, cc_ab, 2, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+                    Call Font_making(NAMAE & "　 合 計(別紙扱い)", "ＭＳ Ｐ明朝", 12, dataRowIndex, 2, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
                     ' The apostrophe keeps the parenthesised total as text.
-                    Call Font_making("'( " & PTS.CKanmaI(VtotalKIN) & " )", "ＭＳ Ｐゴシック", 12, cc_ab, 6, True, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+                    Call Font_making("'( " & PTS.CKanmaI(VtotalKIN) & " )", "ＭＳ Ｐゴシック", 12, dataRowIndex, 6, True, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
                 Else
-                    Call Font_making(NAMAE & "　 合 計", "ＭＳ Ｐ明朝", 12, cc_ab, 2, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
-                    Call Font_making(" " & PTS.CKanmaI(VtotalKIN), "ＭＳ Ｐゴシック", 12, cc_ab, 6, True, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+                    Call Font_making(NAMAE & "　 合 計", "ＭＳ Ｐ明朝", 12, dataRowIndex, 2, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+                    Call Font_making(" " & PTS.CKanmaI(VtotalKIN), "ＭＳ Ｐゴシック", 12, dataRowIndex, 6, True, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
                     intP_TOTAL = intP_TOTAL + VtotalKIN
 
                 End If
@@ -387,18 +387,18 @@ Partial Public Class frmPrtDialog
 
         ' Leaves one blank line before the grand total. The page check below may move the total
         ' into the next frame.
-        cc_ab = cc_ab + 2
-        cc_ac = cc_ac + 2
+        dataRowIndex = dataRowIndex + 2
+        dataRowCount = dataRowCount + 2
 
         'ページ数チェック
-        If cc_ac >= 22 Then
-            cc_ac = StartRow - 1
-            cc_ab = RowADD * NowPage + StartRow
+        If dataRowCount >= 22 Then
+            dataRowCount = StartRow - 1
+            dataRowIndex = RowADD * NowPage + StartRow
             NowPage = NowPage + 1
         End If
 
-        Call Font_making("総　　　　合    　 計", "ＭＳ Ｐ明朝", 12, cc_ab, 2, True, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
-        Call Font_making(" " & PTS.CKanmaI(intP_TOTAL), "ＭＳ Ｐゴシック", 12, cc_ab, 6, True, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+        Call Font_making("総　　　　合    　 計", "ＭＳ Ｐ明朝", 12, dataRowIndex, 2, True, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+        Call Font_making(" " & PTS.CKanmaI(intP_TOTAL), "ＭＳ Ｐゴシック", 12, dataRowIndex, 6, True, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
         ' Reselects A1 so the sheet is not left with the last pasted or formatted range selected.
         _ExcelApp.Cells(1, 1).Select()

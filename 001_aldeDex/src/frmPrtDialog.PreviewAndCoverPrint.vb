@@ -400,7 +400,7 @@ Partial Public Class frmPrtDialog
             End If
 
             Dim drs As System.Data.DataRow()
-            Dim kainjo As Integer = 0
+            Dim rowOffsetY As Integer = 0
             ' More than 7 top-level items replace the list with one line. Rows start at y 480 and
             ' step 25, so item 7 sits at 630 and an 8th would land on the subtotal line at 655.
             If _dtKoujiKoumoku.Select("OYAID=''").Length > 7 Then
@@ -473,24 +473,24 @@ Partial Public Class frmPrtDialog
                     If IsNumeric(kingakuStr) Then
                         ' Integer conversion rounds to a whole number and limits amounts to
                         ' 2,147,483,647. "#,##0" turns 1234567 into 1,234,567.
-                        Dim earnings As Integer = kingakuStr
-                        kingakuStr = earnings.ToString("#,##0")
+                        Dim itemAmount As Integer = kingakuStr
+                        kingakuStr = itemAmount.ToString("#,##0")
                     ElseIf kingakuStr = "" Then
                         kingakuStr = "0"
                     End If
 
-                    PrintString(e, GetNo(cnt + 1, "1"), Drawing.StringAlignment.Near, Drawing.StringAlignment.Center, 63, 480 + kainjo, 28, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
+                    PrintString(e, GetNo(cnt + 1, "1"), Drawing.StringAlignment.Near, Drawing.StringAlignment.Center, 63, 480 + rowOffsetY, 28, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
 
-                    PrintString(e, nameStr, Drawing.StringAlignment.Near, Drawing.StringAlignment.Near, 92, 480 + kainjo, 260, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
+                    PrintString(e, nameStr, Drawing.StringAlignment.Near, Drawing.StringAlignment.Near, 92, 480 + rowOffsetY, 260, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
                     If IsNumeric(kingakuStr) Then
 
-                        PrintString(e, "1.0", Drawing.StringAlignment.Near, Drawing.StringAlignment.Center, 560, 480 + kainjo, 90, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
-                        PrintString(e, "式", Drawing.StringAlignment.Near, Drawing.StringAlignment.Center, 650, 480 + kainjo, 90, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
-                        PrintString(e, kingakuStr, Drawing.StringAlignment.Near, Drawing.StringAlignment.Far, 840, 480 + kainjo, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
+                        PrintString(e, "1.0", Drawing.StringAlignment.Near, Drawing.StringAlignment.Center, 560, 480 + rowOffsetY, 90, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
+                        PrintString(e, "式", Drawing.StringAlignment.Near, Drawing.StringAlignment.Center, 650, 480 + rowOffsetY, 90, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
+                        PrintString(e, kingakuStr, Drawing.StringAlignment.Near, Drawing.StringAlignment.Far, 840, 480 + rowOffsetY, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
 
                     End If
 
-                    kainjo = kainjo + 25
+                    rowOffsetY = rowOffsetY + 25
                 Next
 
             Else
@@ -504,7 +504,7 @@ Partial Public Class frmPrtDialog
             Else
                 PrintString(e, "小        計", Drawing.StringAlignment.Center, Drawing.StringAlignment.Center, 92, 655, 260, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
                 PrintString(e, CDec(KINGAKU).ToString("#,##0"), Drawing.StringAlignment.Center, Drawing.StringAlignment.Far, 840, 655, 130, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
-                kainjo = kainjo + 25
+                rowOffsetY = rowOffsetY + 25
 
                 PrintString(e, "値   引   き", Drawing.StringAlignment.Center, Drawing.StringAlignment.Center, 92, 680, 260, 20, 11, Drawing.FontStyle.Regular, False, "ＭＳ Ｐ明朝")
                 ' With Option Strict Off, the string NEBIKI is compared as a number. Only a

@@ -343,8 +343,8 @@ Partial Module pubModule
                     TANKA = MotoGoukei
                 Else
                 End If
-                Dim tsubayou As String = dtTUIKA.Rows(I)("MODES").ToString
-                Select Case tsubayou
+                Dim tuikaMode As String = dtTUIKA.Rows(I)("MODES").ToString
+                Select Case tuikaMode
                     Case "T"
                         returnTN += PTS.CKanmaDEC(WARIMASI, TANKA, MARUMEKETA.小数点第4, MARUME.四捨五入)
                     Case Else
