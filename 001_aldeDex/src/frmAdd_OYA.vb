@@ -180,7 +180,7 @@ Public Class frmAdd_OYA
         lblROOTNO.Text = KEYS
         txtBUNRUINAME.Text = ""
         txtBUNRUIID.Text = ""
-        Dim i, j, k As Integer
+        Dim i As Integer
         Dim setTABLE As New DataTable
         Dim rowsQ As DataRow()
         lstBUNRUI.Items.Clear()

@@ -48,7 +48,6 @@ Public Class frmGAICHU_MITU
             Dim strSQL As String = ""
             Dim strERR As String = ""
 
-            Dim drK() As DataRow
             Dim tmpdt As New DataTable
 
             strSQL = "SELECT GAICHU"
@@ -242,7 +241,6 @@ Public Class frmGAICHU_MITU
                 GridCols(i) = a(i).COLNAME
             Next
 
-            Dim strSQL As String
             Dim strGRP As String = ""
             Dim strIMRGRP As String = ""
             Dim MKINGAKU As Decimal = 0
@@ -559,7 +557,6 @@ Public Class frmGAICHU_MITU
         tmpDT.Columns.Add("GAICHUCD")
         tmpDT.Columns.Add("GAICHU")
         tmpDT.Columns.Add("BIKOU")
-        Dim dtGRP As DataTable
 
         Dim gCD As String
 
@@ -581,7 +578,6 @@ Public Class frmGAICHU_MITU
 
         Dim drN As DataRow
         Dim mROOT As String
-        Dim mSMALL As String
         Dim tmpGAICHU As String
         Dim mGID As String
         Dim mBIKOU As String

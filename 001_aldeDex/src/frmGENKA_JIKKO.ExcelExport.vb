@@ -19,15 +19,10 @@ Partial Public Class frmGENKA_JIKKO
 
         Dim i As Integer
         Dim WKMAX As Integer
-        Dim WKSHA As Integer
         Dim WKARC(10) As Integer
         Dim WKHR() As Long
         Dim WKNM() As String
-        Dim WKITM As Integer
-        Dim intIX As Integer
 
-        Dim code As String
-        Dim name As String
 
         ReDim WKHR(99)
         ReDim WKNM(99)

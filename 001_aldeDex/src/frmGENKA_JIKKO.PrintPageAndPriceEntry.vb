@@ -168,8 +168,6 @@ Partial Public Class frmGENKA_JIKKO
                     Dim HK As Integer
                     HK = 0
                     Dim lj As Integer
-                    Dim str_jikko As String
-                    Dim KB As Integer
                     Dim Cnt3 As Integer
 
                     lj = -1

@@ -85,9 +85,6 @@ Public Class frmHyoushi2
 
     Private Sub BindData()
         Dim Viewer As ColData()
-        Dim vType As ColData.TYPES
-        Dim vAlign As DataGridViewContentAlignment
-        Dim vIsNull As Boolean
         Dim col As Integer = 0
         ReDim Viewer(99)
         Viewer(col).setProperty("HYOUSHINO", "表紙No", 70, ColData.TYPES.str, True, True, True)
@@ -358,7 +355,6 @@ Public Class frmHyoushi2
 
     Private Sub CalTotalKK()
         Dim IsRoundKM As PTSClass.MARUMEKETA
-        Dim intNum As Integer
 
         Dim IsRoundPlace As PTSClass.MARUMEKETA
         Dim dblAnbun As Decimal
@@ -384,7 +380,7 @@ Public Class frmHyoushi2
         _dtKoujiKoumoku = BindKK(_dtShosai, txtID.Text, txtEDA.Text, Nothing, Nothing, HOJOMODE.MOTONE, IsRoundKM, IsRoundPlace)
         '工事項目リスト表示
         BindKK(_dtKoujiKoumoku, Me.DataGridView2, False, False, False)
-        Dim id, tanka, tani, suryo, kingaku, mtanka As String
+        Dim id, kingaku As String
         Dim mode As sMode
         dblAnbun = 0
         For i As Integer = 0 To _dtKoujiKoumoku.Rows.Count - 1
@@ -447,8 +443,6 @@ Public Class frmHyoushi2
 
         Dim strVIEWNO As String = DateTimePicker1.Value.ToString("yyyyMMdd")
         Dim strKIGEN As String = txtKIGEN.Text
-        Dim intVIEWTANKA As Integer
-        Dim intVIEWKINGAKU As Integer
 
         Dim strKOUKIS As String = txtKOUKIS.Text
         Dim strKOUIKE As String = txtKOUKIE.Text
@@ -698,7 +692,6 @@ Public Class frmHyoushi2
         Dim strODS As String = GetChkStr(chkKoumoku.Checked, txtKOUMOKU.Text)
         Dim IsRoundPlace As PTSClass.MARUMEKETA
         Dim IsRoundKM As PTSClass.MARUMEKETA
-        Dim intNum As Integer
 
         If chkDePlace.Checked = True Then
             IsRoundPlace = PTSClass.MARUMEKETA.ROUND

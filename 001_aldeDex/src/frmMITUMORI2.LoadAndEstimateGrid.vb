@@ -383,7 +383,6 @@ Partial Public Class frmMITUMORI2
         lblKENMEIID.Text = _KENMEIID
         lblKENMEIEDA.Text = _KENMEIEDA
         Dim i As Integer
-        Dim ii As Integer
         Dim strKey As String = ""
         Dim strAtai As String = ""
 

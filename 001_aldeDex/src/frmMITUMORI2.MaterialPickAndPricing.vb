@@ -150,9 +150,7 @@ Partial Public Class frmMITUMORI2
 
         If cmbBUNRUI2.SelectedIndex > -1 Then
 
-            Dim strSelect As String
             Dim t As DataTable
-            Dim arr As Array
             Dim Idx As Integer
             Dim BUNRUICD As String
             Dim ROOTNO As String

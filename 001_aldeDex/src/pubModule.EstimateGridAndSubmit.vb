@@ -474,7 +474,6 @@ Partial Module pubModule
 
     Public Function GetHOJOShukei(ByVal drMITUMORI As DataRow) As DataTable
         Dim dtHOJO As New DataTable
-        Dim dr As DataRow
         dtHOJO.Columns.Add("MODE") '歩掛、補正、ブレンコンで検索できる値
         dtHOJO.Columns.Add("NAMAE")
         dtHOJO.Columns.Add("TANI")

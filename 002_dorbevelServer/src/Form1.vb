@@ -1561,7 +1561,6 @@ ERREND:
         Dim fstr As New System.IO.FileStream(makeFileName, System.IO.FileMode.Append, System.IO.FileAccess.Write)
         Dim CopyPstr As Integer '現在処理中のポインタ
         Dim flgWrite As Boolean '書き込み処理を行ったorどうかのフラグ
-        Dim flgFileIn As Boolean 'コピーデータがファイルの中にあるかどうか
         Dim bw As New System.IO.BinaryWriter(fstr, System.Text.Encoding.Default)
         Dim Data() As Byte = New Byte(99999) {} '処理データ領域
         Dim CopyBytes As Integer '一回の転送サイズ
@@ -1601,7 +1600,6 @@ ERREND:
         '
         Dim ret As Integer = -1
         Dim spSQL() As String
-        Dim clsdbTemp As clsDB
         Dim i As Integer
 
         If strSql <> "" Then
