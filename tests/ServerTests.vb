@@ -130,6 +130,11 @@ Public Class ServerTests
             dt = Ok(c, "SELECT TCRUD WHERE AUTONO>0 ORDER BY IID")
             Assert.Equal({"B", "C"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("IID"))))
             Assert.Equal("bolt M8", dt.Rows(0)("NAMAE"))
+            'A doubled quote inside a value is one quote, and the columns after it keep their values.
+            Ok(c, "INSERT TCRUD (IID,NAMAE,TANKA) VALUES ('D','it''s ''x''','3')")
+            dt = Ok(c, "SELECT TCRUD WHERE IID='D'")
+            Assert.Equal("it's 'x'", dt.Rows(0)("NAMAE"))
+            Assert.Equal(3D, dt.Rows(0)("TANKA"))
         End Using
     End Sub
 
@@ -197,6 +202,23 @@ Public Class ServerTests
             Dim dt As DataTable = Ok(c, "SELECT TKEEP")
             Assert.Equal(1, dt.Rows.Count)
             Assert.Equal("uno", dt.Rows(0)("NAMAE"))
+        End Using
+        'A journal that the last close could not write is kept as <table>J.bak, and the start writes it into the table.
+        Dim journal As New DataTable("TKEEPJ")
+        For Each col As String In {"EXECMODE", "AUTONO", "FIELD", "VALUES"}
+            journal.Columns.Add(col)
+        Next
+        journal.Rows.Add("UPDATE", "1", "NAMAE,UDATE", "one again" & Chr(7) & Now.ToString)
+        Dim bak As String = Path.Combine(Application.StartupPath, "db", "TKEEPJ.bak")
+        journal.WriteXml(bak)
+        ServerHost.Restart()
+        Using c As New Client
+            Assert.Equal("one again", Ok(c, "SELECT TKEEP").Rows(0)("NAMAE"))
+        End Using
+        Assert.False(File.Exists(bak))
+        ServerHost.Restart()
+        Using c As New Client
+            Assert.Equal("one again", Ok(c, "SELECT TKEEP").Rows(0)("NAMAE"))
         End Using
     End Sub
 

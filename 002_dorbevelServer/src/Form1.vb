@@ -118,17 +118,6 @@ Public Class Form1
             dtJURNAL.Columns.Add("VALUES")
             If IO.File.Exists(Form1.DBPath & "\" & dtJURNAL.TableName & ".bak") Then
                 dtJURNAL.ReadXml(Form1.DBPath & "\" & dtJURNAL.TableName & ".bak")
-                If dtJURNAL.Rows.Count > 0 Then
-                    If Form1.Jurnal_ADD_File(True) = True Then
-                        Try
-                            IO.File.Delete(Form1.DBPath & "\" & dtJURNAL.TableName & ".bak")
-                        Catch ex As Exception
-                        End Try
-                        Form1.DataReload(TableName)
-                        Exit Sub
-                    End If
-
-                End If
             End If
 
             init()
@@ -501,6 +490,14 @@ Public Class Form1
         Dim id As Integer = getCLSDb("", TableName)
         If id < 0 Then id = Array.FindIndex(DBTable, Function(t) t.DBTable Is Nothing)
         DBTable(id) = New clsDB(TableName)
+        '保存されていたジャーナル(.bak)は、テーブルが配列に入ってからファイルへ書き込み、読み直す
+        If DBTable(id).dtJURNAL.Rows.Count > 0 AndAlso Jurnal_ADD_File(True) Then
+            Try
+                IO.File.Delete(DBPath & "\" & DBTable(id).dtJURNAL.TableName & ".bak")
+            Catch ex As Exception
+            End Try
+            DBTable(id) = New clsDB(TableName)
+        End If
     End Sub
 
     Delegate Sub SetTextCallback(ByVal [text] As String)
@@ -998,6 +995,7 @@ Success:
         '##### DataTableを新規作成
         Dim dt As New DataTable
         Dim spSQL() As String = strSql.Split(vbLf)
+        Dim id As Integer = -1
         Try
 
             Dim tbName As String = spSQL(1)
@@ -1012,7 +1010,7 @@ Success:
             End If
 
             'テーブルＩＤを検索
-            Dim id As Integer = getCLSDb(strSql, "")
+            id = getCLSDb(strSql, "")
             Dim i As Integer
             If id < 0 Then
 
@@ -1066,6 +1064,7 @@ Success:
             Me.DBTable(id).TableLock.ReleaseLock()
             sysMes = "OK"
         Catch ex As Exception
+            If id >= 0 AndAlso Me.DBTable(id).TableLock.IsWriterLockHeld Then Me.DBTable(id).TableLock.ReleaseWriterLock()
             ADDtoLOG("SELECT ERROR:" & ex.ToString)
             sysMes = "ERR059:" & ex.Message
             PTS.SaveLog(ex.ToString)
@@ -1535,7 +1534,7 @@ ERREND:
                         End Select
 
                         'ジャーナルを実行ファイルへ出力処理
-                        SaveFile(DBPath & "\" & tableName, strData)
+                        If Not SaveFile(DBPath & "\" & tableName, strData) Then Throw New IO.IOException(tableName & " : journal write failed")
 
                     Next
                 End If
@@ -1580,8 +1579,9 @@ ERREND:
             '書き込み処理
             bw.Write(c)
             bw.Write(plain)
+            SaveFile = True
         Catch ex As Exception
-            MessageBox.Show(ex.ToString)
+            ADDtoLOG(ex.ToString)
             PTS.SaveLog(ex.ToString)
         Finally
             bw.Close()
@@ -1920,10 +1920,13 @@ FinishMes:
         Dim c As Integer
         Dim ctemp() As String = strData.split("'")
         Dim ctemp2(ctemp.Length) As String
+        Dim isEscaped As Boolean = False
         For i = 0 To ctemp.Length - 1
             If i Mod 2 = 1 Then
-                ctemp2(c) = ctemp(i)
-                If i < ctemp.Length - 1 Then
+                '値の中の '' は ' 一文字
+                ctemp2(c) = If(isEscaped, ctemp2(c) & "'", "") & ctemp(i)
+                isEscaped = i < ctemp.Length - 2 AndAlso ctemp(i + 1) = ""
+                If i < ctemp.Length - 1 And Not isEscaped Then
                     If ctemp(i + 1) = " " Then
                         ctemp2(c) = ctemp2(c) & "'" & ctemp(i + 2)
                     End If
