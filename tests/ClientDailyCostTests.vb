@@ -109,10 +109,11 @@ Public Class ClientDailyCostTests
             Ui.Finish(ar)
             Ui.Run(Sub() s.Dispose())
             Assert.Equal("別邸", Ui.Run(Function() Ctl(Of TextBox)(f, "txtKENMEI").Text))
-            SetText(Ctl(Of TextBox)(f, "txtNAME"), "養生")
+            SetText(Ctl(Of TextBox)(f, "txtNAME"), "養生 'A'")
             SetText(Ctl(Of TextBox)(f, "txtKINGAKU"), "8000")
             Assert.Equal("データ登録完了です。", ClickBox(add))
             Assert.Equal({"別邸"}, Col("SELECT GNIPPO WHERE KENMEIID='KGN2'", "KENMEI"))
+            Assert.Equal({"養生 'A'"}, Col("SELECT GNIPPO WHERE KENMEIID='KGN2'", "NAMAE"))
         Finally
             ClientFormsTests.Finish(mdi)
         End Try

@@ -117,6 +117,7 @@ Public Class ClientDataListTests
         Try
             Project("KR01", 2)
             Project("KR02", 1)
+            Sql("UPDATE KENMEIM (NAMAE) VALUES ('KR01''s邸') WHERE IID='KR01'")
             Dim dir As String = Folder("backup3")
             Dim f = OpenData(mdi, ar)
             Backup(f, dir, DialogResult.No, "KR01", "KR02")
@@ -125,7 +126,7 @@ Public Class ClientDataListTests
             Sql("DELETE HYOUSHIM WHERE KENMEIID='KR01'")
             Sql("DELETE MITU_KR01-1 WHERE AUTONO>0")
             Assert.Equal("バックアップデータの復元終了です。", Restore(f, Path.Combine(dir, "KR01-1.pts"), DialogResult.Yes, DialogResult.OK))
-            Assert.Equal("KR01邸", Sql("SELECT KENMEIM WHERE IID='KR01' AND EDA='1'").Rows(0)("NAMAE").ToString)
+            Assert.Equal("KR01's邸", Sql("SELECT KENMEIM WHERE IID='KR01' AND EDA='1'").Rows(0)("NAMAE").ToString)
             Assert.Equal({"青木工務店"}, Sql("SELECT HYOUSHIM WHERE KENMEIID='KR01'").Rows.Cast(Of DataRow).Select(Function(r) r("TSAKI").ToString).ToArray())
             Assert.Equal({"Z01:材料1:2000", "Z02:材料2:2000"}, Lines("KR01"))
 

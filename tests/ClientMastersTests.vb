@@ -102,7 +102,7 @@ Public Class ClientMastersTests
             Menu(mdi, "tmnShain")
             Dim f = Child(Of frmShain)(mdi)
             SetText(Ctl(Of TextBox)(f, "txtID"), "S901")
-            SetText(Ctl(Of TextBox)(f, "txtNAME"), "山田太郎")
+            SetText(Ctl(Of TextBox)(f, "txtNAME"), "山田'太郎")
             SetText(Ctl(Of TextBox)(f, "txtPASS"), "pw1")
             Ui.Run(Sub()
                        Dim c = Ctl(Of ComboBox)(f, "cmbRoumu")
@@ -114,7 +114,7 @@ Public Class ClientMastersTests
             Assert.Equal("登録しました。", ClickBox(Ctl(Of Button)(f, "btnADD")))
             Dim grid = Ctl(Of DataGridView)(f, "DataGridView1")
             GridClick(grid, "SEL", "IID", "S901")
-            Assert.Equal("山田太郎", Ctl(Of TextBox)(f, "txtNAME").Text)
+            Assert.Equal("山田'太郎", Ctl(Of TextBox)(f, "txtNAME").Text)
             Assert.Equal("15000(左官)／00020", Ui.Run(Function() Ctl(Of ComboBox)(f, "cmbRoumu").SelectedItem.ToString))
             SetText(Ctl(Of TextBox)(f, "txtTEL"), "03-1111-2222")
             '参照 picks the path of a qualification file.
@@ -128,7 +128,7 @@ Public Class ClientMastersTests
             Assert.Equal("修正しました。", Ui.Answer())
             Ui.Finish(ar)
             Dim dt = Sql("SELECT SHAIN WHERE IID='S901'")
-            Assert.Equal({"山田太郎", "pw1", "03-1111-2222", "00020", licence}, {dt.Rows(0)("NAMAE").ToString, dt.Rows(0)("PASSWORD").ToString, dt.Rows(0)("TEL").ToString, dt.Rows(0)("ROUMU").ToString, dt.Rows(0)("SHIKAKUFILE").ToString})
+            Assert.Equal({"山田'太郎", "pw1", "03-1111-2222", "00020", licence}, {dt.Rows(0)("NAMAE").ToString, dt.Rows(0)("PASSWORD").ToString, dt.Rows(0)("TEL").ToString, dt.Rows(0)("ROUMU").ToString, dt.Rows(0)("SHIKAKUFILE").ToString})
             Assert.Equal(1, dt.Rows.Count)
 
             Assert.Equal("削除しました。", GridDelete(grid, "S902"))
@@ -151,7 +151,7 @@ Public Class ClientMastersTests
             Menu(mdi, "tmnTSAKIM")
             Dim f = Child(Of FrmTsakiM)(mdi)
             SetText(Ctl(Of TextBox)(f, "txtID"), "T001")
-            SetText(Ctl(Of TextBox)(f, "txtName"), "青木工務店")
+            SetText(Ctl(Of TextBox)(f, "txtName"), "青木's工務店")
             SetText(Ctl(Of TextBox)(f, "txtFURIGANA"), "ｱｵｷ")
             Assert.Equal("データ登録完了です。", ClickBox(Ctl(Of Button)(f, "btnADD")))
             SetText(Ctl(Of TextBox)(f, "txtID"), "T002")
@@ -181,7 +181,7 @@ Public Class ClientMastersTests
             Assert.Equal({"T001"}, Column("SELECT TSAKIM WHERE AUTONO>0 ORDER BY IID", "IID"))
             'Under the limit again, a customer can be updated and added.
             GridClick(grid, "SEL", "IID", "T001")
-            Assert.Equal("青木工務店", Ctl(Of TextBox)(f, "txtName").Text)
+            Assert.Equal("青木's工務店", Ctl(Of TextBox)(f, "txtName").Text)
             SetText(Ctl(Of TextBox)(f, "txtTEL"), "06-1234-5678")
             Dim ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnADD").PerformClick())
             Ui.Answer(DialogResult.Yes)
@@ -189,7 +189,7 @@ Public Class ClientMastersTests
             Ui.Finish(ar)
             Dim t1 = Sql("SELECT TSAKIM WHERE IID='T001'")
             Assert.Equal(1, t1.Rows.Count)
-            Assert.Equal({"青木工務店", "ｱｵｷ", "06-1234-5678"}, {t1.Rows(0)("NAMAE").ToString, t1.Rows(0)("KANA").ToString, t1.Rows(0)("TEL").ToString})
+            Assert.Equal({"青木's工務店", "ｱｵｷ", "06-1234-5678"}, {t1.Rows(0)("NAMAE").ToString, t1.Rows(0)("KANA").ToString, t1.Rows(0)("TEL").ToString})
 
             Click(Ctl(Of Button)(f, "btnClear"))
             SetText(Ctl(Of TextBox)(f, "txtID"), "T003")
@@ -420,7 +420,7 @@ Public Class ClientMastersTests
         Dim mdi = ClientFormsTests.Start("KM00", seed:=AddressOf NoProjects)
         Try
             Dim f = Kenmei(mdi)
-            AddProject(f, "copy元邸", "ｺﾋﾟｰ")
+            AddProject(f, "copy元's邸", "ｺﾋﾟｰ")
             Dim src As String = LiveProjects()(0)("IID").ToString
             Dim err As String = ""
             Sql("INSERT MITU_" & src & "-1 (KID,ZID,NAMAE,HOJOMODE) VALUES ('KK','01','内装工事','KK')", err)
@@ -439,7 +439,7 @@ Public Class ClientMastersTests
             Assert.Equal("コピー終了です。", Ui.Answer())
             Ui.Finish(ar)
             Dim b = Sql("SELECT KENMEIM WHERE IID='" & src & "' AND EDA='2'")
-            Assert.Equal("copy元邸", b.Rows(0)("NAMAE").ToString)
+            Assert.Equal("copy元's邸", b.Rows(0)("NAMAE").ToString)
             Assert.Equal({"内装工事"}, Column("SELECT MITU_" & src & "-2 WHERE AUTONO>0", "NAMAE"))
             Assert.Equal({"青木工務店", "北建設"}, Column("SELECT HYOUSHIM WHERE KENMEIID='" & src & "' AND KENMEIEDA='2' ORDER BY HYOUSHINO", "TSAKI"))
 

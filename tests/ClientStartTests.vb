@@ -203,7 +203,7 @@ Public Class ClientStartTests
             Ui.Finish(ar2)
             Assert.Equal(Mode("TEST"), C.GetVar("_Run_mode"))
 
-            C.SetText(C.Ctl(Of TextBox)(dlg, "txtAdminPass"), "kanri1")
+            C.SetText(C.Ctl(Of TextBox)(dlg, "txtAdminPass"), "kan'ri1")
             ar2 = Ui.Start(Sub() C.Ctl(Of Button)(dlg, "Button1").PerformClick())
             Box(DialogResult.Yes)
             Assert.StartsWith("システムデータを更新しました。ウインドウを閉じます。", Box())
@@ -211,7 +211,7 @@ Public Class ClientStartTests
             Ui.Finish(ar)
             Dim admin = C.Sql("SELECT SHAIN WHERE IID='000'")
             Assert.Equal(1, admin.Rows.Count)
-            Assert.Equal({"kanri1", "99", "99"}, {admin.Rows(0)("PASSWORD").ToString, admin.Rows(0)("MKENGEN").ToString, admin.Rows(0)("DKENGEN").ToString})
+            Assert.Equal({"kan'ri1", "99", "99"}, {admin.Rows(0)("PASSWORD").ToString, admin.Rows(0)("MKENGEN").ToString, admin.Rows(0)("DKENGEN").ToString})
         Finally
             C.Sql("DELETE SHAIN WHERE IID='000'")
             C.Finish(mdi)

@@ -216,18 +216,18 @@ Public Class frmGAICHU_NIPPO
             sql &= " GNIPPO"
             sql &= " (YMD,KENMEIID,KENMEIEDA,KENMEI,TANTO,ROOTNO,GCD,GNAME,NAMAE,KINGAKU,TIME,BIKOU,YOBI1,YOBI2,YOBI3,YOBI4,INDATE,UDATE) VALUES ("
             sql &= "'" & ymd & "',"
-            sql &= "'" & iid & "',"
+            sql &= "'" & iid.Replace("'", "''") & "',"
             sql &= "'" & eda & "',"
-            sql &= "'" & kenmei & "',"
+            sql &= "'" & kenmei.Replace("'", "''") & "',"
             sql &= "'" & tantou & "',"
             sql &= "'" & bunrui & "',"
 
             sql &= "'" & forCD & "',"  '外注ｺｰﾄﾞ
-            sql &= "'" & forNA & "',"  '外注名称
-            sql &= "'" & naiyou & "',"  '作業内容
-            sql &= "'" & kin & "',"  '金額
+            sql &= "'" & forNA.Replace("'", "''") & "',"  '外注名称
+            sql &= "'" & naiyou.Replace("'", "''") & "',"  '作業内容
+            sql &= "'" & kin.Replace("'", "''") & "',"  '金額
             sql &= "'" & TIME & "',"  '作業時間
-            sql &= "'" & nai.Replace(vbCrLf, "<>") & "'," '備考
+            sql &= "'" & nai.Replace(vbCrLf, "<>").Replace("'", "''") & "'," '備考
             sql &= "'" & mokuhyou & "',"
             sql &= "'" & mokuhyou2 & "',"
             sql &= "'" & point & "',"
@@ -294,7 +294,7 @@ Public Class frmGAICHU_NIPPO
         iid = txtKenmeiID.Text
         eda = txtKENMEIEDA.Text
 
-        sql = "SELECT KENMEIM WHERE IID='" & iid & "' AND EDA='" & eda & "'"
+        sql = "SELECT KENMEIM WHERE IID='" & iid.Replace("'", "''") & "' AND EDA='" & eda.Replace("'", "''") & "'"
         dt = pubModule.QueryDTData(sql, msg)
 
         If dt.Rows.Count > 0 Then

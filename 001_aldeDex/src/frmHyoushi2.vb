@@ -524,8 +524,8 @@ Public Class frmHyoushi2
             strFuku &= "'" & strKENMEICD & "',"
             strFuku &= "'" & strVIEWNO & "',"
             strFuku &= "'" & strTSAKICD & "',"
-            strFuku &= "'" & strTSAKI & "',"
-            strFuku &= "'" & strAITETANTO & "',"
+            strFuku &= "'" & strTSAKI.Replace("'", "''") & "',"
+            strFuku &= "'" & strAITETANTO.Replace("'", "''") & "',"
             strFuku &= "'" & strSHAIN & "','" & txtTOTAL.Text & "')"
             If intHYOMAX = True Then
                 strFuku &= " WHERE AUTONO=" & strMitumori

@@ -281,10 +281,10 @@ Public Class frmTanka
             SqlText = SqlText & " TANKATBL (ZID,NAMAE,KIKAKU,TANKA,SETUMEI) VALUES ("
 
             SqlText = SqlText & "'" & ZID & "',"     '材料ｺｰﾄﾞ
-            SqlText = SqlText & "'" & sNAMAE & "',"     '名称
-            SqlText = SqlText & "'" & sKIKAKU & "',"     '規格
+            SqlText = SqlText & "'" & sNAMAE.Replace("'", "''") & "',"     '名称
+            SqlText = SqlText & "'" & sKIKAKU.Replace("'", "''") & "',"     '規格
             SqlText = SqlText & "'" & sTANKA & "',"     '単価
-            SqlText = SqlText & "'" & sSETUMEI & "')"     '説明
+            SqlText = SqlText & "'" & sSETUMEI.Replace("'", "''") & "')"     '説明
 
             If CDbl(STR_AUTONO) > 0 Then
                 SqlText = SqlText & " WHERE AUTONO=" & STR_AUTONO
