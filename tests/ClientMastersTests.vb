@@ -423,6 +423,8 @@ Public Class ClientMastersTests
             AddProject(f, "copy元's邸", "ｺﾋﾟｰ")
             Dim src As String = LiveProjects()(0)("IID").ToString
             Dim err As String = ""
+            'A deleted branch 2, so that the copy of the shown branch 1 gets branch 3.
+            Sql("INSERT KENMEIM (IID,EDA,NAMAE,DELMARK) VALUES ('" & src & "','2','削除済み','1')")
             Sql("INSERT MITU_" & src & "-1 (KID,ZID,NAMAE,HOJOMODE) VALUES ('KK','01','内装工事','KK')", err)
             Assert.Equal("OK", err)
             CoverTable()
@@ -438,10 +440,10 @@ Public Class ClientMastersTests
             Ui.Answer(DialogResult.Yes)
             Assert.Equal("コピー終了です。", Ui.Answer())
             Ui.Finish(ar)
-            Dim b = Sql("SELECT KENMEIM WHERE IID='" & src & "' AND EDA='2'")
+            Dim b = Sql("SELECT KENMEIM WHERE IID='" & src & "' AND EDA='3'")
             Assert.Equal("copy元's邸", b.Rows(0)("NAMAE").ToString)
-            Assert.Equal({"内装工事"}, Column("SELECT MITU_" & src & "-2 WHERE AUTONO>0", "NAMAE"))
-            Assert.Equal({"青木工務店", "北建設"}, Column("SELECT HYOUSHIM WHERE KENMEIID='" & src & "' AND KENMEIEDA='2' ORDER BY HYOUSHINO", "TSAKI"))
+            Assert.Equal({"内装工事"}, Column("SELECT MITU_" & src & "-3 WHERE AUTONO>0", "NAMAE"))
+            Assert.Equal({"青木工務店", "北建設"}, Column("SELECT HYOUSHIM WHERE KENMEIID='" & src & "' AND KENMEIEDA='3' ORDER BY HYOUSHINO", "TSAKI"))
 
             'No, then Yes: a new ID.
             GridClick(grid, "SEL", "IID", src)
@@ -456,6 +458,13 @@ Public Class ClientMastersTests
             Assert.Contains(newID & "-1", ids)
             Assert.Equal({"内装工事"}, Column("SELECT MITU_" & newID & "-1 WHERE AUTONO>0", "NAMAE"))
             Assert.Equal({"青木工務店", "北建設"}, Column("SELECT HYOUSHIM WHERE KENMEIID='" & newID & "' AND KENMEIEDA='1' ORDER BY HYOUSHINO", "TSAKI"))
+
+            'A cleared form has nothing to copy.
+            Click(Ctl(Of Button)(f, "btnClear"))
+            ar = Ui.Start(Sub() Ctl(Of Button)(f, "btnCOPY").PerformClick())
+            Ui.Answer(DialogResult.Yes)
+            Ui.Finish(ar)
+            Assert.Equal(3, LiveProjects().Length)
         Finally
             ClientFormsTests.Finish(mdi)
         End Try

@@ -511,8 +511,8 @@ Public Class frmKenmei
                 If IsNumeric(EDA) Then
                     cmd = "SELECT KENMEIM WHERE IID='" & IID & "' ORDER BY EDA"
                     dtKenmei = pubModule.QueryDTData(cmd, err)
-                    EDA = dtKenmei.Rows(dtKenmei.Rows.Count - 1)("EDA").ToString
-                    txtEDA.Text = CInt(EDA) + 1
+                    If dtKenmei.Rows.Count = 0 Then Exit Sub
+                    txtEDA.Text = CInt(dtKenmei.Rows(dtKenmei.Rows.Count - 1)("EDA").ToString) + 1
                 Else
                     txtEDA.Text = "1"
                 End If
