@@ -204,7 +204,12 @@ Public Class ClientEstimateTests
             '件名選択 reads the chosen project's work items from KOUJIK.
             Sql("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('KA02','1','別予算邸')")
             Sql("INSERT KOUJIK (KENMEIID,EDA,MODE,IID,OYAID,NAMAE) VALUES ('KA02','1','S','05','','外構工事')")
+            Seed("KA02")
+            Sql("INSERT MITU_KA02-1 (KID,ZID,NAMAE,HOJOMODE) VALUES ('KK','05','外構工事','KK')")
+            Sql("INSERT MITU_KA02-1 (KID,ROOTNO,BUNRUICD,ZID,NAMAE,SURYO,TANKA,KINGAKU,ROWNO,VIEWNO,TANI,HOJOMODE) VALUES ('05','401','001','4010010002','外構ブロック','5','900','4500','1','1','枚','M')")
             ChooseProject(Ctl(Of Button)(f, "btnKenmei"), "KA02-1")
+            'The grid, and what 登録 writes, are now the chosen project's lines.
+            Assert.Equal({"外構ブロック"}, Cells(g, "NAMAE"))
             Assert.Equal({"05:外構工事"}, Ui.Run(Function() Ctl(Of ComboBox)(f, "cmbKOJIKOUMOKU").Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()))
             Assert.Equal("KA02", Ctl(Of TextBox)(f, "txtKenmeiID").Text)
         Finally

@@ -436,11 +436,11 @@ Public Class frmKakeritsu
 
                         strSystem &= "'" & strZID & "',"
 
-                        strSystem &= "'" & strNAMAE & "',"
-                        strSystem &= "'" & strKIKAKU & "',"
+                        strSystem &= "'" & strNAMAE.Replace("'", "''") & "',"
+                        strSystem &= "'" & strKIKAKU.Replace("'", "''") & "',"
 
                         strSystem &= "'" & strSURYO & "',"
-                        strSystem &= "'" & strTani & "',"
+                        strSystem &= "'" & strTani.Replace("'", "''") & "',"
 
                         strSystem &= "'" & strTanka & "',"
                         strSystem &= "'" & strSigyoKingaku & "',"
@@ -449,7 +449,7 @@ Public Class frmKakeritsu
 
                         strSystem &= "'" & strSEQNO & "',"
 
-                        strSystem &= "'" & strBIKOU & "',"
+                        strSystem &= "'" & strBIKOU.Replace("'", "''") & "',"
 
                         strSystem &= "'" & strNewGenka & "','" & strNewGenkaR & "','" & strNewUrine & "','" & strNewUrineR & "','" & strNewSSURYO & "','" & strNewSURYOR & "',"
                         strSystem &= "'','" & _TANTOCD & "','','" & strROWNO & "','',''"
@@ -1044,6 +1044,11 @@ Public Class frmKakeritsu
 
             _KENMEIID = frm.KENMEIID
             _KENMEIEDA = frm.KENMEIEDA
+
+            '選択した件名の見積明細を読み直す（前の件名の明細を新しい件名へ登録しない）
+            _dtMAIN = pubModule.BindMitumori(_KENMEIID, _KENMEIEDA)
+            _dtView = pubModule.retViewDT(_dtMAIN, pubModule.BindKK(_dtMAIN, _KENMEIID, _KENMEIEDA))
+            Call BindDataMITU(_dtView.Select("", "KID,VIEWNO"))
 
             Dim strSQL As String = ""
             Dim strMsg As String = ""
