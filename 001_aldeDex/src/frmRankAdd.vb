@@ -142,9 +142,8 @@ Public Class frmRankAdd
 
         wTable = New DataTable
         ' Ranks are grouped by the first two characters of the lookup ID, as Label1 tells the
-        ' user; ID "0105" selects ranks whose WID is "01". An ID shorter than two characters makes
-        ' Substring throw.
-        wSQL = "SELECT " & _Word_DB & " WHERE GROUP='R' AND WID='" & wOya.Substring(0, 2).Replace("'", "''") & "'"
+        ' user; ID "0105" selects ranks whose WID is "01". A shorter ID is its own group.
+        wSQL = "SELECT " & _Word_DB & " WHERE GROUP='R' AND WID='" & Strings.Left(wOya, 2).Replace("'", "''") & "'"
         wTable = QueryDTData(wSQL, wMsg)
 
         For RecCount = 0 To wTable.Rows.Count - 1
@@ -157,7 +156,7 @@ Public Class frmRankAdd
 
         ' lblOYAID keeps the group prefix that Button3 saves as WID; it shows "--" until a lookup
         ' is picked.
-        lblOYAID.Text = wOya.Substring(0, 2)
+        lblOYAID.Text = Strings.Left(wOya, 2)
         txtMeishoID.Text = ListBox1.SelectedItem.ToString.Split(CType(":", Char)).GetValue(0)
         txtMName.Text = ListBox1.SelectedItem.ToString.Split(CType(":", Char)).GetValue(1)
 
