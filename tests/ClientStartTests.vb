@@ -189,6 +189,7 @@ Public Class ClientStartTests
     <Fact>
     Public Sub SystemManagementSavesTheAdminAndTheLicenceCheckFallsBackToTrial()
         Dim mdi = LoginToMain()
+        Dim login As frmLogin = Nothing
         Try
             'The admin row as an earlier save left it (the first save, which inserts it, also reports
             'the SELECT's "no such row" as a registration error).
@@ -212,9 +213,15 @@ Public Class ClientStartTests
             Dim admin = C.Sql("SELECT SHAIN WHERE IID='000'")
             Assert.Equal(1, admin.Rows.Count)
             Assert.Equal({"kan'ri1", "99", "99"}, {admin.Rows(0)("PASSWORD").ToString, admin.Rows(0)("MKENGEN").ToString, admin.Rows(0)("DKENGEN").ToString})
+            'The administrator's login now asks for the saved password, not the built-in one.
+            login = OpenLogin()
+            EnterCode(login, "000")
+            C.SetText(C.Ctl(Of TextBox)(login, "TextBox2"), "000")
+            Assert.Equal("登録してあるパスワードと一致しません！", C.ClickBox(C.Ctl(Of Button)(login, "Button1")))
         Finally
             C.Sql("DELETE SHAIN WHERE IID='000'")
             C.Finish(mdi)
+            If login IsNot Nothing Then Ui.Run(Sub() login.Close())
         End Try
     End Sub
 

@@ -21,6 +21,9 @@ Public Class frmLogin
                                                                 "パスワードを入力してください。", "", "", "")
                 Me.lblName.Text = "管理者"
                 PASSWORD = "000"
+                'システム管理で管理者パスワードが登録されていれば、そのパスワードでログインする
+                Dim dtAdmin As DataTable = QueryDTData("SELECT SHAIN WHERE IID='000'", MSG)
+                If dtAdmin IsNot Nothing AndAlso dtAdmin.Rows.Count > 0 Then PASSWORD = dtAdmin.Rows(0).Item("PASSWORD").ToString
                 MKENGEN = "99"
                 Me.TextBox2.Enabled = True
                 Me.Button1.Enabled = True
