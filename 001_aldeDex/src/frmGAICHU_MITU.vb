@@ -367,7 +367,7 @@ Public Class frmGAICHU_MITU
 
                         ' In the detail view, rows merge only when item name, ROOTNO and BUNRUICD
                         ' all match.
-                        dr = dtGRP.Select("NAMAE='" & mKONAME & "' AND ROOTNO='" & mRoot & "' AND BUNRUICD='" & mSmall & "'")
+                        dr = dtGRP.Select("NAMAE='" & mKONAME.Replace("'", "''") & "' AND ROOTNO='" & mRoot & "' AND BUNRUICD='" & mSmall & "'")
                         If dr.Length > 0 Then
                             If IsNumeric(dr(0)("MITUMORI").ToString) Then mTANKA = dr(0)("MITUMORI").ToString
                             If IsNumeric(dr(0)("GENKA").ToString) Then mGENKA = dr(0)("GENKA").ToString
@@ -412,7 +412,7 @@ Public Class frmGAICHU_MITU
                         strFILT = "ROOTNO='" & dtGRP.Rows(ir)("ROOTNO").ToString & "' AND BUNRUICD='" & dtGRP.Rows(ir)("BUNRUICD").ToString & "'"
                         ' NAMAE and KONAME exist in dtGRP only in the detail view, so they are
                         ' used only in that case.
-                        strFILT &= " AND NAMAE='" & dtGRP.Rows(ir)("NAMAE").ToString & "'"
+                        strFILT &= " AND NAMAE='" & dtGRP.Rows(ir)("NAMAE").ToString.Replace("'", "''") & "'"
                 End Select
                 Dim bFlag As Boolean = False
                 If _dtGAICHU.Rows.Count > 0 Then
@@ -751,7 +751,7 @@ Public Class frmGAICHU_MITU
             Dim mKIKAKU As String = dt.Rows(ix)("KIKAKU").ToString
 
             dr = Nothing
-            dr = _dtMITU.Select("ROOTNO='" & ROOTNO & "' AND BUNRUICD='" & BUNRUIID & "' AND NAMAE='" & strName & "' AND KIKAKU='" & mKIKAKU & "'")
+            dr = _dtMITU.Select("ROOTNO='" & ROOTNO & "' AND BUNRUICD='" & BUNRUIID & "' AND NAMAE='" & strName.Replace("'", "''") & "' AND KIKAKU='" & mKIKAKU.Replace("'", "''") & "'")
 
             If dr.Length > 0 Then
                 dr(0).BeginEdit()

@@ -122,7 +122,7 @@ Partial Public Class frmGENKA_JIKKO
 
                     Dim bNAMAE As String = COT("NAMAE").ToString
 
-                    COT2 = dtM.Select("NAMAE='" & bNAMAE & "'") 'データテーブル内で同じ名前の「見積」をチェック
+                    COT2 = dtM.Select("NAMAE='" & EscapeSql(bNAMAE) & "'") 'データテーブル内で同じ名前の「見積」をチェック
                     If COT2.Length > 0 Then
                         If MODEs = GETMODES.NIPPO Then COT2(0).Item("NAMAE") = bNAMAE & "*"
                     Else
@@ -261,7 +261,7 @@ Partial Public Class frmGENKA_JIKKO
                         dtS.Rows.Add(COT)
                     End If
                     '見積名データテーブルの補完更新
-                    COT2 = dtM.Select("NAMAE='" & WORKMEI & "' OR NAMAE='" & WORKMEI & "*'")
+                    COT2 = dtM.Select("NAMAE='" & EscapeSql(WORKMEI) & "' OR NAMAE='" & EscapeSql(WORKMEI) & "*'")
                     If COT2.Length > 0 Then
                         If MODEs = GETMODES.NIPPO Then COT2(0).Item("NAMAE") = WORKMEI & "*"
                     Else

@@ -145,7 +145,7 @@ Partial Public Class frmGENKA_JIKKO
                 ' item name when it is empty, as the grid rows do.
                 tmpName = If(tmpName2 = "", tmpName3, tmpName2)
             Else
-                sq = "ROOTNO='" & tmpID & "' AND BUNRUICD='" & tmpCD & "' AND NAMAE='" & tmpName3 & "'"
+                sq = "ROOTNO='" & tmpID & "' AND BUNRUICD='" & tmpCD & "' AND NAMAE='" & EscapeSql(tmpName3) & "'"
                 tmpName = tmpName3
             End If
             Dim dRow() As DataRow = tDT.Select(sq)
@@ -366,7 +366,7 @@ Partial Public Class frmGENKA_JIKKO
                 Select Case MODE
                     Case MODES.DAI_VIEW
                         'daitaiを行として扱う
-                        Dim workDRS As DataRow() = dt4.Select("NAMAE='" & OyaName & "'") '大分類で検索
+                        Dim workDRS As DataRow() = dt4.Select("NAMAE='" & EscapeSql(OyaName) & "'") '大分類で検索
                         If workDRS.Length > 0 Then
                             drr = workDRS(0)
                             exitFLG = True
@@ -377,7 +377,7 @@ Partial Public Class frmGENKA_JIKKO
                         End If
                         tmpName2 = OyaName
                     Case MODES.SMALL_VIEW
-                        Dim workDRS As DataRow() = dt4.Select("ROOT='" & OyaName & "' AND NAMAE='" & KoName & "'") 'koumoku
+                        Dim workDRS As DataRow() = dt4.Select("ROOT='" & EscapeSql(OyaName) & "' AND NAMAE='" & EscapeSql(KoName) & "'") 'koumoku
                         If workDRS.Length > 0 Then
                             drr = workDRS(0)
                             exitFLG = True
@@ -389,7 +389,7 @@ Partial Public Class frmGENKA_JIKKO
                         drr.Item("ROOT") = OyaName
                         tmpName2 = KoName
                     Case Else
-                        Dim workDRS As DataRow() = dt4.Select("ROOT='" & OyaName & "' AND BUNRUI='" & KoName & "' AND NAMAE='" & drs(i).Item("NAMAE").ToString & "'", "ROOT,BUNRUI")
+                        Dim workDRS As DataRow() = dt4.Select("ROOT='" & EscapeSql(OyaName) & "' AND BUNRUI='" & EscapeSql(KoName) & "' AND NAMAE='" & EscapeSql(drs(i).Item("NAMAE").ToString) & "'", "ROOT,BUNRUI")
                         If workDRS.Length > 0 Then
                             drr = workDRS(0)
                             exitFLG = True
@@ -474,7 +474,7 @@ Partial Public Class frmGENKA_JIKKO
                 'daiの場合は該当項目は存在しない（見積に仮計算がのらないため）
                 'ただし、完成との差と言う意味では使われるかもしれない
 
-                Dim drSelect() As DataRow = _dtKIJI.Select("ROOTNO='" & tmpRNO & "' AND BUNRUICD='" & BUNRUICD & "' AND NAMAE='" & KIJI & "'")
+                Dim drSelect() As DataRow = _dtKIJI.Select("ROOTNO='" & tmpRNO & "' AND BUNRUICD='" & BUNRUICD & "' AND NAMAE='" & EscapeSql(KIJI) & "'")
                 If drSelect.Length > 0 Then
                     drr.Item("JIKKO1") = PTS.CKanmaDEC(drSelect(0).Item("JIKKO1").ToString)
                     drr.Item("JIKKO2") = PTS.CKanmaDEC(drSelect(0).Item("JIKKO2").ToString)

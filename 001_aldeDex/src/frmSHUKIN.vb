@@ -197,7 +197,7 @@ Public Class frmSHUKIN
             ' supplier mode also groups by supplier. The mode changes only the filter and the
             ' summary key TGAWA.
             If rbDay.Checked = True Then
-                Dim FindStr As String = "YMD='" & YMD & "' AND SHAIN='" & TANTO & "' AND KENMEI='" & TKENMEI & "'"
+                Dim FindStr As String = "YMD='" & YMD & "' AND SHAIN='" & TANTO.Replace("'", "''") & "' AND KENMEI='" & TKENMEI.Replace("'", "''") & "'"
                 Dim farray() As DataRow = dt.Select(FindStr)
                 If farray.Length > 0 Then
                     SAGYO = farray(0).Item("SAGYO").ToString & "," & SAGYO
@@ -242,7 +242,7 @@ Public Class frmSHUKIN
                         Continue For
                     End If
                 End If
-                Dim FindStr As String = "YMD='" & YMD & "' AND SHAIN='" & TANTO & "' AND KENMEI='" & TKENMEI & "'"
+                Dim FindStr As String = "YMD='" & YMD & "' AND SHAIN='" & TANTO.Replace("'", "''") & "' AND KENMEI='" & TKENMEI.Replace("'", "''") & "'"
                 Dim farray() As DataRow = dt.Select(FindStr)
                 If farray.Length > 0 Then
                     SAGYO = farray(0).Item("SAGYO").ToString & "," & SAGYO
@@ -282,7 +282,7 @@ Public Class frmSHUKIN
                         Continue For
                     End If
                 End If
-                Dim FindStr As String = "SHIIRE='" & SHIIRE & "' AND YMD='" & YMD & "' AND SHAIN='" & TANTO & "' AND KENMEI='" & TKENMEI & "'"
+                Dim FindStr As String = "SHIIRE='" & SHIIRE.Replace("'", "''") & "' AND YMD='" & YMD & "' AND SHAIN='" & TANTO.Replace("'", "''") & "' AND KENMEI='" & TKENMEI.Replace("'", "''") & "'"
                 Dim farray() As DataRow = dt.Select(FindStr)
                 If farray.Length > 0 Then
                     SAGYO = farray(0).Item("SAGYO").ToString & "," & SAGYO
@@ -322,7 +322,7 @@ Public Class frmSHUKIN
                         Continue For
                     End If
                 End If
-                Dim FindStr As String = "YMD='" & YMD & "' AND SHAIN='" & TANTO & "' AND KENMEI='" & TKENMEI & "'"
+                Dim FindStr As String = "YMD='" & YMD & "' AND SHAIN='" & TANTO.Replace("'", "''") & "' AND KENMEI='" & TKENMEI.Replace("'", "''") & "'"
                 Dim farray() As DataRow = dt.Select(FindStr)
                 If farray.Length > 0 Then
                     SAGYO = farray(0).Item("SAGYO").ToString & "," & SAGYO
@@ -359,7 +359,7 @@ Public Class frmSHUKIN
             ' The summary table holds one row per TGAWA, which is the date, property label,
             ' supplier or employee depending on the mode. It is summed the same way as the detail
             ' rows.
-            Dim frow() As DataRow = dtS.Select("KEY='" & TGAWA & "'")
+            Dim frow() As DataRow = dtS.Select("KEY='" & TGAWA.Replace("'", "''") & "'")
             If frow.Length > 0 Then
                 If IsNumeric(frow(0).Item("TOTAL").ToString) = True Then
                     TTOTAL = frow(0).Item("TOTAL").ToString
@@ -617,7 +617,7 @@ Public Class frmSHUKIN
                 Dim TDIFF As Decimal = 0
                 ' YMD is matched as yyyyMM plus the two-digit day, and TANTO as "IID:NAMAE". Only
                 ' the first matching report of a day is used.
-                Dim FindStr As String = "YMD='" & YM & "" & (J + 1).ToString("00") & "' AND TANTO='" & TANTO & "'"
+                Dim FindStr As String = "YMD='" & YM & "" & (J + 1).ToString("00") & "' AND TANTO='" & TANTO.Replace("'", "''") & "'"
                 Dim dtROW() As DataRow = _dtNIPPO.Select(FindStr)
                 If dtROW.Length = 0 Then
                 Else
