@@ -382,6 +382,7 @@ Public Class ClientMastersTests
             SetText(Ctl(Of TextBox)(f, "txtF_KENMEI"), "")
             Click(Ctl(Of Button)(f, "btnF_KENMEI"))
 
+            Sql("UPDATE KENMEIM (NEBIKI) VALUES ('5000') WHERE IID='" & west & "'")
             GridClick(grid, "SEL", "IID", west)
             Assert.Equal("西邸改修", Ctl(Of TextBox)(f, "txtNAME").Text)
             SetText(Ctl(Of TextBox)(f, "txtBIKOU"), "二階建て")
@@ -389,7 +390,14 @@ Public Class ClientMastersTests
             Ui.Answer(DialogResult.Yes)
             Assert.Equal("件名情報を登録しました。", Ui.Answer())
             Ui.Finish(ar)
-            Assert.Equal("二階建て", Sql("SELECT KENMEIM WHERE IID='" & west & "'").Rows(0)("BIKOU").ToString)
+            Dim saved = Sql("SELECT KENMEIM WHERE IID='" & west & "'").Rows(0)
+            Assert.Equal({"二階建て", "5000"}, {saved("BIKOU").ToString, saved("NEBIKI").ToString})
+            'A save that the server refuses (a remark on two lines) keeps what was typed.
+            SetText(Ctl(Of TextBox)(f, "txtNAME"), "中邸")
+            SetText(Ctl(Of TextBox)(f, "txtBIKOU"), "一行目" & vbCrLf & "二行目")
+            Assert.StartsWith("ERR", ClickBox(Ctl(Of Button)(f, "btnADD")))
+            Assert.Equal("中邸", Ctl(Of TextBox)(f, "txtNAME").Text)
+            Click(Ctl(Of Button)(f, "btnClear"))
             Assert.Equal(2, LiveProjects().Length)
 
             'A project with no estimate rows is deleted too (soft: DELMARK).

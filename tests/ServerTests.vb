@@ -135,6 +135,10 @@ Public Class ServerTests
             dt = Ok(c, "SELECT TCRUD WHERE IID='D'")
             Assert.Equal("it's 'x'", dt.Rows(0)("NAMAE"))
             Assert.Equal(3D, dt.Rows(0)("TANKA"))
+            'So is the server's other form, ' ', which no longer comes back as a value of its own.
+            Ok(c, "INSERT TCRUD (IID,NAMAE,TANKA) VALUES ('E','O' 'Neil','4')")
+            dt = Ok(c, "SELECT TCRUD WHERE IID='E'")
+            Assert.Equal({"O'Neil", "4"}, {CStr(dt.Rows(0)("NAMAE")), CStr(dt.Rows(0)("TANKA"))})
         End Using
     End Sub
 

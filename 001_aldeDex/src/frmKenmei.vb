@@ -293,6 +293,8 @@ Public Class frmKenmei
                     Exit Sub
                 End If
                 cmd = "UPDATE"
+                '保存されている値引きはそのまま残す
+                NEBIKI = pubModule.QueryDTData("SELECT KENMEIM WHERE AUTONO=" & AUTONO, ret).Rows(0)("NEBIKI").ToString
             Else
                 cmd = "INSERT"
                 '自動ID作成がONの場合件名IDをKYYMM--としてKYYMM0000-9999までの最終NOを取得して採番する
@@ -357,10 +359,9 @@ Public Class frmKenmei
                 End If
 
                 PTS.ShowMsg(MsgType.Info, "件名情報を登録しました。", My.Application.Info.ProductName, "", "")
+                lblAUTONO.Text = ""
+                clsCtrl()
             End If
-
-            lblAUTONO.Text = ""
-            clsCtrl()
         Catch ex As Exception
             PTS.ShowMsg(MsgType.Err, ex.ToString, Me.Text, "", "")
             PTS.SaveLog(ex.ToString)

@@ -1420,6 +1420,7 @@ ERREND:
                         Next
 
                     Case "DELETEIDX"
+                        Me.DBTable(id).TableLock.AcquireWriterLock(-1)
                         Dim dr2() As DataRow
                         dr2 = Me.DBTable(id).dtINDEX.Select(targetWhere)
 
@@ -1923,13 +1924,10 @@ FinishMes:
         Dim isEscaped As Boolean = False
         For i = 0 To ctemp.Length - 1
             If i Mod 2 = 1 Then
-                '値の中の '' は ' 一文字
+                '値の中の '' と ' ' は ' 一文字
                 ctemp2(c) = If(isEscaped, ctemp2(c) & "'", "") & ctemp(i)
-                isEscaped = i < ctemp.Length - 2 AndAlso ctemp(i + 1) = ""
+                isEscaped = i < ctemp.Length - 2 AndAlso (ctemp(i + 1) = "" OrElse ctemp(i + 1) = " ")
                 If i < ctemp.Length - 1 And Not isEscaped Then
-                    If ctemp(i + 1) = " " Then
-                        ctemp2(c) = ctemp2(c) & "'" & ctemp(i + 2)
-                    End If
                     c = c + 1
                 End If
 
